@@ -1,0 +1,193 @@
+Option Explicit On
+Option Strict Off
+
+Imports CrystalDecisions.CrystalReports.Engine
+Imports CrystalDecisions.ReportSource
+Imports CrystalDecisions.Shared
+Imports System
+Imports System.ComponentModel
+Imports System.Drawing
+
+''' <summary>
+''' Typed wrapper over the embedded cyrAcuConRes.rpt layout. Sections and its two parameters are
+''' reached by position.
+''' </summary>
+Public Class cyrAcuConRes
+    Inherits ReportClass
+
+    Public Sub New()
+    End Sub
+
+    ''' <summary>
+    ''' The engine loads the layout by this name. The setter ignores assignments.
+    ''' </summary>
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "cyrAcuConRes.rpt"
+        End Get
+        Set(ByVal value As String)
+            ' do nothing
+        End Set
+    End Property
+
+
+    ''' <summary>
+    ''' Must equal the WelveTor namespace plus the .rpt file name of the embedded resource. Renaming
+    ''' either one breaks loading.
+    ''' </summary>
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "WelveTor.cyrAcuConRes.rpt"
+        End Get
+        Set(ByVal value As String)
+            ' do nothing
+        End Set
+    End Property
+
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return true
+        End Get
+        Set(ByVal value As Boolean)
+            ' do nothing
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Sections are fetched by index 0 to 4. Adding or removing a section in the designer shifts
+    ''' which section each property returns.
+    ''' </summary>
+    <Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _
+    Public ReadOnly Property Section1() As CrystalDecisions.CrystalReports.Engine.Section
+        Get 
+            Return Me.ReportDefinition.Sections(0)
+        End Get
+    End Property
+    
+    <Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _
+    Public ReadOnly Property Section2() As CrystalDecisions.CrystalReports.Engine.Section
+        Get 
+            Return Me.ReportDefinition.Sections(1)
+        End Get
+    End Property
+    
+    <Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _
+    Public ReadOnly Property Section3() As CrystalDecisions.CrystalReports.Engine.Section
+        Get 
+            Return Me.ReportDefinition.Sections(2)
+        End Get
+    End Property
+    
+    <Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _
+    Public ReadOnly Property Section4() As CrystalDecisions.CrystalReports.Engine.Section
+        Get 
+            Return Me.ReportDefinition.Sections(3)
+        End Get
+    End Property
+    
+    <Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _
+    Public ReadOnly Property Section5() As CrystalDecisions.CrystalReports.Engine.Section
+        Get 
+            Return Me.ReportDefinition.Sections(4)
+        End Get
+    End Property
+    
+    ''' <summary>
+    ''' Parameters are read by position: NombreEmpresa at 0 and Msg at 1. Reordering them in the
+    ''' .rpt swaps what these properties return, with no compile-time error.
+    ''' </summary>
+    <Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _
+    Public ReadOnly Property Parameter_NombreEmpresa() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(0)
+        End Get
+    End Property
+    
+    ''' <summary>
+    ''' The report must define at least two parameters for index 1 to exist.
+    ''' </summary>
+    <Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _
+    Public ReadOnly Property Parameter_Msg() As CrystalDecisions.Shared.IParameterField
+        Get
+            Return Me.DataDefinition.ParameterFields(1)
+        End Get
+    End Property
+    
+End Class
+
+''' <summary>
+''' Cache-aware factory for cyrAcuConRes. Every setter ignores its value, so the cache settings are
+''' fixed.
+''' </summary>
+<ToolboxBitmapAttribute(GetType(ExportOptions), "report.bmp")> _
+Public Class CachedcyrAcuConRes
+    Inherits Component
+    Implements ICachedReport
+
+    Public Sub New()
+    End Sub
+
+    ''' <summary>
+    ''' Always True, so a report built here may be served from the cache.
+    ''' </summary>
+    Public Overridable Overloads Property IsCacheable() As Boolean Implements ICachedReport.IsCacheable
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+            ' do nothing, always cacheable
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Always False, so database logon details are never shared through a cache entry.
+    ''' </summary>
+    Public Overridable Overloads Property ShareDBLogonInfo() As Boolean Implements ICachedReport.ShareDBLogonInfo
+        Get
+            Return False
+        End Get
+        Set(ByVal value As Boolean)
+            ' do nothing; dblogons are not stored in cache
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Fixed to the library default timeout. Assigning a different TimeSpan has no effect.
+    ''' </summary>
+    Public Overridable Overloads Property CacheTimeOut() As TimeSpan Implements ICachedReport.CacheTimeOut
+        Get
+            Return CachedReportConstants.DEFAULT_TIMEOUT
+        End Get
+        Set(ByVal value As TimeSpan)
+            ' do nothing
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Builds a new report on every call and hands it this component's Site.
+    ''' </summary>
+    Public Overridable Function CreateReport() As ReportDocument Implements ICachedReport.CreateReport
+        Dim rpt As cyrAcuConRes = New cyrAcuConRes()
+
+        rpt.Site = Me.Site
+
+        Return rpt
+    End Function
+
+    Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
+        Dim key As String = Nothing
+
+        ' The default is to return Nothing and we'll use the key
+        ' generated by the ReportManager.  If you'd like to use
+        ' your own location for validating the cache,
+        ' specify that here.
+        ' Please remember that the key has to be unique; so if 
+        ' you are going to create your own, please make sure
+        ' you are using something that is going to be
+        ' unique and not report specific.  Also, make sure
+        ' you don't use any special characters that may cause
+        ' a problem on your cache provider,  for example, the
+        ' built-in file system cache doesn't like '*' or ':'.
+        Return key
+    End Function
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class frmNom_AltaNomProt2
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmNom_ConsultarAntiguedad
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmNom_ConsultarIngresosYdeducciones
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuConNom As System.Windows.Forms.MenuItem
+	Friend WithEvents ErrorProv As System.Windows.Forms.ErrorProvider
+	Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+	Friend WithEvents txtPue As System.Windows.Forms.TextBox
+	Friend WithEvents Label14 As System.Windows.Forms.Label
+	Friend WithEvents txtDep As System.Windows.Forms.TextBox
+	Friend WithEvents Label6 As System.Windows.Forms.Label
+	Friend WithEvents Label9 As System.Windows.Forms.Label
+	Friend WithEvents txtCla As System.Windows.Forms.TextBox
+	Friend WithEvents cmnuPue As System.Windows.Forms.ContextMenu
+	Friend WithEvents mnuConPue As System.Windows.Forms.MenuItem
+	Friend WithEvents cmnuCla As System.Windows.Forms.ContextMenu
+	Friend WithEvents mnuConCla As System.Windows.Forms.MenuItem
+	Friend WithEvents cmnuDep As System.Windows.Forms.ContextMenu
+	Friend WithEvents mnuConDep As System.Windows.Forms.MenuItem
+	Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+	Friend WithEvents Label8 As System.Windows.Forms.Label
+	Friend WithEvents cmbNom As System.Windows.Forms.ComboBox
+	Friend WithEvents txtGpo As System.Windows.Forms.TextBox
+	Friend WithEvents Label7 As System.Windows.Forms.Label
+	Friend WithEvents cmnuGpo As System.Windows.Forms.ContextMenu
+	Friend WithEvents mnuConGpo As System.Windows.Forms.MenuItem
+	Friend WithEvents ToolBarButton5 As System.Windows.Forms.ToolBarButton
+	Friend WithEvents Generar As System.Windows.Forms.ToolBarButton
+	Friend WithEvents fraFec As System.Windows.Forms.GroupBox
+	Friend WithEvents Label11 As System.Windows.Forms.Label
+	Friend WithEvents dtpFechaIni As System.Windows.Forms.DateTimePicker
+	Friend WithEvents dtpFechaFin As System.Windows.Forms.DateTimePicker
+	Friend WithEvents Label12 As System.Windows.Forms.Label
+	Friend WithEvents SueDia As WelveTor.DataGridTextBoxColumnNoActiveCell
+	Friend WithEvents SuelInt As WelveTor.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents PBar1 As System.Windows.Forms.ProgressBar
+	Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+	Friend WithEvents fraBim As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbBim As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents chkAct As System.Windows.Forms.Label
+    Friend WithEvents chkBim As System.Windows.Forms.CheckBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents chkSolIng As System.Windows.Forms.CheckBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents dtpFecMod As System.Windows.Forms.DateTimePicker
+    Friend WithEvents picInfo As System.Windows.Forms.PictureBox
+    Friend WithEvents chkIngVar As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkImpEdo As System.Windows.Forms.CheckBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents chkSubCau As System.Windows.Forms.CheckBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents lblReg As System.Windows.Forms.Label
+End Class

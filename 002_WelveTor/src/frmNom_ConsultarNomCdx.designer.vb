@@ -1,0 +1,63 @@
+Partial Class frmNom_ConsultarNomCdx
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ErrorProv As System.Windows.Forms.ErrorProvider
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtPue As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents txtDep As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtCla As System.Windows.Forms.TextBox
+    Friend WithEvents cmnuPue As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuConPue As System.Windows.Forms.MenuItem
+    Friend WithEvents cmnuCla As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuConCla As System.Windows.Forms.MenuItem
+    Friend WithEvents cmnuDep As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuConDep As System.Windows.Forms.MenuItem
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cmbNom As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblDescNom As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtCve As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtGpo As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents cmnuGpo As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuConGpo As System.Windows.Forms.MenuItem
+    Friend WithEvents ToolBarButton5 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Generar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents PBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents chk1000 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents fra1000 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkBan As System.Windows.Forms.CheckBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkSoloRes As System.Windows.Forms.CheckBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents grdEmpRes As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTableStyle2 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbOpcRep As System.Windows.Forms.ComboBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents txtEmp As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkTodDep As System.Windows.Forms.CheckBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents grdDep As System.Windows.Forms.DataGrid
+    Friend WithEvents chkImpDir As System.Windows.Forms.CheckBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents cmsEmp As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ConsultarEmpleadosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents fraHoj As System.Windows.Forms.GroupBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents chkHoj As System.Windows.Forms.CheckBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents nupEmp As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblReg As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class frmNom_GenerarNomina
+    Inherits System.Windows.Forms.Form
+
+End Class
