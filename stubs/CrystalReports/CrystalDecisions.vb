@@ -1,0 +1,1 @@
+' Stand-in for the Crystal Reports runtime (CrystalDecisions.*): see README.
