@@ -2,9 +2,10 @@
 # Builds every part and runs the xunit tests under Mono (under xvfb-run when there is no display).
 set -uo pipefail
 cd "$(dirname "$0")/.."
-export MONO_IOMAP=all
-[ -f stubs/SqlServer/start.sh ] && { bash stubs/SqlServer/start.sh || exit 1; }
-dotnet build tests/NominaTests.vbproj -nologo -v q || exit 1
+source scripts/entorno.sh
+bash stubs/SqlServer/start.sh || exit 1
+bash stubs/Utilerias/start.sh || exit 1
+dotnet build Nomina.sln -nologo -v q || exit 1
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 run=(mono "$runner" tests/bin/Debug/net48/NominaTests.dll -parallel none -noshadow "$@")
 [ -z "${DISPLAY:-}" ] && run=(xvfb-run -a -s "-screen 0 1280x1024x24" "${run[@]}")

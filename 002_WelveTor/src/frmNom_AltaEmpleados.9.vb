@@ -83,8 +83,8 @@ Partial Public Class frmNom_AltaEmpleados
                 strTipo = "A"
                 strActividad = "Alta: Empleado, "
             End If
-            dapEmp.InsertCommand = New SqlCommand(strDatos, cnnBDNom)
             Actualiza_datos(parValores.ToArray)
+            If bolError Then Return
 
             ' Movimientos de NomAbm: 0 alta o reingreso, 1 baja, 2 modificación de salario.
             If Not bolExisteEmp Then
@@ -93,7 +93,7 @@ Partial Public Class frmNom_AltaEmpleados
                 Grabar_Abm("1", dtpFecBaj.Value.Date, cmbCauBaj.SelectedIndex)
             ElseIf Not chkBaj.Checked And strStaBajAnt = "1" Then
                 Grabar_Abm("0", dtpFecIng.Value.Date, 0)
-            ElseIf decSueInt <> decSueIntAnt Or decSueDia <> decSueDiaAnt Then
+            ElseIf decSueInt <> decSueIntAnt Then
                 Grabar_Abm("2", dtpFecMod.Value.Date, 0)
             End If
 
@@ -104,8 +104,6 @@ Partial Public Class frmNom_AltaEmpleados
             Beep()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        Finally
-            dapEmp.Dispose()
         End Try
         Proceso_cancelar()
     End Sub
@@ -145,7 +143,6 @@ Partial Public Class frmNom_AltaEmpleados
         If Respuesta = MsgBoxResult.Yes Then
             Try
                 strDatos = "DELETE NomEmp WHERE NomEmp_Cve = @Cve"
-                dapEmp.DeleteCommand = New SqlCommand(strDatos, cnnBDNom)
                 Actualiza_datos(New SqlParameter("@Cve", txtEmp.Text.Trim))
                 strDatos = "DELETE NomAbm WHERE NomAbm_Emp = @Cve"
                 Actualiza_datos(New SqlParameter("@Cve", txtEmp.Text.Trim))
@@ -156,8 +153,6 @@ Partial Public Class frmNom_AltaEmpleados
                 Beep()
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
-            Finally
-                dapEmp.Dispose()
             End Try
         End If
     End Sub
@@ -304,10 +299,10 @@ Partial Public Class frmNom_AltaEmpleados
             ElseIf dtpFecBaj.Value.Date < datUltFecAbm Then
                 strMsg = "La fecha de baja es anterior al último movimiento (" & datUltFecAbm.ToShortDateString & ")"
             End If
-        ElseIf dtpFecIng.Value.Date <> datFecIngAnt And datUltFecNom <> Date.MinValue And dtpFecIng.Value.Date > datUltFecNom Then
+        ElseIf strStaBajAnt <> "1" And dtpFecIng.Value.Date <> datFecIngAnt And datUltFecNom <> Date.MinValue And dtpFecIng.Value.Date > datUltFecNom Then
             ctlFec = dtpFecIng
             strMsg = "El empleado tiene nómina aplicada al " & datUltFecNom.ToShortDateString
-        ElseIf decSueInt <> decSueIntAnt Or decSueDia <> decSueDiaAnt Then
+        ElseIf decSueInt <> decSueIntAnt Then
             ctlFec = dtpFecMod
             If dtpFecMod.Value.Date < dtpFecIng.Value.Date Then
                 strMsg = "La fecha de modificación es anterior a la fecha de ingreso"
@@ -344,7 +339,9 @@ Partial Public Class frmNom_AltaEmpleados
 
 #End Region
 
+    ' bolError queda en True si la sentencia falló.
     Private Sub Actualiza_datos(ByVal ParamArray parValores() As SqlParameter)
+        bolError = False
         Try
             cnnBDNom.ConnectionString = modstrcnnBDNom
             cnnBDNom.Open()
@@ -352,6 +349,7 @@ Partial Public Class frmNom_AltaEmpleados
             cmdDatos.Parameters.AddRange(parValores)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()

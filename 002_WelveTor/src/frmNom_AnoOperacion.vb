@@ -26,10 +26,11 @@ Partial Public Class frmNom_AnoOperacion
         If intAno <= 0 Then intAno = Today.Year
         Cursor.Current = Cursors.WaitCursor
         cmbAno.Items.Clear()
-        For intI = intAno To intAno - intMaxAnos + 1 Step -1
-            If intI = intAno OrElse Existe_BDNom(Format(intI, "0000")) Then
-                cmbAno.Items.Add(Format(intI, "0000"))
-            End If
+        cmbAno.Items.Add(Format(intAno, "0000"))
+        'El cierre anual crea los años en secuencia: se busca hacia atrás hasta el primero que no existe
+        For intI = intAno - 1 To intAno - intMaxAnos + 1 Step -1
+            If Not Existe_BDNom(Format(intI, "0000")) Then Exit For
+            cmbAno.Items.Add(Format(intI, "0000"))
         Next
         If modAno <> "" AndAlso Not cmbAno.Items.Contains(modAno) Then cmbAno.Items.Add(modAno)
         If cmbAno.Items.Contains(modAno) Then

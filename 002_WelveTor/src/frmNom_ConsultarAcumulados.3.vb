@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports VB = Microsoft.VisualBasic
-Imports Interop
+'Imports Interop
 
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared

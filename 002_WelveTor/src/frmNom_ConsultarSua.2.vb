@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Imports CrystalDecisions.Shared
 Imports CrystalDecisions.CrystalReports.Engine
 Imports System.Management
-Imports Interop.SF_ConectorWS_TypeLib
+Imports SF_ConectorWS_TypeLib
 Imports System.ServiceModel
 Imports System.ServiceModel.Description
 #End Region

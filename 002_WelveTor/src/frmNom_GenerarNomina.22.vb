@@ -440,7 +440,7 @@ Partial Public Class frmNom_GenerarNomina
             Dim privateKey As RSACryptoServiceProvider = certSello.PrivateKey
             Dim signer As New RSACryptoServiceProvider()
             signer.ImportParameters(privateKey.ExportParameters(True))
-            Dim original As Byte() = Text.Encoding.UTF8.GetBytes(comprobanteComoString)
+            Dim original As Byte() = System.Text.Encoding.UTF8.GetBytes(comprobanteComoString)
             Dim signature__1 As Byte() = signer.SignData(original, "SHA256")
             signedStr = System.Convert.ToBase64String(signature__1)
             ' This replaces the SHA-1 sello from above. If anything in this block throws, the
@@ -531,7 +531,7 @@ Partial Public Class frmNom_GenerarNomina
             Dim Signer As New RSACryptoServiceProvider
             Dim Signature() As Byte
             Dim signedStr As String
-            Dim [Original] As Byte() = Text.Encoding.UTF8.GetBytes(comprobanteComoString)
+            Dim [Original] As Byte() = System.Text.Encoding.UTF8.GetBytes(comprobanteComoString)
 
             Signer.ImportParameters(rsaCryptoServiceProvider.ExportParameters(True))
 

@@ -4,7 +4,7 @@ Imports CrystalDecisions.Shared
 Imports System.Data.SqlClient
 Imports System
 Imports SF_ConectorWS_TypeLib
-Imports ZXing.BarcodeFormat
+'Imports ZXing.BarcodeFormat
 Imports ZXing
 Imports System.IO
 Imports System.Text

@@ -424,7 +424,7 @@ Partial Public Class frmNom_MenuPrincipal
         End Select
 
         '-------------------------------------------------------------
-        mPswSie = (Year(Now) + Month(Now) + Day(Now) + 1991).ToString
+        mPswSie = (Year(Now) + Month(Now) + Now.Day + 1991).ToString
 
         strPath = "\Nortec Software\Nomina\"
         strSft = "WelveTor.Exe"

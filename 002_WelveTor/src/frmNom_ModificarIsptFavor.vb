@@ -843,7 +843,7 @@ Public Class frmNom_ModificarIsptFavor
         Try
             ' Seniority is the number of days since hire divided by 365 and truncated; for
             ' example, 1,000 days gives 2.
-            intAntig = Fix(DateDiff(DateInterval.Day, (datFecIng.Date), Now(), 1, 1) / 365)
+            intAntig = Fix(DateDiff(DateInterval.Day, (datFecIng.Date), Now(), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 365)
         Catch ex4 As Exception
             intAntig = 0
         End Try

@@ -75,7 +75,7 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
             DataSourceTable = dataTable.Copy()
         End Sub
         Public Sub SetDataSource(dataView As DataView)
-            DataSourceTable = dataView.ToTable()
+            DataSourceTable = If(dataView.Table Is Nothing, New DataTable, dataView.ToTable())
         End Sub
         Public Sub SetParameterValue(name As String, val As Object)
             DataDefinition.ParameterFields(name).CurrentValue = val

@@ -8,6 +8,7 @@ DLL="$HERE/bin/Release/net10.0/SqlServerStandIn.dll"
 mkdir -p "$DATA"
 up() { (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
 COLL=utf8mb4_uca1400_spanish_as_ci
+mariadbd --version | grep -Eq 'Ver (10\.(1[0-9])|1[1-9])\.' || COLL=utf8mb4_spanish_ci
 if ! up "$MYPORT"; then
   if [ ! -d "$DATA/db/mysql" ]; then
     mariadb-install-db --no-defaults --user=root --datadir="$DATA/db" --auth-root-authentication-method=normal \
@@ -22,7 +23,7 @@ if ! up "$MYPORT"; then
   up "$MYPORT" || { echo "mariadbd did not start; see $DATA/mysqld.err" >&2; exit 1; }
 fi
 if ! up "$PORT"; then
-  if [ ! -f "$DLL" ]; then (cd "$HERE" && dotnet build -c Release -nologo -v q >"$DATA/build.log" 2>&1) || { cat "$DATA/build.log" >&2; exit 1; }; fi
+  if [ ! -f "$DLL" ] || [ -n "$(find "$HERE" -maxdepth 1 -name '*.vb*' -newer "$DLL")" ]; then (cd "$HERE" && dotnet build -c Release -nologo -v q >"$DATA/build.log" 2>&1) || { cat "$DATA/build.log" >&2; exit 1; }; fi
   nohup dotnet "$DLL" --port "$PORT" --mysql-port "$MYPORT" >"$DATA/tds.log" 2>&1 &
   echo $! >"$DATA/tds.pid"
   for i in $(seq 1 60); do up "$PORT" && break; sleep 0.5; done

@@ -1,0 +1,16 @@
+-- BDSeg: users, per-system years and per-user option vectors read by the login and the main menu.
+CREATE TABLE SegUsuarios (
+SegUsuarios_Clave char(10) NOT NULL PRIMARY KEY,
+SegUsuarios_Nombre char(80),
+SegUsuarios_Password char(20),
+SegUsuarios_Status char(1))
+GO
+CREATE TABLE SegAnos (
+SegAnos_Clave char(4) NOT NULL PRIMARY KEY,
+SegAnos_VectorAnos char(200))
+GO
+CREATE TABLE SegOpciones (
+SegOpciones_ClaveUsuarioSistema char(12) NOT NULL PRIMARY KEY,
+SegOpciones_Nombre char(80),
+SegOpciones_VectorOpciones char(200))
+GO

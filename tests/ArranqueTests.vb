@@ -1,0 +1,22 @@
+Imports Xunit
+Imports WelveTor
+
+Public Class ArranqueTests
+
+    <Fact>
+    Public Sub Arranque_SinLicencia_SeDetieneEnLaPrimeraProteccion()
+        Dim m As frmNom_MenuPrincipal = Nothing
+        EnUi(Sub()
+                 m = New frmNom_MenuPrincipal()
+                 Try
+                     Application.Run(m)
+                 Catch ex As NullReferenceException
+                     ' Mono's Form sets the menu of a window that its own Load has already closed.
+                 End Try
+             End Sub)
+        Assert.Contains(Mensajes, Function(t) t.StartsWith("No localizó el archivo ss.dat"))
+        Assert.True(m.IsDisposed OrElse Not m.Visible)
+        Assert.False(modAccesoAutorizado)
+    End Sub
+
+End Class
