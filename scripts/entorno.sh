@@ -7,3 +7,13 @@ if [ ! -e "$zonas/Central Standard Time (Mexico)" ]; then
   cp /usr/share/zoneinfo/America/Mexico_City "$zonas/Central Standard Time (Mexico)"
 fi
 export TZDIR=$zonas
+# Mono's DataGrid gives row 0 as current on an empty list (.NET: -1): a System.Windows.Forms with that getter mended
+# (scripts/DataGridMono.cs) goes in a private GAC that Mono searches before its own.
+gac=${TMPDIR:-/tmp}/nomina-swf; swf=$gac/lib/mono/gac/System.Windows.Forms/4.0.0.0__b77a5c561934e089
+if [ ! -f "$swf/System.Windows.Forms.dll" ]; then
+  cecil=$(ls -d /usr/lib/mono/gac/Mono.Cecil/0.11*/ | head -1); tmp=$(mktemp -d)
+  mkdir -p "$swf" && mcs -out:"$tmp/p.exe" -r:"$cecil/Mono.Cecil.dll" "$(dirname "${BASH_SOURCE[0]}")/DataGridMono.cs" >/dev/null &&
+    MONO_PATH=$cecil mono "$tmp/p.exe" /usr/lib/mono/4.5/System.Windows.Forms.dll "$tmp/swf.dll" && mv "$tmp/swf.dll" "$swf/System.Windows.Forms.dll"
+  rm -rf "$tmp"
+fi
+export MONO_GAC_PREFIX=$gac

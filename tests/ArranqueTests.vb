@@ -6,6 +6,7 @@ Public Class ArranqueTests
     <Fact>
     Public Sub Arranque_SinLicencia_SeDetieneEnLaPrimeraProteccion()
         Dim m As frmNom_MenuPrincipal = Nothing
+        modAccesoAutorizado = False
         EnUi(Sub()
                  m = New frmNom_MenuPrincipal()
                  Try

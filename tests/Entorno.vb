@@ -24,9 +24,12 @@ Public Module Entorno
     ''' <summary>Texts of the message boxes shown so far; answers for the next ones ("Yes", "No", "OK"...).</summary>
     Public ReadOnly Mensajes As New List(Of String)
     Public ReadOnly Respuestas As New Queue(Of String)
+    ''' <summary>Exceptions that escaped the program's event handlers on the UI thread.</summary>
+    Public ReadOnly Excepciones As New List(Of Exception)
     Private bolPreparado As Boolean
     Private ReadOnly colaUi As New BlockingCollection(Of Action)
     Private hiloUi As Thread
+    Private ReadOnly atendidos As New HashSet(Of Form)
 
     Private Function BuscarRaiz() As String
         Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
@@ -148,7 +151,7 @@ Public Module Entorno
         Insertar("BDSeg", "SegOpciones", "SegOpciones_ClaveUsuarioSistema", "ADMIN06", "SegOpciones_Nombre", "ADMINISTRADOR",
                  "SegOpciones_VectorOpciones", New String("1"c, 105) & "0")
         Insertar("BDSeg", "SegAnos", "SegAnos_Clave", "0001", "SegAnos_VectorAnos", New String(" "c, 20) & Ano)
-        Insertar(BDNom, "NomPrm", "NomPrm_Cve", "0001", "NomPrm_MesOpe", "03", "NomPrm_Rfc", "EPR010101AAA")
+        Insertar(BDNom, "NomPrm", "NomPrm_Cve", "0001", "NomPrm_Per", "03", "NomPrm_Rfc", "EPR010101AAA")
         bolPreparado = True
     End Sub
 
@@ -161,12 +164,12 @@ Public Module Entorno
         modstrBDNom = BDNom : modstrcnnBDNom = Cnn(BDNom)
         modstrBDCnt = BDCnt : modstrcnnBDCnt = Cnn(BDCnt)
         modClaveUsuario = "ADMIN" : modClaveUsuarioAcceso = "ADMIN" : modNombreUsuarioAcceso = "ADMINISTRADOR"
-        modPassword = "True"
+        modPassword = "True" : modImp = "0" : mPdf = "0"
         Dim m As frmNom_MenuPrincipal = Nothing
         EnUi(Sub()
                  m = New frmNom_MenuPrincipal()
                  GetType(frmNom_MenuPrincipal).GetField("strUsuarioSistema", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(m, "ADMIN06")
-                 For Each metodo As String In {"Leer_Opciones", "Carga_controles", "Autoriza_Opciones", "Carga_Combos", "Leer_Parametros", "Nombre_Mes", "Calcular_UltDia"}
+                 For Each metodo As String In {"Leer_Opciones", "Carga_controles", "Autoriza_Opciones", "Carga_Combos", "Leer_Parametros", "Nombre_Mes", "Calcular_UltDia", "ConceptosDefinidos_PorSistema"}
                      GetType(frmNom_MenuPrincipal).GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m, Nothing)
                  Next
              End Sub)
@@ -179,6 +182,7 @@ Public Module Entorno
         If hiloUi Is Nothing Then
             hiloUi = New Thread(Sub()
                                     Thread.CurrentThread.CurrentCulture = New CultureInfo("es-MX")
+                                    AddHandler Application.ThreadException, Sub(s, e) Excepciones.Add(e.Exception)
                                     Dim tmr As New Windows.Forms.Timer With {.Interval = 50}
                                     AddHandler tmr.Tick, AddressOf ResponderMensajes
                                     tmr.Start()
@@ -209,7 +213,7 @@ Public Module Entorno
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name <> "MessageBoxForm" Then Continue For
             Dim texto As Object = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-            If Mensajes.Count > 0 AndAlso ReferenceEquals(Mensajes(Mensajes.Count - 1), texto) Then Continue For
+            If Not atendidos.Add(f) Then Continue For
             Mensajes.Add(CStr(texto))
             Dim quiero As String = If(Respuestas.Count > 0, Respuestas.Dequeue(), "")
             Dim botones As List(Of Button) = f.Controls.OfType(Of Button)().ToList()
@@ -223,12 +227,16 @@ Public Module Entorno
     ''' and closes it. Returns that window, or Nothing when none opened.
     ''' </summary>
     Public Function Abrir(Of T As Form)(disparar As Action, Optional accion As Action(Of T) = Nothing) As T
-        Dim hallado As T = Nothing
+        Return DirectCast(AbrirTipo(GetType(T), disparar, If(accion Is Nothing, Nothing, Sub(f As Form) accion(DirectCast(f, T)))), T)
+    End Function
+
+    Public Function AbrirTipo(tipo As Type, disparar As Action, Optional accion As Action(Of Form) = Nothing) As Form
+        Dim hallado As Form = Nothing
         Dim fallo As Exception = Nothing
         EnUi(Sub()
                  Dim tmr As New Windows.Forms.Timer With {.Interval = 100}
                  AddHandler tmr.Tick, Sub()
-                                          Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                          Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) tipo.IsInstanceOfType(x) AndAlso x.Visible AndAlso Cargada(x))
                                           If f Is Nothing OrElse hallado IsNot Nothing Then Return
                                           hallado = f
                                           tmr.Stop()
@@ -250,6 +258,12 @@ Public Module Entorno
              End Sub)
         If fallo IsNot Nothing Then Throw New Exception(fallo.Message, fallo)
         Return hallado
+    End Function
+
+    ''' <summary>Mono shows a window before its Load ends, and pumps messages inside Load's message boxes.</summary>
+    Private Function Cargada(f As Form) As Boolean
+        Dim campo As FieldInfo = GetType(Form).GetField("is_loaded", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return campo Is Nothing OrElse CBool(campo.GetValue(f))
     End Function
 
     ''' <summary>Clicks a button of a legacy ToolBar, as the user does.</summary>

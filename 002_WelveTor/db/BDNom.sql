@@ -101,24 +101,24 @@ NomEmp_Gpo char(3),
 NomEmp_FecNac datetime,
 NomEmp_CiuNac char(3),
 NomEmp_CtaBan char(19),
-NomEmp_CmbTra char(2),
-NomEmp_CmbPla char(2),
-NomEmp_CmbTip char(2),
-NomEmp_CmbTur char(2),
-NomEmp_CmbEmp char(2),
-NomEmp_CmbClaIms char(2),
-NomEmp_CmbSex char(2),
-NomEmp_CmbEdoCiv char(2),
-NomEmp_CmbUniBas char(2),
+NomEmp_CmbTra varchar(2),
+NomEmp_CmbPla varchar(2),
+NomEmp_CmbTip varchar(2),
+NomEmp_CmbTur varchar(2),
+NomEmp_CmbEmp varchar(2),
+NomEmp_CmbClaIms varchar(2),
+NomEmp_CmbSex varchar(2),
+NomEmp_CmbEdoCiv varchar(2),
+NomEmp_CmbUniBas varchar(2),
 NomEmp_Can decimal(18,2),
-NomEmp_CmbBasSue char(2),
+NomEmp_CmbBasSue varchar(2),
 NomEmp_SuePer decimal(18,2),
 NomEmp_SueInt decimal(18,2),
 NomEmp_FecIng datetime,
 NomEmp_StaBaj char(1),
 NomEmp_FecBaj datetime,
 NomEmp_FecMod datetime,
-NomEmp_TipSan char(2),
+NomEmp_TipSan varchar(2),
 NomEmp_CasEme char(80),
 NomEmp_TelEme char(30),
 NomEmp_ClaCon char(3),
@@ -443,7 +443,7 @@ CREATE VIEW vwVac AS SELECT NomVac_Con AS aCon, NomVac_Cve AS aCve, NomVac_Vac A
 NomVac_Pri AS aPri FROM NomVac
 GO
 CREATE VIEW vwTac AS SELECT NomTac.NomTac_Con AS aCon, NomTac.NomTac_Cla AS aCve, NomTac.NomTac_Cla AS aCla,
-NomCla.NomCla_Des AS aDcla, NomTac.NomTac_Dep AS aDep, NomDep.NomDep_Des AS aDdep, NomTac.NomTac_Tip AS aTip,
+NomCla.NomCla_Des AS aDcla, NomTac.NomTac_Dep AS aDep, NomDep.NomDep_Des AS aDdep, NomTac.NomTac_Tip AS aTip, '-' AS aDtip,
 NomTac.NomTac_Pos AS aPos, '-' AS aDpos, NomTac.NomTac_Cnt AS aCnt, '-' AS aDcnt
 FROM NomTac LEFT OUTER JOIN NomCla ON NomTac.NomTac_Cla = NomCla.NomCla_Cve
 LEFT OUTER JOIN NomDep ON NomTac.NomTac_Dep = NomDep.NomDep_Cve
@@ -455,7 +455,8 @@ CREATE VIEW vwCt2 AS SELECT NomCt2_Con AS aCon, NomCt2_Cve AS aCve, '-' AS aNcve
 NomCt2_Nom AS aNom, NomCt2_Des AS aDes FROM NomCt2
 GO
 CREATE VIEW vwDep AS SELECT NomDep.NomDep_Cve AS aCve, NomDep.NomDep_Des AS aDes, NomDep.NomDep_Cec AS aCec,
-NomCec.NomCec_Nombre AS aNcc FROM NomDep LEFT OUTER JOIN NomCec ON NomDep.NomDep_Cec = NomCec.NomCec_Clave
+NomCec.NomCec_Nombre AS aNcc, 0 AS aTmh, 0 AS aTmm, 0 AS aTvh, 0 AS aTvm, 0 AS aTnh, 0 AS aTnm, 0 AS aTth, 0 AS aTtm,
+0.00 AS aImpH, 0.00 AS aImpM FROM NomDep LEFT OUTER JOIN NomCec ON NomDep.NomDep_Cec = NomCec.NomCec_Clave
 GO
 CREATE VIEW vwPue AS SELECT NomPue_Cve AS aCve, NomPue_Des AS aDes, NomPue_Sue AS aSue, NomPue_Hrs AS aHrs,
 NomPue_SueHor AS aSueHor, NomPue_Bas AS aBas, NomPue_Can AS aCan FROM NomPue

@@ -292,6 +292,7 @@ Public Class frmNom_AltaHistorial
                                 mRep = 1
                                 ' The vacation table must be loaded before the loop, because
                                 ' Leer_Vac reads davTabVac for each employee.
+                                modCveVac = "14"   'Vacaciones (lo fijan también los formularios de conceptos y de cálculo)
                                 Cargar_TabVac()
                                 ' The connection string is set again before each Open because the
                                 ' earlier Dispose cleared it.

@@ -567,7 +567,6 @@ Public Class frmNom_AltaIncapacidades
             Return False
         End If
         ErrorProv.SetError(txtDias, "")
-        dtpFecFin.Value = dtpFecIni.Value.AddDays(intDias)
         If intDias <= 0 Then
             Beep()
             ErrorProv.SetError(txtDias, "Los dias deben ser mayor de 0")

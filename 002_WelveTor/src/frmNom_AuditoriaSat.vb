@@ -427,6 +427,7 @@ Public Class frmNom_AuditoriaSat
                                 '-------------------------------------------------------------------------------------Fecha cancelacion
                                 Dim fTempc As String
                                 If cfdisArray(j).cancelado = True Then
+                                    sumCance = sumCance + cfdisArray(j).total
                                     fTempc = cfdisArray(j).fechaCancelacion
                                     Dim dTempc As DateTime = TimeZoneInfo.ConvertTimeFromUtc(fTempc, TimeZoneInfo.FindSystemTimeZoneById("Central Standard Time (Mexico)"))
                                     fTempc = dTempc.ToString("yyyy-MM-ddTHH:mm:ss")
@@ -807,7 +808,7 @@ Public Class frmNom_AuditoriaSat
             tbaPrincipal.Buttons(6).Enabled = False
             Proceso_LeerFolios()
 
-            If davCdx.Count > 0 Then bolExiste = True Else bolExiste = False
+            If dgvList.RowCount > 0 Then bolExiste = True Else bolExiste = False
 
             decTotT = 0
             ' Replaces the total from Proceso_LeerFolios with the sum of the unmatched rows only.
@@ -1112,7 +1113,7 @@ Public Class frmNom_AuditoriaSat
         lblTimSatT.Text = Format(decTotT, "#,##0.00").ToString
         lblFolSatT.Text = davCdx.Count.ToString
 
-        If davCdx.Count > 0 Then
+        If davCdx2.Count > 0 Then
             bolExiste = True
         Else
             bolExiste = False

@@ -103,10 +103,10 @@ Public Class frmNom_ConsultarCartas
                 strPathDocNomDes = mPathDocs + "Cartas"
 
                 ' The file name is "Carta" plus the key plus mDocExt. For example, key "12" gives
-                ' "Carta12" followed by the extension. When that file is not in the program
-                ' folder, the blank Carta000 is copied to the user's documents folder under that
+                ' "Carta12" followed by the extension. When the user's documents folder does not
+                ' have it yet, the blank Carta000 of the program folder is copied there under that
                 ' name.
-                If Dir(strPathDocNomFue + "\" + strRep) = "" Then
+                If Dir(strPathDocNomDes + "\" + strRep) = "" Then
                     MessageBox.Show("No existe... Se abre nueva carta " + strRpt, "Nueva Carta", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Try
                         FileCopy(strPathDocNomFue + "\Carta000" + mDocExt, strPathDocNomDes + "\" + strRep)

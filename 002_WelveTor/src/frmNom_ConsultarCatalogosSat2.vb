@@ -29,7 +29,7 @@ Public Class frmNom_ConsultarCatalogosSat2
     Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
-        modClaveDep = ""
+        mCveCatSat = ""
         Inicializar_filtros()
         Exhibe_grid()
         Tool_tips()

@@ -507,9 +507,10 @@ Public Class frmNom_ConsultarDecAnual
                         Catch ex As Exception
                             decTotIng = 0
                         End Try
-                        ' Only employees with positive income get their totals accumulated.
+                        ' Only employees with positive income get their totals accumulated and a line in the file.
                         If decTotIng > 0 Then
                             Calcular_AcumuladosEmp()
+                            Crear_ArchivoTxtSat()
                         End If
                     Catch ex As Exception
                     End Try

@@ -114,7 +114,7 @@ Public Class frmNom_ConsultarEmps
     Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
-        modClaveDep = ""
+        modClaveEmp = ""
 
         Inicializar_filtros()
         bLoad = False

@@ -432,10 +432,6 @@ Partial Public Class frmNom_ConsultarModSal
                 Print(2, strLinea)
                 PrintLine(2)
 
-                If strTipMov = "08" Then
-                    Alta_RegistroAsegTxt()
-                End If
-
         End Select
 
     End Sub

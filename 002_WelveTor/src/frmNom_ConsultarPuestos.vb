@@ -38,7 +38,7 @@ Public Class frmNom_ConsultarPuestos
         'Exhibe foto 
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
-        modClaveDep = ""
+        modClavePue = ""
 
         'Pone condiciones de inicio
         Inicializar_filtros()

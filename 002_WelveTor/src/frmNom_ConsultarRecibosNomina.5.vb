@@ -35,7 +35,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
         Select Case intRep
             Case 0
                 If chkForLiq.Checked = True Then 'Formato de liquidación
-                    If chkImp.Checked = False Then 'No imprimir antes de exhibir
+                    ' The employee is read for both answers: printing directly also prints the selected row.
                         ' This read is outside any Try. The grid must have a current row, or the
                         ' error is raised before anything is printed.
                         strClave = davEmp(grdEmp.CurrentRowIndex).Item("aCve").ToString.Trim
@@ -82,6 +82,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                         Catch ex As Exception
                             strNomCom = ""
                         End Try
+                    If chkImp.Checked = False Then 'No imprimir antes de exhibir
                         Respuesta = MessageBox.Show("Está solicitando imprimir el recibo de liquidación de:" & Chr(13) & strClave & " " & strNomCom.Trim & Chr(13) & Chr(13) & "Nota: Solicitó exhibir antes de imprimir.", "Confirmar!", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
                     Else
                         Respuesta = MessageBox.Show("Está solicitando imprimir el recibo de liquidación de:" & Chr(13) & strClave & " " & strNomCom.Trim & Chr(13) & Chr(13) & "Nota: Solicitó imprimir directamente en la impresora.", "Confirmar!", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)

@@ -581,7 +581,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
 
         For intI = 0 To davNom.Count - 1
             Try
-                dr1 = dasNom.Tables("tabNom").Rows(intI)
+                dr1 = davNom(intI).Row
             Catch exc As System.Exception
             End Try
             Try

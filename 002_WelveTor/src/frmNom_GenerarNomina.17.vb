@@ -278,7 +278,7 @@ Partial Public Class frmNom_GenerarNomina
         strLinea = strLinea & "E"
         strFec = Format(dtpFec.Value.Date, "ddMMyyyy").ToString
         strLinea = strLinea & strFec
-        strCtaBanco = strCtaBanBanco & StrDup(16 - Len(strCtaBanco), " ")
+        strCtaBanco = strCtaBanco & StrDup(16 - Len(strCtaBanco), " ")
         strLinea = strLinea & strCtaBanco
         strLinea = strLinea & strFec
         Try

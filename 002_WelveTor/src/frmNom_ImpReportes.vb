@@ -159,7 +159,7 @@ Public Class frmNom_ImpReportes
         Dim lstPar As New List(Of ParameterFieldDefinition)(rptReporte.DataDefinition.ParameterFields)
         If lstPar.Count = 0 Then
             rptReporte.SetParameterValue("NombreEmpresa", modNombreEmpresa)
-            rptReporte.SetParameterValue("Msg", modMsg)
+            rptReporte.SetParameterValue("Msg", Valor_Parametro("Msg"))
             rptReporte.SetParameterValue("Filtros", modFiltros)
         End If
         For Each par As ParameterFieldDefinition In lstPar
@@ -172,7 +172,7 @@ Public Class frmNom_ImpReportes
         Select Case strNom
             Case "NombreEmpresa" : Return modNombreEmpresa
             Case "Filtros" : Return modFiltros
-            Case "Msg" : Return modMsg
+            Case "Msg" : Return If(modRep = 25 AndAlso mTipRep = 4, mMsg, modMsg)
             Case "Mensaje" : Return If(modRep = 69, mMensaje, modMsg)
             Case "Titulo" : Return mTitulo
             Case "Tabla" : Return If(modRep = 61, modMsg, mTabla)

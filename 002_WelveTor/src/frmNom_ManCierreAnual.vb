@@ -452,7 +452,8 @@ Public Class frmNom_ManCierreAnual
         cnnBDSEG.ConnectionString = modstrCnnBDSEG
         cnnBDSEG.Open()
         Try
-            strAnos = "UPDATE SegAnos SET SegAnos_VectorAnos = " & PreparaStr(strVectorAnos.ToString)
+            ' A parameter keeps the blanks of the other systems' years; PreparaStr trims them and shifts this year.
+            strAnos = "UPDATE SegAnos SET SegAnos_VectorAnos = @VectorAnos"
             dapAnos.UpdateCommand = New SqlCommand(strAnos, cnnBDSEG)
             strDatos = strAnos
             Actualiza_DatosSeg()
@@ -577,6 +578,7 @@ Public Class frmNom_ManCierreAnual
 
         Try
             cmdDatos = New SqlCommand(strDatos, cnnBDSEG)
+            cmdDatos.Parameters.AddWithValue("@VectorAnos", strVectorAnos)
             cmdDatos.ExecuteNonQuery()
             bolCierreAnual = True
         Catch exc As Exception

@@ -67,6 +67,8 @@ Module Program
         ctx.Response.StatusCode = intHttp
         ctx.Response.ContentType = "text/xml; charset=UTF-8"
         ctx.Response.ContentLength64 = bytes.Length
+        ' One request per connection: a kept-alive one left idle between audits can stall Mono's next call.
+        ctx.Response.KeepAlive = False
         ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
         ctx.Response.Close()
     End Sub
