@@ -7,9 +7,9 @@ if [ ! -e "$zonas/Central Standard Time (Mexico)" ]; then
   cp /usr/share/zoneinfo/America/Mexico_City "$zonas/Central Standard Time (Mexico)"
 fi
 export TZDIR=$zonas
-# Mono's DataGrid gives row 0 as current on an empty list (.NET: -1): a System.Windows.Forms with that getter mended
-# (scripts/DataGridMono.cs) goes in a private GAC that Mono searches before its own.
-gac=${TMPDIR:-/tmp}/nomina-swf; swf=$gac/lib/mono/gac/System.Windows.Forms/4.0.0.0__b77a5c561934e089
+# Mono's DataGrid.CurrentRowIndex is not the list position as on .NET (0 on an empty list, ignored on a grid not shown):
+# a System.Windows.Forms with it mended (scripts/DataGridMono.cs) goes in a private GAC that Mono searches first.
+gac=${TMPDIR:-/tmp}/nomina-swf-$(md5sum < "$(dirname "${BASH_SOURCE[0]}")/DataGridMono.cs" | cut -c1-8); swf=$gac/lib/mono/gac/System.Windows.Forms/4.0.0.0__b77a5c561934e089
 if [ ! -f "$swf/System.Windows.Forms.dll" ]; then
   cecil=$(ls -d /usr/lib/mono/gac/Mono.Cecil/0.11*/ | head -1); tmp=$(mktemp -d)
   mkdir -p "$swf" && mcs -out:"$tmp/p.exe" -r:"$cecil/Mono.Cecil.dll" "$(dirname "${BASH_SOURCE[0]}")/DataGridMono.cs" >/dev/null &&

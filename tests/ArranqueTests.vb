@@ -10,7 +10,7 @@ Public Class ArranqueTests
         EnUi(Sub()
                  m = New frmNom_MenuPrincipal()
                  Try
-                     Application.Run(m)
+                     m.ShowDialog()
                  Catch ex As NullReferenceException
                      ' Mono's Form sets the menu of a window that its own Load has already closed.
                  End Try

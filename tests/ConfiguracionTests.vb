@@ -35,15 +35,16 @@ Public Class ConfiguracionTests
 
     ''' <summary>
     ''' On the UI thread (inside an Abrir action, or through EnUi): fires disparar and runs accion on the modal
-    ''' window T it opens, once lista says it is ready (Abrir acts as soon as it shows, even while its Load waits
-    ''' on a message box).
+    ''' window T it opens (not one left open before), once lista says it is ready (Abrir acts as soon as it shows,
+    ''' even while its Load waits on a message box).
     ''' </summary>
     Private Shared Function Dentro(Of T As Form)(disparar As Action, Optional accion As Action(Of T) = Nothing, Optional lista As Func(Of T, Boolean) = Nothing) As T
         Dim hallado As T = Nothing
         Dim fallo As Exception = Nothing
+        Dim antes As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
         Dim tmr As New Timer With {.Interval = 100}
         AddHandler tmr.Tick, Sub()
-                                 Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                 Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso Not antes.Contains(x))
                                  If f Is Nothing OrElse hallado IsNot Nothing OrElse (lista IsNot Nothing AndAlso Not lista(f)) Then Return
                                  hallado = f
                                  tmr.Stop()
@@ -87,7 +88,11 @@ Public Class ConfiguracionTests
 
     Private Shared Sub AbrirDatGrl(disparar As Action, accion As Action(Of frmNom_ManDatGrl2))
         Dim campo As FieldInfo = GetType(frmNom_ManDatGrl2).GetField("bLoad", BindingFlags.NonPublic Or BindingFlags.Instance)
-        EnUi(Sub() Assert.NotNull(Dentro(disparar, accion, Function(f) Not CBool(campo.GetValue(f)))))
+        Dim intExc As Integer = Excepciones.Count
+        EnUi(Sub() Assert.NotNull(Dentro(Of frmNom_ManDatGrl2)(disparar, Sub(f)
+                                                      If Excepciones.Count > intExc Then Throw Excepciones.Last()
+                                                      accion(f)
+                                                  End Sub, Function(f) Not CBool(campo.GetValue(f)) OrElse Excepciones.Count > intExc)))
     End Sub
 
     Private Shared Sub Invocar0(objeto As Object, metodo As String)
