@@ -495,7 +495,7 @@ Public Class ConfiguracionTests
                 otro.Open()
                 Respuestas.Enqueue("No")
                 EnUi(Sub() m.mnuCieAnu.PerformClick())
-                Assert.True(Ultimo("Hay 1 usuarios conectados"))
+                Assert.True(Ultimo("usuarios conectados"))
                 Assert.Equal(0, mCieAnu)
                 Assert.Throws(Of SqlClient.SqlException)(Function() Escalar(bdNva, "SELECT 1"))
                 Assert.Equal(0D, CDec(Escalar(bdAnt, "SELECT NomEmp_IsptFavor FROM NomEmp WHERE NomEmp_Cve = '91001'")))

@@ -32,7 +32,7 @@ Public Module Entorno
     Private ReadOnly atendidos As New HashSet(Of Form)
 
     Private Function BuscarRaiz() As String
-        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Dim d As New DirectoryInfo(Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location))
         Do Until File.Exists(Path.Combine(d.FullName, "Nomina.sln"))
             d = d.Parent
         Loop
@@ -151,7 +151,8 @@ Public Module Entorno
         Insertar("BDSeg", "SegOpciones", "SegOpciones_ClaveUsuarioSistema", "ADMIN06", "SegOpciones_Nombre", "ADMINISTRADOR",
                  "SegOpciones_VectorOpciones", New String("1"c, 105) & "0")
         Insertar("BDSeg", "SegAnos", "SegAnos_Clave", "0001", "SegAnos_VectorAnos", New String(" "c, 20) & Ano)
-        Insertar(BDNom, "NomPrm", "NomPrm_Cve", "0001", "NomPrm_Per", "03", "NomPrm_Rfc", "EPR010101AAA")
+        Insertar(BDNom, "NomPrm", "NomPrm_Cve", "0001", "NomPrm_Per", "03", "NomPrm_Rfc", "EPR010101AAA", "NomPrm_ArcExt", "1",
+                 "NomPrm_VecEsp", New String("0"c, 20))
         bolPreparado = True
     End Sub
 
@@ -169,7 +170,7 @@ Public Module Entorno
         EnUi(Sub()
                  m = New frmNom_MenuPrincipal()
                  GetType(frmNom_MenuPrincipal).GetField("strUsuarioSistema", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(m, "ADMIN06")
-                 For Each metodo As String In {"Leer_Opciones", "Carga_controles", "Autoriza_Opciones", "Carga_Combos", "Leer_Parametros", "Nombre_Mes", "Calcular_UltDia", "ConceptosDefinidos_PorSistema"}
+                 For Each metodo As String In {"Leer_Opciones", "Leer_VectorAnos", "Carga_controles", "Autoriza_Opciones", "Carga_Combos", "Leer_Parametros", "Nombre_Mes", "Calcular_UltDia", "ConceptosDefinidos_PorSistema", "Verifica_Version"}
                      GetType(frmNom_MenuPrincipal).GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m, Nothing)
                  Next
              End Sub)
@@ -234,9 +235,10 @@ Public Module Entorno
         Dim hallado As Form = Nothing
         Dim fallo As Exception = Nothing
         EnUi(Sub()
+                 Dim previas As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
                  Dim tmr As New Windows.Forms.Timer With {.Interval = 100}
                  AddHandler tmr.Tick, Sub()
-                                          Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) tipo.IsInstanceOfType(x) AndAlso x.Visible AndAlso Cargada(x))
+                                          Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) tipo.IsInstanceOfType(x) AndAlso x.Visible AndAlso Cargada(x) AndAlso Not previas.Contains(x))
                                           If f Is Nothing OrElse hallado IsNot Nothing Then Return
                                           hallado = f
                                           tmr.Stop()
@@ -248,13 +250,16 @@ Public Module Entorno
                                           If Not f.IsDisposed Then f.Close()
                                       End Sub
                  tmr.Start()
-                 disparar()
-                 Dim limite As Date = Now.AddSeconds(20)
-                 Do While hallado Is Nothing AndAlso Now < limite
-                     Application.DoEvents()
-                     Thread.Sleep(20)
-                 Loop
-                 tmr.Stop()
+                 Try
+                     disparar()
+                     Dim limite As Date = Now.AddSeconds(20)
+                     Do While hallado Is Nothing AndAlso Now < limite
+                         Application.DoEvents()
+                         Thread.Sleep(20)
+                     Loop
+                 Finally
+                     tmr.Stop()
+                 End Try
              End Sub)
         If fallo IsNot Nothing Then Throw New Exception(fallo.Message, fallo)
         Return hallado

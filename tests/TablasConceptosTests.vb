@@ -45,42 +45,8 @@ Public Class TablasConceptosTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Entorno.EnUi on a thread of this class: once an Application.Run has ended on Entorno's UI thread (the start
-    ''' test), Mono no longer delivers timer ticks or posted messages there. Message boxes are answered as there.
-    ''' </summary>
-    Private Shared ReadOnly colaUi As New Concurrent.BlockingCollection(Of Action)
-    Private Shared hiloUi As Threading.Thread
-
     Private Shared Sub EnMiUi(accion As Action)
-        If hiloUi Is Nothing Then
-            hiloUi = New Threading.Thread(Sub()
-                                              Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-MX")
-                                              Dim responder As MethodInfo = GetType(Entorno).GetMethod("ResponderMensajes", BindingFlags.NonPublic Or BindingFlags.Static)
-                                              Dim tmr As New System.Windows.Forms.Timer With {.Interval = 50}
-                                              AddHandler tmr.Tick, Sub(o, e) responder.Invoke(Nothing, {o, e})
-                                              tmr.Start()
-                                              For Each a As Action In colaUi.GetConsumingEnumerable()
-                                                  a()
-                                              Next
-                                          End Sub)
-            hiloUi.SetApartmentState(Threading.ApartmentState.STA)
-            hiloUi.IsBackground = True
-            hiloUi.Start()
-        End If
-        Dim err As Exception = Nothing
-        Dim listo As New Threading.ManualResetEventSlim
-        colaUi.Add(Sub()
-                       Try
-                           accion()
-                       Catch ex As Exception
-                           err = ex
-                       Finally
-                           listo.Set()
-                       End Try
-                   End Sub)
-        If Not listo.Wait(TimeSpan.FromMinutes(3)) Then Throw New TimeoutException("La ventana no terminó")
-        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+        EnUi(accion)
     End Sub
 
     ''' <summary>
