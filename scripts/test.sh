@@ -6,8 +6,9 @@ source scripts/entorno.sh
 bash stubs/SqlServer/start.sh || exit 1
 bash stubs/Utilerias/start.sh || exit 1
 dotnet build Nomina.sln -nologo -v q || exit 1
+bash stubs/diCrPKI/build.sh tests/bin/Debug/net48 || exit 1
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-run=(mono "$runner" tests/bin/Debug/net48/NominaTests.dll -parallel none -noshadow "$@")
+run=(timeout 2400 mono "$runner" tests/bin/Debug/net48/NominaTests.dll -parallel none -noshadow "$@")
 [ -z "${DISPLAY:-}" ] && run=(xvfb-run -a -s "-screen 0 1280x1024x24" "${run[@]}")
 log=$(mktemp)
 "${run[@]}" 2>&1 | tee "$log"
