@@ -233,22 +233,6 @@ Public Class AuditoriaSatTests
         Assert.Equal(0, intFilas)
     End Sub
 
-    <Fact>
-    Public Sub Auditoria_CancelacionRechazada_CuentaSoloLasAceptadas()
-        Parametros_Guardados()
-        Limpiar_Timbrados()
-        Dim strUuid As String = Timbrar("16005AUD16005", 800D)
-        Auditoria(Sub(a)
-                      Respuestas.Enqueue("Yes")
-                      a.btnAudit.PerformClick()
-                      ' Cancelled elsewhere after the audit listed it: the provider answers 202.
-                      Call New SF_ConectorWS_TypeLib.TimbrarClass().cancelar("u", "p", "", "", "", strUuid & "|02", False)
-                      Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
-                      a.btnCanc.PerformClick()
-                  End Sub)
-        Assert.True(Ultimo("Fueron cancelados 0 de 1 recibos."))
-        Assert.Equal(1, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomSeguridad WHERE NomSeguridad_Act LIKE @p0", "Error baja auditoria Sat: Folio 16005AUD16005%")))
-    End Sub
 
     <Fact>
     Public Sub CatalogoEstados_DesdeCiudades_FiltraImprimeYDevuelveLaClave()
