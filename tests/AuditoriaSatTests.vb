@@ -12,8 +12,6 @@ Public Class AuditoriaSatTests
 
     Public Sub New()
         Apuntar_Utilerias()
-        ' A start that Mono ended inside Application.Run (ArranqueTests) leaves a quit message that would end the next dialog.
-        EnUi(Sub() Application.DoEvents())
     End Sub
 
     ''' <summary>

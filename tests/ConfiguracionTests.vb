@@ -4,30 +4,6 @@ Imports Xunit
 Imports WelveTor
 
 Public Class ConfiguracionTests
-    Implements IDisposable
-
-    ''' <summary>Application.Run in ArranqueTests leaves a quit message that would end the next dialog at once.</summary>
-    Public Sub New()
-        EnUi(Sub() Application.DoEvents())
-    End Sub
-
-    ''' <summary>Leaves Module1 as before the login, as ArranqueTests expects whatever ran before it.</summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        modAccesoAutorizado = False
-    End Sub
-
-    ''' <summary>
-    ''' A session whose NomPrm row has what a company's row holds and the seed row lacks: the document type that
-    ''' frmNom_ManParametros writes ("1") and the special-concepts vector that step 6 of ClaActBDNom writes (zeros).
-    ''' </summary>
-    Private Shared Function SesionPrm() As frmNom_MenuPrincipal
-        ' The start also adds NomPrm_DiaGra (frmNom_MenuPrincipal.Verifica_Version), which Sesion does not run.
-        Dim m As frmNom_MenuPrincipal = Sesion()
-        EnUi(Sub() Invocar0(m, "Verifica_Version"))
-        Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_ArcExt = '1' WHERE NomPrm_Cve = '0001' AND NomPrm_ArcExt = ''")
-        Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_VecEsp = @p0 WHERE NomPrm_Cve = '0001' AND NomPrm_VecEsp = ''", New String("0"c, 20))
-        Return Sesion()
-    End Function
 
     Private Shared Function Bitacora(texto As String) As Integer
         Return CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomSeguridad WHERE NomSeguridad_Act LIKE @p0", "%" & texto & "%"))
@@ -95,17 +71,13 @@ Public Class ConfiguracionTests
                                                   End Sub, Function(f) Not CBool(campo.GetValue(f)) OrElse Excepciones.Count > intExc)))
     End Sub
 
-    Private Shared Sub Invocar0(objeto As Object, metodo As String)
-        objeto.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objeto, Nothing)
-    End Sub
-
     Private Shared Sub Invocar(objeto As Object, metodo As String)
         objeto.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objeto, {objeto, EventArgs.Empty})
     End Sub
 
     <Fact>
     Public Sub Parametros_Grabar_EscribeNomPrmYElMenuReleeLosValores()
-        Dim m As frmNom_MenuPrincipal = SesionPrm()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Dim ant As DataRow = Consulta(BDNom, "SELECT * FROM NomPrm WHERE NomPrm_Cve = '0001'").Rows(0)
         Try
             AbrirL(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
@@ -133,7 +105,7 @@ Public Class ConfiguracionTests
 
     <Fact>
     Public Sub Parametros_ConceptosEspeciales_GrabaElPremio_YRechazaUnConceptoInexistente()
-        Dim m As frmNom_MenuPrincipal = SesionPrm()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Dim fila As DataRow = Consulta(BDNom, "SELECT NomEsp_Cve, NomEsp_Premio, NomEsp_VecPos FROM NomEsp ORDER BY NomEsp_Cve").Rows(0)
         Try
             AbrirL(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
@@ -157,7 +129,7 @@ Public Class ConfiguracionTests
 
     <Fact>
     Public Sub Parametros_CatalogosSat_SeRecarganDeSusArchivos()
-        Dim m As frmNom_MenuPrincipal = SesionPrm()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Dim dir As String = Path.Combine(Trabajo, "pf", "Sistemas SIERRA", "Nomina", "CatSat")
         Directory.CreateDirectory(dir)
         Dim origen As String = Path.Combine(Raiz, "002_WelveTor", "db", "CatSat")
@@ -200,7 +172,7 @@ Public Class ConfiguracionTests
 
     <Fact>
     Public Sub Parametros_AbreAuditoriaSatEIsptAFavorSoloAlConfirmar()
-        Dim m As frmNom_MenuPrincipal = SesionPrm()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         ' frmNom_ModificarIsptFavor lists the active employees (vwEmp): one of this test's own.
         For Each par As String() In {({"NomCiu", "NomCiu_Cve"}), ({"NomPue", "NomPue_Cve"}), ({"NomDep", "NomDep_Cve"}), ({"NomGpo", "NomGpo_Cve"}), ({"NomCla", "NomCla_Cve"})}
             If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM " & par(0) & " WHERE " & par(1) & " = '910'")) = 0 Then Insertar(BDNom, par(0), par(1), "910")
@@ -363,7 +335,7 @@ Public Class ConfiguracionTests
 
     <Fact>
     Public Sub DatosGenerales_CertificadoYLlaveCsd_SeLeenFirmanYSeGraban()
-        Dim m As frmNom_MenuPrincipal = SesionPrm()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Dim dir As String = Path.Combine(Trabajo, "csd10")
         Directory.CreateDirectory(dir)
         Correr("bash", Path.Combine(Raiz, "stubs", "diCrPKI", "build.sh"), Path.GetDirectoryName(GetType(frmNom_MenuPrincipal).Assembly.Location))
@@ -444,7 +416,7 @@ Public Class ConfiguracionTests
 
     <Fact>
     Public Sub CierreAnual_CreaElAnoSiguienteConLosCatalogosYSinMovimientos()
-        Dim m As frmNom_MenuPrincipal = SesionPrm()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Dim bdAnt As String = "BDNom_000010_2026", bdNva As String = PrepararCierre(bdAnt)
         Dim dirBd As String = Path.Combine(modPathBD, "Nom")
         Dim strVec As String = CStr(Escalar("BDSeg", "SELECT SegAnos_VectorAnos FROM SegAnos WHERE SegAnos_Clave = '0001'"))
@@ -488,7 +460,7 @@ Public Class ConfiguracionTests
 
     <Fact>
     Public Sub CierreAnual_ConUsuariosConectados_SoloSigueSiSeConfirma()
-        Dim m As frmNom_MenuPrincipal = SesionPrm()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Dim bdAnt As String = "BDNom_000011_2026", bdNva As String = PrepararCierre(bdAnt)
         Try
             Using otro As New SqlClient.SqlConnection(Cnn(bdAnt))

@@ -45,17 +45,13 @@ Public Class TablasConceptosTests
         End Try
     End Sub
 
-    Private Shared Sub EnMiUi(accion As Action)
-        EnUi(accion)
-    End Sub
-
     ''' <summary>
     ''' Entorno.Abrir, but acts only once the window's Load is over (Mono's is_loaded): under Mono a DataGrid given a current row
     ''' before it is laid out throws, and the message box the form shows for it would let the action run mid-Load.
     ''' </summary>
     Private Shared Sub Ventana(Of T As Form)(disparar As Action, accion As Action(Of T))
         Dim fallo As Exception = Nothing, hallado As Boolean = False
-        EnMiUi(Sub() Mientras(disparar, Function(f) TypeOf f Is T AndAlso Cargada(f),
+        EnUi(Sub() Mientras(disparar, Function(f) TypeOf f Is T AndAlso Cargada(f),
                             Sub(f)
                                 hallado = True
                                 Try
