@@ -11,7 +11,7 @@ bash stubs/diCrPKI/build.sh tests/bin/Debug/net48 || exit 1
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 log=$(mktemp)
 rc=0
-for clase in $(grep -ho "^Public Class [A-Za-z]*Tests" tests/*.vb | awk '{print $3}' | sort); do
+for clase in ${CLASES:-$(grep -ho "^Public Class [A-Za-z]*Tests" tests/*.vb | awk '{print $3}' | sort)}; do
   run=(timeout 900 mono "$runner" tests/bin/Debug/net48/NominaTests.dll -parallel none -noshadow -class "NominaTests.$clase" "$@")
   [ -z "${DISPLAY:-}" ] && run=(xvfb-run -a -s "-screen 0 1280x1024x24" "${run[@]}")
   "${run[@]}" 2>&1 | tee -a "$log"

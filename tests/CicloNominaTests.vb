@@ -126,7 +126,7 @@ Public Class CicloNominaTests
     End Sub
 
     ''' <summary>Session on the prepared company; Entorno fills "NomPrm_MesOpe", which is no column: the month is NomPrm_Per.</summary>
-    Private Shared Function Inicio() As frmNom_MenuPrincipal
+    Friend Shared Function Inicio() As frmNom_MenuPrincipal
         Preparar()
         Datos()
         Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_Per = '03', NomPrm_SalMin = 113.14, NomPrm_SalMinDf = 278.80, NomPrm_FacDiaMes = 30.4, NomPrm_TipNom = 2, NomPrm_Ban = '13' WHERE NomPrm_Cve = '0001'")
@@ -164,7 +164,7 @@ Public Class CicloNominaTests
     End Sub
 
     ''' <summary>A NomPno row (Mono's DataGrid.Select fails on an empty grid, so forms listing NomPno need one).</summary>
-    Private Shared Sub FolioPreNomina(fol As String, sta As String, Optional mes As String = "03")
+    Friend Shared Sub FolioPreNomina(fol As String, sta As String, Optional mes As String = "03")
         If Escalar(BDNom, "SELECT COUNT(*) FROM NomPno WHERE NomPno_Fol = @p0", fol) = 0 Then
             Insertar(BDNom, "NomPno", "NomPno_Fol", fol, "NomPno_Fe1", #3/1/2026#, "NomPno_Fe2", #3/15/2026#, "NomPno_Tab", "2",
                      "NomPno_Sta", sta, "NomPno_Des", "Prueba ciclo", "NomPno_Mes", mes, "NomPno_StaTim", "0", "NomPno_PerPago", "3", "NomPno_TipNom", "0")
@@ -172,7 +172,7 @@ Public Class CicloNominaTests
     End Sub
 
     ''' <summary>A pre-payroll as the calculation leaves it: 13001 earns 7500 less ISPT 783.85 and IMSS 197.17, 13002 earns 3000 less 75.49.</summary>
-    Private Shared Sub PreNominaCalculada(fol As String)
+    Friend Shared Sub PreNominaCalculada(fol As String)
         FolioPreNomina(fol, "0")
         Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_FolNom = @p0", fol)
         For Each r As Object() In {New Object() {"13001", "0", "01", 15D, 500D, "SUELDO"}, New Object() {"13001", "1", "01", 0D, 783.85D, "ISPT"},
@@ -185,14 +185,14 @@ Public Class CicloNominaTests
         Next
     End Sub
 
-    Private Shared Function Importe(fol As String, emp As String, tip As String, pos As String) As Decimal
+    Friend Shared Function Importe(fol As String, emp As String, tip As String, pos As String) As Decimal
         Return CDec(Escalar(BDNom, "SELECT COALESCE(SUM(NomNom_Ext), 0) FROM NomNom WHERE NomNom_FolNom = @p0 AND NomNom_Emp = @p1 AND NomNom_Tip = @p2 AND NomNom_Pos = @p3",
                                fol, emp, tip, pos))
     End Function
 
     ''' <summary>Like Abrir, but acts only once Load has ended: Mono shows a window before its Load ends, and Entorno's Abrir
     ''' would act inside a message box that Load raised, with Load half done.</summary>
-    Private Shared Sub AbrirCargada(Of T As Form)(disparar As Action, accion As Action(Of T))
+    Friend Shared Sub AbrirCargada(Of T As Form)(disparar As Action, accion As Action(Of T))
         Dim fallo As Exception = Nothing
         EnUi(Sub()
                  AlAbrir(Of T)(Sub(f)
@@ -208,7 +208,7 @@ Public Class CicloNominaTests
     End Sub
 
     ''' <summary>Runs accion on the first visible window of type T that opens later (a dialog opened by the current window), then closes it.</summary>
-    Private Shared Sub AlAbrir(Of T As Form)(accion As Action(Of T))
+    Friend Shared Sub AlAbrir(Of T As Form)(accion As Action(Of T))
         Dim tmr As New Timer With {.Interval = 100}
         AddHandler tmr.Tick, Sub()
                                  Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
@@ -221,7 +221,7 @@ Public Class CicloNominaTests
     End Sub
 
     ''' <summary>Moves a grid to the row whose column holds valor, as a click on it does.</summary>
-    Private Shared Sub Elegir(grd As DataGrid, columna As String, valor As String)
+    Friend Shared Sub Elegir(grd As DataGrid, columna As String, valor As String)
         Dim v As DataView = DirectCast(grd.DataSource, DataView)
         For i As Integer = 0 To v.Count - 1
             If v(i)(columna).ToString.Trim = valor Then grd.CurrentRowIndex = i : Return
@@ -231,7 +231,7 @@ Public Class CicloNominaTests
 
     ''' <summary>Company catalogues for the cycle: position, department, class, group, bank, concepts, quincenal ISPT and subsidy tables,
     ''' IMSS percentages, two employees (daily 500 and 200) and the prototype payroll 131 paying each 15 days.</summary>
-    Private Shared Sub Datos()
+    Friend Shared Sub Datos()
         If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomEmp WHERE NomEmp_Cve = '13001'")) > 0 Then Return
         Insertar(BDNom, "NomPue", "NomPue_Cve", "131", "NomPue_Des", "OPERADOR CICLO", "NomPue_Sue", 500D, "NomPue_Hrs", 8D)
         Insertar(BDNom, "NomDep", "NomDep_Cve", "131", "NomDep_Des", "PRODUCCION CICLO")

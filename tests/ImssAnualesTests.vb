@@ -6,7 +6,7 @@ Imports WelveTor
 
 Public Class ImssAnualesTests
 
-    Private Shared Sub Catalogos(Optional bd As String = Nothing)
+    Friend Shared Sub Catalogos(Optional bd As String = Nothing)
         bd = If(bd, BDNom)
         For Each t As String In {"NomCiu", "NomPue", "NomDep", "NomGpo", "NomCla"}
             If Escalar(bd, "SELECT COUNT(*) FROM " & t & " WHERE " & t & "_Cve = '150'") = 0 Then
@@ -16,7 +16,7 @@ Public Class ImssAnualesTests
         Ejecutar(bd, "UPDATE NomPue SET NomPue_Sue = 500 WHERE NomPue_Cve = '150'")
     End Sub
 
-    Private Shared Sub Empleado(cve As String, Optional fecIng As Date = Nothing, Optional sueldo As Decimal = 500D)
+    Friend Shared Sub Empleado(cve As String, Optional fecIng As Date = Nothing, Optional sueldo As Decimal = 500D)
         Catalogos()
         Ejecutar(BDNom, "DELETE FROM NomEmp WHERE NomEmp_Cve = @p0", cve)
         Insertar(BDNom, "NomEmp", "NomEmp_Cve", cve, "NomEmp_Nom", "EMPLEADO " & cve, "NomEmp_ApePat", "PRUEBA", "NomEmp_ApeMat", "IMSS",
@@ -27,7 +27,7 @@ Public Class ImssAnualesTests
     End Sub
 
     ''' <summary>Runs accion (a toolbar click) and returns the report the viewer was handed, closing the viewer.</summary>
-    Private Shared Function Reporte(accion As Action) As ReportDocument
+    Friend Shared Function Reporte(accion As Action) As ReportDocument
         Dim rpt As ReportDocument = Nothing
         Dim tmr As New Timer With {.Interval = 100}
         AddHandler tmr.Tick, Sub()
@@ -54,7 +54,7 @@ Public Class ImssAnualesTests
         Assert.Fail("sin fila " & valor)
     End Sub
 
-    Private Shared Function Barra(f As Form) As ToolBar
+    Friend Shared Function Barra(f As Form) As ToolBar
         Dim pila As New Stack(Of Control)({f})
         Do While pila.Count > 0
             Dim c As Control = pila.Pop()
@@ -67,7 +67,7 @@ Public Class ImssAnualesTests
     End Function
 
     ''' <summary>The session plus what the start sets beside the login: operating month (NomPrm_Per), system concepts, IMSS/SAT folders.</summary>
-    Private Shared Function Sesion15() As frmNom_MenuPrincipal
+    Friend Shared Function Sesion15() As frmNom_MenuPrincipal
         Preparar()
         Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_Per = '03' WHERE NomPrm_Cve = '0001'")
         Dim m As frmNom_MenuPrincipal = Sesion()
@@ -78,18 +78,18 @@ Public Class ImssAnualesTests
         Return m
     End Function
 
-    Private Shared Function Filas(r As ReportDocument, col As String, valor As String) As List(Of DataRow)
+    Friend Shared Function Filas(r As ReportDocument, col As String, valor As String) As List(Of DataRow)
         Assert.NotNull(r)
         Return r.DataSourceTable.Rows.Cast(Of DataRow).Where(Function(x) Convert.ToString(x(col)).Trim = valor).ToList()
     End Function
 
-    Private Shared Function Contiene(r As ReportDocument, valor As String) As Integer
+    Friend Shared Function Contiene(r As ReportDocument, valor As String) As Integer
         Assert.NotNull(r)
         Return r.DataSourceTable.Rows.Cast(Of DataRow).Count(Function(x) x.ItemArray.Any(Function(v) Convert.ToString(v).Trim = valor))
     End Function
 
     ''' <summary>Opens the window from the menu item, clicks the print button and returns the report handed to the viewer.</summary>
-    Private Shared Function Imprimir(Of T As Form)(item As MenuItem, boton As Integer, Optional antes As Action(Of T) = Nothing) As ReportDocument
+    Friend Shared Function Imprimir(Of T As Form)(item As MenuItem, boton As Integer, Optional antes As Action(Of T) = Nothing) As ReportDocument
         Dim r As ReportDocument = Nothing
         Assert.NotNull(Abrir(Of T)(Sub() item.PerformClick(), Sub(f)
                                                                   If antes IsNot Nothing Then antes(f)
