@@ -170,6 +170,7 @@ Public Module Entorno
         EnUi(Sub()
                  m = New frmNom_MenuPrincipal()
                  GetType(frmNom_MenuPrincipal).GetField("strUsuarioSistema", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(m, "ADMIN06")
+                 GetType(frmNom_MenuPrincipal).GetField("strClaveAnos", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(m, "0001") ' as Load sets it
                  For Each metodo As String In {"Leer_Opciones", "Leer_VectorAnos", "Carga_controles", "Autoriza_Opciones", "Carga_Combos", "Leer_Parametros", "Nombre_Mes", "Calcular_UltDia", "ConceptosDefinidos_PorSistema", "Verifica_Version"}
                      GetType(frmNom_MenuPrincipal).GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m, Nothing)
                  Next

@@ -146,9 +146,9 @@ Partial Public Class frmNom_CalcularNomina
                     txtEmp.Enabled = True
                     txtEmp.Focus()
                 End If
-                grdEmp.UnSelect(grdEmp.CurrentRowIndex)
-                grdEmp.CurrentRowIndex = intNom + 1
             End If
+            grdEmp.UnSelect(grdEmp.CurrentRowIndex)
+            grdEmp.CurrentRowIndex = intNom + 1
         Next intNom
         cnnBDNomPtu.Close()
         cnnBDNomPtu.Dispose()

@@ -315,7 +315,8 @@ Partial Public Class frmNom_ConsultarNomCdx
         End If
 
         ' Draft payroll and stamped payroll share report 24, and the closed payroll uses report
-        ' 25.
+        ' 25. The summary printed after the detail shows the employee count too.
+        mEmps = davEmp.Count
         Select Case modTipNom
             Case 0, 2 'pre nómina -nómina timbrada
                 modRep = 24

@@ -483,7 +483,7 @@ Partial Public Class frmNom_GenerarNomina
                     strCveEmp = dr1.Item("aCve")
                     Call Leer_Emp()
                     dr1.Item("aNomc") = strNom & " " & strPat & " " & strMat
-                    dr1.Item("aCta") = strCta
+                    dr1.Item("aCta") = mCtaBanEmp
 
                     strCveFol = txtCve.Text.Trim
                     strCveTip = "0"

@@ -119,8 +119,6 @@ Partial Public Class frmNom_GenerarNomina
         ' Loans and savings are registered only after NomNom has been stamped for this folio.
         Registrar_PrestAhor()
 
-        Crear_ArchivoTransf()
-
         ' Type "P" logs this as an automatic process in the security log.
         strTipo = "P"
         strActividad = "Proceso Automático: Generar Nómina " & txtCve.Text.Trim & " " & lblDescNom.Text.Trim()
