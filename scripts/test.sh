@@ -8,11 +8,15 @@ bash stubs/SqlServer/start.sh || exit 1
 bash stubs/Utilerias/start.sh || exit 1
 dotnet build Nomina.sln -nologo -v q || exit 1
 bash stubs/diCrPKI/build.sh tests/bin/Debug/net48 || exit 1
-runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+# The runner runs beside the tests, with their config, in one app domain: unloading a test domain under Mono can abort its
+# timer thread mid-sort and hang the runner's exit.
+cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/{xunit.console.exe,*.dll} tests/bin/Debug/net48/
+cp tests/bin/Debug/net48/NominaTests.dll.config tests/bin/Debug/net48/xunit.console.exe.config
+runner=tests/bin/Debug/net48/xunit.console.exe
 log=$(mktemp)
 rc=0
 for clase in ${CLASES:-$(grep -ho "^Public Class [A-Za-z]*Tests" tests/*.vb | awk '{print $3}' | sort)}; do
-  run=(timeout 900 mono "$runner" tests/bin/Debug/net48/NominaTests.dll -parallel none -noshadow -class "NominaTests.$clase" "$@")
+  run=(timeout 900 mono "$runner" tests/bin/Debug/net48/NominaTests.dll -parallel none -noshadow -noappdomain -class "NominaTests.$clase" "$@")
   [ -z "${DISPLAY:-}" ] && run=(xvfb-run -a -s "-screen 0 1280x1024x24" "${run[@]}")
   "${run[@]}" 2>&1 | tee -a "$log"
   [ "${PIPESTATUS[0]}" -eq 0 ] || { rc=1; echo "$clase: failed"; }

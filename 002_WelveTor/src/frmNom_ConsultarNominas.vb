@@ -389,6 +389,8 @@ Public Class frmNom_ConsultarNominas
         Dim Xmlresultado As New XmlDocument
         mUuid = mUuid.ToString
         Dim pUuid As String = mUuid.ToString + "|02"
+        ' Only the SAT audit sets mStaFac; it is set here the same way: production unless DEMO.
+        mStaFac = If(Mid(modVecNom, 22, 1) = "1", "0", "1")
         StrRes = objTimbre.cancelar(CertificadoPac, ClaveCertPac, mFeRutCer, mFeRutSel, mFeSelPsw, pUuid, mStaFac)
         strApela = StrRes
         Dim strresultado As String

@@ -559,12 +559,12 @@ Partial Public Class frmNom_GenerarNomina
                 strTipD = "0"
                 strPosD = "01"
                 Calcular_DiasTrab()
-                mdecDiasTrab = decSub
+                mdecDiasTrab = mdecDiasTrab + decSub
 
                 strTipD = "0"
                 strPosD = "02"
                 Calcular_DiasTrab()
-                mdecDiasTrab = decSub
+                mdecDiasTrab = mdecDiasTrab + decSub
             ' In unit "1" the totals are hours and are turned into days, e.g. 48 hours with
             ' decHorPorDia = 8 gives 6 days. A zero hours-per-day gives 0 instead of a division by
             ' zero.
@@ -577,7 +577,7 @@ Partial Public Class frmNom_GenerarNomina
                 Else
                     decSub = decSub / decHorPorDia
                 End If
-                mdecDiasTrab = decSub
+                mdecDiasTrab = mdecDiasTrab + decSub
 
                 strTipD = "0"
                 strPosD = "02"
@@ -587,7 +587,7 @@ Partial Public Class frmNom_GenerarNomina
                 Else
                     decSub = decSub / decHorPorDia
                 End If
-                mdecDiasTrab = decSub
+                mdecDiasTrab = mdecDiasTrab + decSub
         End Select
 
         ' Positions "04" and "11" run for every unit value, and they are never divided by
@@ -595,12 +595,12 @@ Partial Public Class frmNom_GenerarNomina
         strTipD = "0"
         strPosD = "04"
         Calcular_DiasTrab()
-        mdecDiasTrab = decSub
+        mdecDiasTrab = mdecDiasTrab + decSub
 
         strTipD = "0"
         strPosD = "11"
         Calcular_DiasTrab()
-        mdecDiasTrab = decSub
+        mdecDiasTrab = mdecDiasTrab + decSub
 
     End Sub
 

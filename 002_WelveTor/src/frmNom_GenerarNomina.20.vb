@@ -37,39 +37,39 @@ Partial Public Class frmNom_GenerarNomina
 
         '-------------------datos de nomina-------------------
         Dim atrCompNom As XmlAttributeCollection
-        ' Item returns Nothing for an attribute the template does not define, and setting Value on
-        ' it throws. Only Curp and Sindicalizado are guarded by Try.
+        ' The lookup by name (Item would take an index) returns Nothing for an attribute the template
+        ' does not define, and setting Value on it throws. Only Curp and Sindicalizado are guarded by Try.
         atrCompNom = NominaComplemento.GetElementsByTagName("Nomina", "http://www.sat.gob.mx/nomina12")(0).Attributes()
         'propiedades del complemento
-        atrCompNom.Item("Version").Value = "1.2"
-        atrCompNom.Item("TipoNomina").Value = strTipoNomina
-        atrCompNom.Item("FechaPago").Value = mFecPag
-        atrCompNom.Item("FechaInicialPago").Value = mFecIniPag
-        atrCompNom.Item("FechaFinalPago").Value = mFecFinPag
+        atrCompNom("Version").Value = "1.2"
+        atrCompNom("TipoNomina").Value = strTipoNomina
+        atrCompNom("FechaPago").Value = mFecPag
+        atrCompNom("FechaInicialPago").Value = mFecIniPag
+        atrCompNom("FechaFinalPago").Value = mFecFinPag
         ' NumDiasPagados is never written as zero, because 0 is replaced by "1.000". A non-numeric
         ' mNumDiasPagEmp makes CDec throw here.
         If CDec(mNumDiasPagEmp) = 0 Then mNumDiasPagEmp = Format(1, "##0.000").ToString
-        atrCompNom.Item("NumDiasPagados").Value = mNumDiasPagEmp
-        atrCompNom.Item("TotalPercepciones").Value = Format(decPerc, "##0.00").ToString
+        atrCompNom("NumDiasPagados").Value = mNumDiasPagEmp
+        atrCompNom("TotalPercepciones").Value = Format(decPerc, "##0.00").ToString
         ' With no deductions, the template's TotalDeducciones is left as it is.
         If decDedu > 0 Then
-            atrCompNom.Item("TotalDeducciones").Value = Format(decDedu, "##0.00").ToString
+            atrCompNom("TotalDeducciones").Value = Format(decDedu, "##0.00").ToString
         End If
         'aqui depende del tipo pago XML(tabla nomina), si <3 se jala decOtrPag + decPrest
         If strTabNom >= "3" Then
             ' strTabNom is compared as a string, so "10" sorts before "3"; only single-character
             ' values order as numbers.
-            If decOtrPag + decPrest > 0 Then atrCompNom.Item("TotalOtrosPagos").Value = Format(decOtrPag + decPrest, "##0.00").ToString
+            If decOtrPag + decPrest > 0 Then atrCompNom("TotalOtrosPagos").Value = Format(decOtrPag + decPrest, "##0.00").ToString
         Else 'se jala igual que como estaba para tipos de pago 01,02 o 04
             If (decOtrPag + decPrest) > 0 Then
-                atrCompNom.Item("TotalOtrosPagos").Value = Format(decOtrPag + decPrest, "##0.00").ToString
+                atrCompNom("TotalOtrosPagos").Value = Format(decOtrPag + decPrest, "##0.00").ToString
             Else
                 'agregar totalotros pagos siempre cuando <= '2' y deducciones ISR=0
                 If mTotSubCau > 0 Then
                     ' The fallback writes the delivered subsidy decSubSat but is gated on the
                     ' caused subsidy mTotSubCau, so a caused subsidy with nothing delivered writes
                     ' 0.00.
-                    atrCompNom.Item("TotalOtrosPagos").Value = Format(decSubSat, "##0.00").ToString
+                    atrCompNom("TotalOtrosPagos").Value = Format(decSubSat, "##0.00").ToString
                     '-------------------------------------------------------------
                 End If
             End If
@@ -81,7 +81,7 @@ Partial Public Class frmNom_GenerarNomina
         ' that attribute.
         If Len(mRfcEmisor) = 13 Then 'es persona fisica
             Try
-                atrCompNom.Item("Curp").Value = mCurpEmisor
+                atrCompNom("Curp").Value = mCurpEmisor
             Catch ex As Exception
 
             End Try
@@ -92,22 +92,22 @@ Partial Public Class frmNom_GenerarNomina
                 ' above do not. A code without its leading zero, such as "2", compares above "09"
                 ' and is treated like 09 or later.
                 Case Is < "09"
-                    atrCompNom.Item("RegistroPatronal").Value = mRegPat
+                    atrCompNom("RegistroPatronal").Value = mRegPat
                 Case Else
 
             End Select
         End If
         '-------------------------datos del empleado-------------------
         atrCompNom = NominaComplemento.GetElementsByTagName("Receptor", "http://www.sat.gob.mx/nomina12")(0).Attributes()
-        atrCompNom.Item("Curp").Value = mCurpEmp
+        atrCompNom("Curp").Value = mCurpEmp
         Select Case strTipCto
             Case Is < "09"
                 strImss = mImssEmp
                 Revisa_Imss()
                 mImssEmp = strImss
-                atrCompNom.Item("NumSeguridadSocial").Value = mImssEmp
-                atrCompNom.Item("FechaInicioRelLaboral").Value = mFecIniRelLabEmp
-                atrCompNom.Item("Antigüedad").Value = strAntigEmp
+                atrCompNom("NumSeguridadSocial").Value = mImssEmp
+                atrCompNom("FechaInicioRelLaboral").Value = mFecIniRelLabEmp
+                atrCompNom("Antigüedad").Value = strAntigEmp
             Case Else
 
         End Select
@@ -115,25 +115,25 @@ Partial Public Class frmNom_GenerarNomina
         ' A strCmbTra of "0" marks the employee as unionised.
         If strCmbTra = "0" Then
             Try
-                atrCompNom.Item("Sindicalizado").Value = "Sí"
+                atrCompNom("Sindicalizado").Value = "Sí"
             Catch ex As Exception
 
             End Try
         End If
-        atrCompNom.Item("TipoContrato").Value = strTipCto
+        atrCompNom("TipoContrato").Value = strTipCto
         Select Case strTipCto
             Case Is < "09"
-                atrCompNom.Item("TipoJornada").Value = strTipoJorEmp
+                atrCompNom("TipoJornada").Value = strTipoJorEmp
             Case Else
 
         End Select
-        atrCompNom.Item("TipoRegimen").Value = strTipRegEmp
-        atrCompNom.Item("NumEmpleado").Value = mNumEmp
-        atrCompNom.Item("Departamento").Value = mDeptoEmp
-        atrCompNom.Item("Puesto").Value = mPuestoEmp
+        atrCompNom("TipoRegimen").Value = strTipRegEmp
+        atrCompNom("NumEmpleado").Value = mNumEmp
+        atrCompNom("Departamento").Value = mDeptoEmp
+        atrCompNom("Puesto").Value = mPuestoEmp
         Select Case strTipCto
             Case Is < "09"
-                atrCompNom.Item("RiesgoPuesto").Value = mRiesPueEmp
+                atrCompNom("RiesgoPuesto").Value = mRiesPueEmp
             Case Else
 
         End Select
@@ -142,30 +142,30 @@ Partial Public Class frmNom_GenerarNomina
         If strTipoNomina = "E" Then
             mPerPag = "99"
         End If
-        atrCompNom.Item("PeriodicidadPago").Value = mPerPag
+        atrCompNom("PeriodicidadPago").Value = mPerPag
         'hacer validacion de clabe banamex 18 digitos
         If Len(mClabeEmp) = 18 Then
             ' An 18-digit CLABE is sent alone, without Banco. Any other non-empty account goes
             ' with the bank key, and an empty one leaves the template's value.
-            atrCompNom.Item("CuentaBancaria").Value = mClabeEmp
+            atrCompNom("CuentaBancaria").Value = mClabeEmp
         Else
             If mCveBan <> "" Then
-                atrCompNom.Item("Banco").Value = mCveBan
+                atrCompNom("Banco").Value = mCveBan
             End If
             If mCtaBanEmp <> "" Then
-                atrCompNom.Item("CuentaBancaria").Value = mCtaBanEmp
+                atrCompNom("CuentaBancaria").Value = mCtaBanEmp
             End If
         End If
         Select Case strTipCto
             Case Is < "09"
                 ' Both attributes get the integrated daily salary.
-                atrCompNom.Item("SalarioBaseCotApor").Value = mSalDiaIntEmp
-                atrCompNom.Item("SalarioDiarioIntegrado").Value = mSalDiaIntEmp
+                atrCompNom("SalarioBaseCotApor").Value = mSalDiaIntEmp
+                atrCompNom("SalarioDiarioIntegrado").Value = mSalDiaIntEmp
             Case Else
 
         End Select
 
-        atrCompNom.Item("ClaveEntFed").Value = strSatEntFed
+        atrCompNom("ClaveEntFed").Value = strSatEntFed
         'Configura Percepciones
         bolIncapacidad = False
         ' These flags and totals live outside the method, so they are cleared here to keep one
@@ -233,9 +233,9 @@ Partial Public Class frmNom_GenerarNomina
         ' TotalSueldos is taxable plus exempt, minus decOtrPag and minus concepts 16 and 17, which
         ' are reported under SeparacionIndemnizacion. Example: taxable 5000.00, exempt 1000.00,
         ' decOtrPag 200.00 and no severance give 5800.00.
-        atrCompNom.Item("TotalSueldos").Value = Format((CDec(mTotGravado) - decOtrPag + CDec(mTotExento)) - (decIndemnizacion + decPrimaAntiguedad), "##0.00").ToString
-        atrCompNom.Item("TotalGravado").Value = CDbl(mTotGravado) - Convert.ToDouble(decOtrPag)
-        atrCompNom.Item("TotalExento").Value = mTotExento
+        atrCompNom("TotalSueldos").Value = Format((CDec(mTotGravado) - decOtrPag + CDec(mTotExento)) - (decIndemnizacion + decPrimaAntiguedad), "##0.00").ToString
+        atrCompNom("TotalGravado").Value = CDbl(mTotGravado) - Convert.ToDouble(decOtrPag)
+        atrCompNom("TotalExento").Value = mTotExento
         '-------------------------
         intNodoXml = 0
         '-------------------------
@@ -507,7 +507,7 @@ Partial Public Class frmNom_GenerarNomina
             atrCompNom = NominaComplemento.GetElementsByTagName("Percepciones", "http://www.sat.gob.mx/nomina12")(0).Attributes()
             ' The severance total is concept 16 plus concept 17, the same figure written as
             ' TotalPagado below.
-            atrCompNom.Item("TotalSeparacionIndemnizacion").Value = Format(decIndemnizacion + decPrimaAntiguedad, "##0.00").ToString
+            atrCompNom("TotalSeparacionIndemnizacion").Value = Format(decIndemnizacion + decPrimaAntiguedad, "##0.00").ToString
             rootNodoPer = NominaComplemento.GetElementsByTagName("Percepciones", "http://www.sat.gob.mx/nomina12")(0)
             NodoXML = NominaComplemento.CreateElement("nomina12", "SeparacionIndemnizacion", "http://www.sat.gob.mx/nomina12")
             atrCuenta = NominaComplemento.CreateAttribute("TotalPagado")
@@ -597,10 +597,10 @@ Partial Public Class frmNom_GenerarNomina
             atrCompNom = NominaComplemento.GetElementsByTagName("Deducciones", "http://www.sat.gob.mx/nomina12")(0).Attributes()
             ' Zero totals are not written, which leaves the template's attribute as it is.
             If decTotOtrDed > 0 Then
-                atrCompNom.Item("TotalOtrasDeducciones").Value = Format(decTotOtrDed, "##0.00").ToString
+                atrCompNom("TotalOtrasDeducciones").Value = Format(decTotOtrDed, "##0.00").ToString
             End If
             If decTotImpRet > 0 Then
-                atrCompNom.Item("TotalImpuestosRetenidos").Value = Format(decTotImpRet, "##0.00").ToString
+                atrCompNom("TotalImpuestosRetenidos").Value = Format(decTotImpRet, "##0.00").ToString
             End If
             rootNodoPer = NominaComplemento.GetElementsByTagName("Deducciones", "http://www.sat.gob.mx/nomina12")(0)
             'ahora si nodo deducciones

@@ -423,6 +423,9 @@ Partial Public Class frmNom_GenerarNomina
                         If Mid(modVecNom, 20, 1) = "1" Then     'AUTORIZADO PARA TIMBRAR RECIBOS AL GENERAR NOMINA
 
                             txtCve.Text = strFolNom
+                            ' The folio is generated now, so TextChanged no longer loads the grid that
+                            ' Proceso_Timbrado walks.
+                            Exhibe_grid()
                             'INICIA PROCESO DE TIMBRADO
                             Proceso_Timbrado()
 

@@ -298,9 +298,8 @@ Partial Public Class frmNom_GenerarNomina
     Private Function ValidaBancoSat() As Boolean
         Dim bValid As Boolean = True
 
-        ' The result depends on whatever last set strCveSat. ValidaConceptosSat overwrites it with
-        ' each concept's code.
-        If strCveSat = "" Then bValid = False
+        ' The load keeps the bank's SAT key in mCveBan; strCveSat is reused for employees and concepts.
+        If mCveBan = "" Then bValid = False
 
         Return bValid
     End Function
