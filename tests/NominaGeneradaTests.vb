@@ -86,7 +86,7 @@ Public Class NominaGeneradaTests
     End Sub
 
     ''' <summary>Runs accion and returns every report handed to the viewer meanwhile, closing each viewer.</summary>
-    Private Shared Function Reportes(accion As Action) As List(Of ReportDocument)
+    Friend Shared Function Reportes(accion As Action) As List(Of ReportDocument)
         Dim rs As New List(Of ReportDocument)
         Dim tmr As New Timer With {.Interval = 100}
         AddHandler tmr.Tick, Sub()

@@ -71,7 +71,7 @@ Public Class PreNominaTests
                                              Sub(f)
                                                  f.chkRep.Checked = True
                                                  CicloNominaTests.Elegir(f.grdGpo, "aCve", "413")
-                                                 rpts = Reportes(Sub() Pulsar(f.tbaPrincipal, 6))
+                                                 rpts = NominaGeneradaTests.Reportes(Sub() Pulsar(f.tbaPrincipal, 6))
                                              End Sub)
         Assert.Equal("cyrNomProt2", rpts.Single().ReportName())
         Dim r As DataRow = rpts(0).DataSourceTable.Rows.Cast(Of DataRow).Single()
@@ -89,13 +89,13 @@ Public Class PreNominaTests
         PreNomina41()
         Dim rpts As List(Of ReportDocument) = Nothing
         If menu = "Nominas" Then
-            Abrir(Of frmNom_ConsultarNominas)(Sub() m.mnuRepPreNomNominas.PerformClick(), Sub(f) rpts = Reportes(Sub() Pulsar(f.tbaPrincipal, 4)))
+            Abrir(Of frmNom_ConsultarNominas)(Sub() m.mnuRepPreNomNominas.PerformClick(), Sub(f) rpts = NominaGeneradaTests.Reportes(Sub() Pulsar(f.tbaPrincipal, 4)))
         Else
             Dim item As MenuItem = If(menu = "PreNom", m.mnuRepPreNom, m.mnuRepPreNomResumen)
             Abrir(Of frmNom_ConsultarNomCdx)(Sub() item.PerformClick(),
                                              Sub(f)
                                                  f.txtCve.Text = "00041001"
-                                                 rpts = Reportes(Sub() Pulsar(f.tbaPrincipal, 6))
+                                                 rpts = NominaGeneradaTests.Reportes(Sub() Pulsar(f.tbaPrincipal, 6))
                                              End Sub)
         End If
         Assert.Equal(nombres, String.Join("|", rpts.Select(Function(r) r.ReportName())))
@@ -128,24 +128,5 @@ Public Class PreNominaTests
     Private Shared Sub Tecla(f As Form, manejador As String)
         f.GetType().GetMethod(manejador, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, New KeyEventArgs(Keys.Enter)})
     End Sub
-
-    ''' <summary>Runs accion and returns every report handed to the viewer meanwhile, closing each viewer.</summary>
-    Private Shared Function Reportes(accion As Action) As List(Of ReportDocument)
-        Dim lst As New List(Of ReportDocument)
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 Dim f As frmNom_ImpReportes = Application.OpenForms.OfType(Of frmNom_ImpReportes)().FirstOrDefault(Function(x) x.Visible)
-                                 If f Is Nothing Then Return
-                                 lst.Add(f.Reporte)
-                                 f.Close()
-                             End Sub
-        tmr.Start()
-        Try
-            accion()
-        Finally
-            tmr.Stop()
-        End Try
-        Return lst
-    End Function
 
 End Class
