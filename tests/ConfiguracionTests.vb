@@ -46,7 +46,7 @@ Public Class ConfiguracionTests
         Return f
     End Function
 
-    Private Shared Sub Correr(programa As String, ParamArray args() As String)
+    Friend Shared Sub Correr(programa As String, ParamArray args() As String)
         Dim psi As New ProcessStartInfo(programa, String.Join(" ", args.Select(Function(a) """" & a & """"))) With {.UseShellExecute = False, .RedirectStandardError = True}
         Using p As Process = Process.Start(psi)
             Dim strErr As String = p.StandardError.ReadToEnd()

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports CrystalDecisions.CrystalReports.Engine
 Imports Xunit
@@ -16,7 +15,7 @@ Public Class PreNominaTests
                                             f.txtCve.Text = "411"
                                             f.cmbTab.SelectedIndex = 1
                                             f.txtDes.Text = "PROTOTIPO 41"
-                                            Tecla(f, "txtDes_KeyDown")
+                                            TablasConceptosTests.Tecla(f, "txtDes_KeyDown", f)
                                             Pulsar(f.tbaPrincipal, 2)
                                         End Sub)
         Dim r As DataRow = Consulta(BDNom, "SELECT * FROM NomPrc WHERE NomPrc_Cve = '411'").Rows(0)
@@ -35,8 +34,8 @@ Public Class PreNominaTests
                                           f.txtEmp.Text = "41001"
                                           f.txtCon0.Text = "01"
                                           f.txtCan0.Text = "15"
-                                          Tecla(f, "txtCan0_KeyDown")
-                                          Tecla(f, "txtCon3_KeyDown")
+                                          TablasConceptosTests.Tecla(f, "txtCan0_KeyDown", f)
+                                          TablasConceptosTests.Tecla(f, "txtCon3_KeyDown", f)
                                           Pulsar(f.tbaPrincipal, 2)
                                       End Sub)
         Dim r As DataRow = Consulta(BDNom, "SELECT * FROM NomPro WHERE NomPro_Cve = '412'").Rows.Cast(Of DataRow).Single()
@@ -122,11 +121,6 @@ Public Class PreNominaTests
         Ejecutar(BDNom, "DELETE FROM NomPrc WHERE NomPrc_Cve = @p0", cve)
         Ejecutar(BDNom, "DELETE FROM NomPro WHERE NomPro_Cve = @p0", cve)
         Insertar(BDNom, "NomPrc", "NomPrc_Cve", cve, "NomPrc_Tab", "2", "NomPrc_Des", "PROTOTIPO " & cve)
-    End Sub
-
-    ''' <summary>Presses Enter in a field, as its KeyDown handler sees it.</summary>
-    Private Shared Sub Tecla(f As Form, manejador As String)
-        f.GetType().GetMethod(manejador, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, New KeyEventArgs(Keys.Enter)})
     End Sub
 
 End Class

@@ -1,15 +1,10 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 Imports WelveTor
 
 ''' <summary>PTU in the pre-payroll and its calculation from last year's database, the time-clock import, and ABM maintenance.</summary>
 Public Class PtuAbmTests
-
-    Private Shared Sub Evento(c As Object, metodo As String, e As EventArgs)
-        c.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
-    End Sub
 
     <Fact>
     Public Sub PreNominaPtu_RegistraPtuEIsr_SaltandoAlQueYaEsta()
@@ -56,18 +51,9 @@ Public Class PtuAbmTests
         CicloNominaTests.AbrirCargada(Of frmNom_CalcularNomina)(Sub() m.mnuAltCalcNomina.PerformClick(),
                                                                Sub(f)
                                                                    f.txtCve.Text = "00045002"
-                                                                   Dim dlg As FileDialog = DirectCast(GetType(frmNom_CalcularNomina).GetField("opfExplorador", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), FileDialog)
-                                                                   Dim tmr As New Timer With {.Interval = 100}
-                                                                   AddHandler tmr.Tick, Sub()
-                                                                                            Dim d As Form = DirectCast(GetType(CommonDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), Form)
-                                                                                            If d Is Nothing OrElse Not d.Visible Then Return
-                                                                                            tmr.Stop()
-                                                                                            DirectCast(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), ComboBox).Text = csv
-                                                                                            GetType(FileDialog).GetMethod("OnClickOpenSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dlg, {dlg, EventArgs.Empty})
-                                                                                        End Sub
-                                                                   tmr.Start()
+                                                                   Dim dlg As FileDialog = DirectCast(TablasConceptosTests.Campo(f, "opfExplorador"), FileDialog)
                                                                    Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
-                                                                   f.mnuRelojCheck.PerformClick()
+                                                                   TablasConceptosTests.ElegirArchivo(dlg, csv, Sub() f.mnuRelojCheck.PerformClick())
                                                                End Sub)
         Dim t As DataTable = Consulta(BDNom, "SELECT * FROM NomNom WHERE NomNom_FolNom = '00045002' AND NomNom_Emp = '45002' AND NomNom_Tip = '0' AND NomNom_Pos = '01'")
         Assert.Equal(1, t.Rows.Count)
@@ -113,11 +99,11 @@ Public Class PtuAbmTests
         CicloNominaTests.AbrirCargada(Of frmNom_ManModAbm)(Sub() m.mnuManAbm.PerformClick(),
                                                           Sub(f)
                                                               CicloNominaTests.Elegir(f.grdEmp, "aEmp", "45030")
-                                                              Evento(f.grdEmp, "OnClick", EventArgs.Empty)
+                                                              TablasConceptosTests.Llamar(f.grdEmp, "OnClick", EventArgs.Empty)
                                                               f.dtpFecMov.Value = #3/5/2026#
                                                               f.txtSueDia.Text = "650.50"
                                                               f.txtSueInt.Text = "679.90"
-                                                              Evento(f.txtSueInt, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                                              TablasConceptosTests.Llamar(f.txtSueInt, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                                                               Pulsar(f.tbaPrincipal, 2)
                                                           End Sub)
         Dim r As DataRow = Consulta(BDNom, "SELECT * FROM NomAbm WHERE NomAbm_Emp = '45030'").Rows(0)

@@ -13,15 +13,15 @@ Public Class TablasConceptosTests
     End Sub
 
     ' --- helpers (run on the UI thread) ---
-    Private Shared Function Llamar(obj As Object, metodo As String, ParamArray args() As Object) As Object
+    Friend Shared Function Llamar(obj As Object, metodo As String, ParamArray args() As Object) As Object
         Return obj.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(obj, args)
     End Function
 
-    Private Shared Function Campo(obj As Object, nombre As String) As Object
+    Friend Shared Function Campo(obj As Object, nombre As String) As Object
         Return obj.GetType().GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(obj)
     End Function
 
-    Private Shared Sub Tecla(obj As Object, metodo As String, ctl As Control, Optional k As Keys = Keys.Enter)
+    Friend Shared Sub Tecla(obj As Object, metodo As String, ctl As Control, Optional k As Keys = Keys.Enter)
         Llamar(obj, metodo, ctl, New KeyEventArgs(k))
     End Sub
 
@@ -82,7 +82,7 @@ Public Class TablasConceptosTests
     End Function
 
     ''' <summary>Picks a file in the open-file dialog dlg while disparar runs.</summary>
-    Private Shared Sub ElegirArchivo(dlg As FileDialog, ruta As String, disparar As Action)
+    Friend Shared Sub ElegirArchivo(dlg As FileDialog, ruta As String, disparar As Action)
         Mientras(disparar, Function(f) f Is GetType(CommonDialog).GetField("form", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg),
                  Sub(f)
                      DirectCast(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), ComboBox).Text = ruta

@@ -94,10 +94,11 @@ Public Class TimbradoTests
         Dim cer As String = Path.Combine(dir, "csd.cer"), pem As String = Path.Combine(dir, "k.pem")
         If Not File.Exists(cer) Then
             Directory.CreateDirectory(dir)
-            Openssl("req -x509 -newkey rsa:2048 -nodes -keyout " & pem & " -out " & pem & ".cer -days 400 -subj /CN=EMPRESA -set_serial 0x" &
-                    String.Concat("30001000000500000042".Select(Function(c) Hex(AscW(c)))))
-            Openssl("x509 -in " & pem & ".cer -outform DER -out " & cer)
-            Openssl("pkcs12 -export -in " & pem & ".cer -inkey " & pem & " -out " & Path.Combine(dir, "csd.pfx") & " -passout pass:12345678a -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1")
+            ConfiguracionTests.Correr("openssl", "req", "-x509", "-newkey", "rsa:2048", "-nodes", "-keyout", pem, "-out", pem & ".cer", "-days", "400", "-subj", "/CN=EMPRESA",
+                                      "-set_serial", "0x" & String.Concat("30001000000500000042".Select(Function(c) Hex(AscW(c)))))
+            ConfiguracionTests.Correr("openssl", "x509", "-in", pem & ".cer", "-outform", "DER", "-out", cer)
+            ConfiguracionTests.Correr("openssl", "pkcs12", "-export", "-in", pem & ".cer", "-inkey", pem, "-out", Path.Combine(dir, "csd.pfx"), "-passout", "pass:12345678a",
+                                      "-keypbe", "PBE-SHA1-3DES", "-certpbe", "PBE-SHA1-3DES", "-macalg", "sha1")
         End If
         Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_FeRutCer = @p0, NomPrm_FeSelPsw = '12345678a', NomPrm_FeSer = 'N', NomPrm_UsuPac = 'PAC42', NomPrm_PswPac = 'CLAVE42', NomPrm_Cp = '64000' WHERE NomPrm_Cve = '0001'", cer)
         Dim destino As String = Path.Combine(Trabajo, "pf", "Sistemas SIERRA", "Nomina", "Cfdi40")
@@ -113,13 +114,6 @@ Public Class TimbradoTests
         Internet()
         Return m
     End Function
-
-    Private Shared Sub Openssl(args As String)
-        Using p As Process = Process.Start(New ProcessStartInfo("openssl", args) With {.UseShellExecute = False})
-            p.WaitForExit()
-            If p.ExitCode <> 0 Then Throw New Exception("openssl " & args)
-        End Using
-    End Sub
 
     Private Shared proxy As TcpListener
 
