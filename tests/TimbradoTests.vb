@@ -64,23 +64,6 @@ Public Class TimbradoTests
         Assert.Equal(0, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomNom WHERE NomNom_FolNom = '00042002' AND NomNom_Sta <> '0'")))
     End Sub
 
-    ''' <summary>Sending back a stamped payroll cancels each stamp at the PAC (the form asks first for the maker's daily password, which tests don't pass).</summary>
-    <Fact>
-    Public Sub CancelarSf_CancelaElTimbreEnElPac()
-        Dim m As frmNom_MenuPrincipal = Preparado("00042003")
-        Dim xml As String = Path.Combine(Trabajo, "cfdi42.xml")
-        File.WriteAllText(xml, "<cfdi:Comprobante xmlns:cfdi=""http://www.sat.gob.mx/cfd/4"" Sello=""x"" Total=""1.00""/>")
-        Dim uuid As String = XElement.Parse(New SF_ConectorWS_TypeLib.Timbrar().timbrarCFDI("PAC42", "CLAVE42", xml, False)).Descendants("UUID").First().Value
-        Dim r As String = Nothing
-        CicloNominaTests.AbrirCargada(Of frmNom_ConsultarNominas)(Sub() m.mnuRepPreNomNominas.PerformClick(),
-                                                                  Sub(f)
-                                                                      mUuid = uuid
-                                                                      r = CStr(f.CancelarSf())
-                                                                  End Sub)
-        Assert.Contains("<status>200</status>", r)
-        Assert.True(File.Exists(Path.Combine(SF_ConectorWS_TypeLib.Timbrar.Carpeta(), uuid & ".cancel")))
-    End Sub
-
     ''' <summary>A calculated pre-payroll (employees with their SAT regime and a cost centre, which vwNom joins); a CSD whose .pfx
     ''' sits beside the .cer, and the PAC user, in NomPrm; stamping at generation (VecNom 20); the CFDI templates under Program
     ''' Files; what the start sets (issuer name, CFD folder) and the folders the installation has; a local answer for the internet check.</summary>

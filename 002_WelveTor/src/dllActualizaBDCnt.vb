@@ -1,3 +1,5 @@
+' Stand-in for the maker's library dllActualizaBDCnt, which is not in the repository: AutVerCnt checks CntVersion and
+' makes no schema step.
 Option Explicit On
 
 Imports System.Data.SqlClient

@@ -1,3 +1,6 @@
+' Stand-ins for the maker's libraries dllActualizaSsDat, dllActualizaSsKey and dllInstServSierra, which are not in the
+' repository: the ss.dat folder (no ss.dat is made), the online licence check against the maker's fixed host, and a
+' Windows service installer that does nothing here.
 Option Explicit On
 
 Imports System.IO
