@@ -1,5 +1,7 @@
 ' Stands in for SQL Server's query engine: runs rewritten T-SQL on MariaDB, keeps T-SQL stored procedures (table tsql_proc)
-' and emulates EXEC, sp_executesql parameters, sysprocesses, sp_attach_db/sp_detach_db, sp_password and DBCC CHECKIDENT.
+' and emulates EXEC, sp_executesql parameters, sysprocesses, sp_password and DBCC CHECKIDENT. sp_detach_db leaves a database in
+' <name>_Data.MDF (a mariadb-dump of it) and <name>_Log.LDF in the data folder (DirDatos) and drops it; sp_attach_db
+' recreates a database under the name given from the data file named.
 Imports System.Text.RegularExpressions
 Imports MySqlConnector
 
@@ -40,7 +42,7 @@ End Class
 Public Class Motor
     Const RO As RegexOptions = RegexOptions.IgnoreCase Or RegexOptions.Singleline
     Public Shared MyPuerto As Integer = 3307, Sesiones As New Concurrent.ConcurrentDictionary(Of Integer, Sesion)
-    Public Shared UltimaSeparada As String
+    Public Shared DirDatos As String
     Public Cn As MySqlConnection, Ses As Sesion
     Private columnasTabla As New Dictionary(Of String, List(Of Object()))(StringComparer.OrdinalIgnoreCase), charCols As HashSet(Of String), temporales As New List(Of String)
 
@@ -124,8 +126,8 @@ Public Class Motor
                 Dim args = Argumentos(m.Groups(3).Value, p, prm)
                 Select Case nombre.ToLowerInvariant()
                     Case "sp_password", "sp_dboption", "sp_configure"
-                    Case "sp_detach_db" : UltimaSeparada = Valor(args, 0)
-                    Case "sp_attach_db" : Adjuntar(CStr(Valor(args, 0)))
+                    Case "sp_detach_db" : Separar(CStr(Valor(args, 0)))
+                    Case "sp_attach_db" : Adjuntar(CStr(Valor(args, 0)), CStr(Valor(args, 1)))
                     Case Else : EjecutarProc(nombre, args, outs, nivel)
                 End Select
                 outs.Add(New Resultado With {.EnProc = enProc})
@@ -348,32 +350,51 @@ Public Class Motor
         Return r
     End Function
 
-    ' sp_attach_db: an existing database is left as it is; a new name becomes a copy of the last detached database.
-    Private Sub Adjuntar(nombre As String)
-        Dim nuevo = Mapear(nombre)
-        If CInt(Escalar("SELECT COUNT(*) FROM information_schema.SCHEMATA WHERE SCHEMA_NAME = '" & nuevo & "'")) > 0 Then Return
-        If UltimaSeparada Is Nothing Then Throw New SqlError(5120, "Unable to open the physical file for database '" & nombre & "'.")
-        Dim viejo = Mapear(UltimaSeparada)
-        Ejecutar("CREATE DATABASE `" & nuevo & "`", Nothing)
-        Dim tablas = Ejecutar("SELECT TABLE_NAME, TABLE_TYPE FROM information_schema.TABLES WHERE TABLE_SCHEMA = '" & viejo & "'", Nothing)(0).Filas
-        For Each t In tablas.Where(Function(x) CStr(x(1)) = "BASE TABLE")
-            Ejecutar("CREATE TABLE `" & nuevo & "`.`" & CStr(t(0)) & "` LIKE `" & viejo & "`.`" & CStr(t(0)) & "`", Nothing)
-            Ejecutar("INSERT INTO `" & nuevo & "`.`" & CStr(t(0)) & "` SELECT * FROM `" & viejo & "`.`" & CStr(t(0)) & "`", Nothing)
+    Private Sub Separar(nombre As String)
+        Dim bd = Mapear(nombre)
+        If Not Existe(bd) Then Throw New SqlError(15010, "The database '" & nombre & "' does not exist. Supply a valid database name. To see available databases, use sys.databases.")
+        Cliente("mariadb-dump", Nothing, "--hex-blob", "--result-file=" & Archivo(IO.Path.Combine(DirDatos, nombre & "_Data.MDF")), bd)
+        IO.File.WriteAllText(Archivo(IO.Path.Combine(DirDatos, nombre & "_Log.LDF")), "")
+        Ejecutar("DROP DATABASE `" & bd & "`", Nothing)
+    End Sub
+
+    Private Sub Adjuntar(nombre As String, datos As String)
+        Dim bd = Mapear(nombre), f = Archivo(If(datos, ""))
+        If Existe(bd) Then Throw New SqlError(1801, "Database '" & nombre & "' already exists. Choose a different database name.")
+        If Not IO.File.Exists(f) Then Throw New SqlError(5120, "Unable to open the physical file """ & datos & """. Operating system error 2: ""2(The system cannot find the file specified.)"".")
+        Ejecutar("CREATE DATABASE `" & bd & "`", Nothing)
+        Cliente("mariadb", f, bd)
+    End Sub
+
+    Private Function Existe(bd As String) As Boolean
+        Return CInt(Escalar("SELECT COUNT(*) FROM information_schema.SCHEMATA WHERE SCHEMA_NAME = '" & bd & "'")) > 0
+    End Function
+
+    ' A path as the program gives it (Windows separators, any case of the file name), as the file on disk.
+    Private Shared Function Archivo(ruta As String) As String
+        ruta = ruta.Replace("\"c, "/"c)
+        Dim dir = IO.Path.GetDirectoryName(ruta)
+        If dir = "" OrElse Not IO.Directory.Exists(dir) Then Return ruta
+        Return If(IO.Directory.GetFiles(dir).FirstOrDefault(Function(x) String.Equals(IO.Path.GetFileName(x), IO.Path.GetFileName(ruta), StringComparison.OrdinalIgnoreCase)), ruta)
+    End Function
+
+    ' Runs a MariaDB client on this server, its input from a file when one is given.
+    Private Shared Sub Cliente(programa As String, entrada As String, ParamArray args() As String)
+        Dim psi As New ProcessStartInfo(programa) With {.RedirectStandardInput = entrada IsNot Nothing, .RedirectStandardError = True}
+        For Each a In {"--no-defaults", "--host=127.0.0.1", "--port=" & MyPuerto, "--user=root", "--default-character-set=utf8mb4"}.Concat(args)
+            psi.ArgumentList.Add(a)
         Next
-        Dim vistas = Ejecutar("SELECT TABLE_NAME, VIEW_DEFINITION FROM information_schema.VIEWS WHERE TABLE_SCHEMA = '" & viejo & "'", Nothing)(0).Filas
-        Dim pendientes = vistas.ToList()
-        Do While pendientes.Count > 0
-            Dim fallidas As New List(Of Object()), ultimo As Exception = Nothing
-            For Each v In pendientes
-                Try
-                    Ejecutar("CREATE VIEW `" & nuevo & "`.`" & CStr(v(0)) & "` AS " & CStr(v(1)).Replace("`" & viejo & "`.", "`" & nuevo & "`."), Nothing)
-                Catch ex As Exception
-                    fallidas.Add(v) : ultimo = ex
-                End Try
-            Next
-            If fallidas.Count = pendientes.Count Then Throw ultimo
-            pendientes = fallidas
-        Loop
+        Using pr = Process.Start(psi)
+            If entrada IsNot Nothing Then
+                Using f = IO.File.OpenRead(entrada)
+                    f.CopyTo(pr.StandardInput.BaseStream)
+                End Using
+                pr.StandardInput.Close()
+            End If
+            Dim err = pr.StandardError.ReadToEnd()
+            pr.WaitForExit()
+            If pr.ExitCode <> 0 Then Throw New SqlError(50000, programa & ": " & err.Trim())
+        End Using
     End Sub
 
     Private Function ColsChar() As HashSet(Of String)

@@ -1,6 +1,6 @@
 ' Stands in for the SQL Server service and for sqlcmd: listens for TDS on 127.0.0.1, or runs a T-SQL script (GO-separated batches).
-' Usage: SqlServerStandIn [--port 1433] [--mysql-port 3307] [--password x]
-'        SqlServerStandIn --script file.sql|--query "sql" --database NAME [--create] [--mysql-port 3307]
+' Usage: SqlServerStandIn [--port 1433] [--mysql-port 3307] [--password x] [--db-files folder]
+'        SqlServerStandIn --script file.sql|--query "sql" --database NAME [--create] [--mysql-port 3307] [--db-files folder]
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text.RegularExpressions
@@ -16,6 +16,7 @@ Module Program
         If op.TryGetValue("mysql-port", v) OrElse Environment.GetEnvironmentVariable("SQLSTUB_MYSQL_PORT") IsNot Nothing Then
             Motor.MyPuerto = CInt(If(v, Environment.GetEnvironmentVariable("SQLSTUB_MYSQL_PORT")))
         End If
+        Motor.DirDatos = If(op.TryGetValue("db-files", v), v, If(Environment.GetEnvironmentVariable("SQLSTUB_DB_FILES"), "."))
         If op.ContainsKey("script") OrElse op.ContainsKey("query") Then Return Guion(op)
         Tds.Clave = If(op.TryGetValue("password", v), v, If(Environment.GetEnvironmentVariable("SQLSTUB_PASSWORD"), ""))
         Dim puerto = CInt(If(op.TryGetValue("port", v), v, If(Environment.GetEnvironmentVariable("SQLSTUB_PORT"), "1433")))
