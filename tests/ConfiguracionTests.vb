@@ -384,7 +384,8 @@ Public Class ConfiguracionTests
     '''<summary>
     ''' A company database of its own for the annual close (bdAnt, named as the close expects), with one employee's year:
     ''' 100,000 of income in concept 01 (flagged for ISPT), 12,000 of ISPT withheld and the annual table 12 (1,000 plus
-    ''' 10%); its data files as placeholders in modPathBD\Nom; and Module1 as the start and the login leave it.
+    ''' 10%); no files of either year left in modPathBD\Nom (the stand-in's data folder); and Module1 as the start and the
+    ''' login leave it.
     ''' </summary>
     Private Shared Function PrepararCierre(bdAnt As String) As String
         Dim bdNva As String = bdAnt.Substring(0, 13) & "2027"
@@ -403,14 +404,9 @@ Public Class ConfiguracionTests
         Insertar(bdAnt, "NomSeguridad", "NomSeguridad_Fec", Date.Today, "NomSeguridad_Tip", "A", "NomSeguridad_Act", "Alta: del año que cierra")
         modstrBDNom = bdAnt : modstrcnnBDNom = Cnn(bdAnt) : modCveIspt = "20" : modCnx = 0
         modVectorAnos = New String(" "c, 20) & Ano
-        modPathBD = Path.Combine(Trabajo, "bd10")
-        Dim dirBd As String = Path.Combine(modPathBD, "Nom")
-        Directory.CreateDirectory(dirBd)
         For Each f As String In {bdAnt & "_Data.MDF", bdAnt & "_Log.LDF", bdNva & "_Data.MDF", bdNva & "_Log.LDF"}
-            File.Delete(Path.Combine(dirBd, f))
+            File.Delete(Path.Combine(modPathBD, "Nom", f))
         Next
-        File.WriteAllText(Path.Combine(dirBd, bdAnt & "_Data.MDF"), "datos")
-        File.WriteAllText(Path.Combine(dirBd, bdAnt & "_Log.LDF"), "log")
         Return bdNva
     End Function
 
@@ -427,7 +423,6 @@ Public Class ConfiguracionTests
             Assert.True(Ultimo("Listo para trabajar con el año 2027"))
             Assert.Equal(1, mCieAnu)
             Assert.Equal({"2027", bdNva}, {modAno, modstrBDNom})
-            Assert.Equal("datos", File.ReadAllText(Path.Combine(dirBd, bdNva & "_Data.MDF")))
             Assert.True(File.Exists(Path.Combine(dirBd, bdNva & "_Log.LDF")))
             Assert.Equal(New String(" "c, 20) & "2027", CStr(Escalar("BDSeg", "SELECT SegAnos_VectorAnos FROM SegAnos WHERE SegAnos_Clave = '0001'")).TrimEnd)
             ' ISPT a favor: 12,000 withheld less the annual tax on 100,000 (1,000 + 10% of 99,999.99 = 11,000.00), in both years.
