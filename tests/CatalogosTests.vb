@@ -348,13 +348,17 @@ Public Class CatalogosTests
             Sub(f)
                 f.txtEmp.Text = "61801"
                 f.txtTipReg.Text = "02" : f.txtTipCto.Text = "01" : f.cstrNombreEstado.Text = "JAL"
-                f.txtNom.Text = "ANA" : f.txtPat.Text = "PRUEBA" : f.txtMat.Text = "ONCE" : f.txtRfc.Text = "PUOA800101AAA"
+                f.txtPat.Text = "PRUEBA" : f.txtMat.Text = "ONCE" : f.txtRfc.Text = "PUOA800101AAA"
                 f.txtCiu.Text = "610" : f.txtCiuNac.Text = "610"
                 f.txtPue.Text = "618" : f.txtDep.Text = "610" : f.txtGpo.Text = "610" : f.txtClaCon.Text = "610"
                 Assert.Equal("500.00", f.txtSuePer.Text)
                 f.dtpFecIng.Value = New Date(2026, 1, 5)
                 f.cmbSex.SelectedIndex = 1
                 f.txtSueInt.Text = "525" : Salir(f.txtSueInt)
+                ' Saved once the name asked for is filled in.
+                Pulsar(f.tbaPrincipal, 10)
+                Assert.Equal("Este campo requiere información", f.ErrorProv.GetError(f.txtNom))
+                f.txtNom.Text = "ANA"
                 Pulsar(f.tbaPrincipal, 10)
             End Sub)
         Dim r As DataRow = Consulta(BDNom, "SELECT * FROM NomEmp WHERE NomEmp_Cve = '61801'").Rows(0)
@@ -413,6 +417,21 @@ Public Class CatalogosTests
             End Sub)
         Assert.Equal(0, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomEmp WHERE NomEmp_Cve = '61801'")))
         Assert.Equal(0, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomAbm WHERE NomAbm_Emp = '61801'")))
+    End Sub
+
+    <Fact>
+    Public Sub Empleados_ReporteConFotoLlevaLaFotoDeCadaEmpleado()
+        Dim m As frmNom_MenuPrincipal = Sesion()
+        modPathEmpleados = IO.Path.Combine(Trabajo, "fotos") & IO.Path.DirectorySeparatorChar
+        IO.Directory.CreateDirectory(modPathEmpleados)
+        IO.File.WriteAllBytes(modPathEmpleados & "61903.jpg", {1, 2, 3})
+        ImssAnualesTests.Empleado("61903")
+        Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_CmbImg = '61903.jpg' WHERE NomEmp_Cve = '61903'")
+        Abrir(Of frmNom_ConsultarEmps)(Sub() m.mnuRepEmp.PerformClick(),
+            Sub(f)
+                f.chkRepImg.Checked = True
+                Assert.Equal(New Byte() {1, 2, 3}, Reporte(f.tbaPrincipal).Select("aCve = '61903'")(0)("aJpg"))
+            End Sub)
     End Sub
 
     <Fact>

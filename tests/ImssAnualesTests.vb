@@ -46,7 +46,7 @@ Public Class ImssAnualesTests
     End Function
 
     ''' <summary>Clicks the grid row whose column holds the value, as the user does.</summary>
-    Private Shared Sub Elegir(grd As DataGrid, col As String, valor As String)
+    Friend Shared Sub Elegir(grd As DataGrid, col As String, valor As String)
         Dim dv As DataView = DirectCast(grd.DataSource, DataView)
         For i As Integer = 0 To dv.Count - 1
             If Convert.ToString(dv(i)(col)).Trim = valor Then grd.CurrentRowIndex = i : Return
@@ -190,7 +190,11 @@ Public Class ImssAnualesTests
     <InlineData("CalcVac", "cyrCalcVac")>
     Public Sub EmpleadosAnuales_ReporteConElEmpleado(menu As String, rpt As String)
         Dim m As frmNom_MenuPrincipal = Sesion15()
-        Empleado("15040", New Date(2020, 1, 15))
+        ' On a personal salary of 800 (the position's is 500), 6 years of seniority: 10 days of vacation.
+        Empleado("15040", Date.Today.AddYears(-6).AddMonths(-1), 800D)
+        Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_CmbBasSue = '1' WHERE NomEmp_Cve = '15040'")
+        Ejecutar(BDNom, "DELETE FROM NomVac WHERE NomVac_Cve = '06'")
+        Insertar(BDNom, "NomVac", "NomVac_Cve", "06", "NomVac_Vac", 10D, "NomVac_Agu", 15D)
         Dim r As ReportDocument
         If menu = "Agu" Then
             r = Imprimir(Of frmNom_ConsultarAguinaldos2)(m.mnuRepAgu, 6)
@@ -200,6 +204,23 @@ Public Class ImssAnualesTests
         End If
         Assert.Equal(rpt, r.ReportName())
         Assert.Single(Filas(r, "aCve", "15040"))
+        If menu.EndsWith("Vac") Then Assert.Equal(8000D, CDec(Filas(r, "aCve", "15040")(0)("aImpVac")))
+    End Sub
+
+    ''' <summary>The five Plaza values of the employee form, each with its label in the three lists that name them, and its months of seniority in Onomásticos.</summary>
+    <Fact>
+    Public Sub Plazas_CadaUnaConSuNombreYSusMeses()
+        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim plazas As String() = {"BASE", "EVENTUAL", "CONFIANZA", "SINDICALIZADO", "A PRUEBA"}
+        For i As Integer = 0 To 4
+            Empleado("1504" & (i + 1))
+            Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_CmbPla = @p0 WHERE NomEmp_Cve = @p1", i.ToString, "1504" & (i + 1))
+        Next
+        Dim onom As ReportDocument = Imprimir(Of frmNom_ConsultarAntiguedad)(m.mnuRepOnom, 6)
+        Assert.All(Enumerable.Range(1, 5), Sub(i) Assert.True(CDec(Filas(onom, "aCve", "1504" & i).Single()("aAntigMes")) > 0))
+        For Each r As ReportDocument In {onom, Imprimir(Of frmNom_ConsultarAguinaldos2)(m.mnuRepAgu, 6), Imprimir(Of frmNom_ModificarIsptFavor)(m.mnuRepSalIsptFav, 6)}
+            Assert.Equal(plazas, Enumerable.Range(1, 5).Select(Function(i) CStr(Filas(r, "aCve", "1504" & i).Single()("aNpla"))))
+        Next
     End Sub
 
     Private Shared Sub Nomina(emp As String, fol As String, fec As Date, tip As String, pos As String, ext As Decimal)

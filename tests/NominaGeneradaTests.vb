@@ -37,6 +37,7 @@ Public Class NominaGeneradaTests
                                         Select(Function(r) r(0).ToString.Trim & " " & CDec(r(1)).ToString("0.00") & " " & CDec(r(2)).ToString("0.00")).ToList()
         Assert.Equal({"5101 6000.00 0.00", "1150 50.00 0.00", "2101 0.00 512.35", "1143 0.00 300.00", "2144 0.00 200.00", "1102 0.00 5037.65"}, lineas)
         Assert.Equal(CDec(Escalar(BDCnt, "SELECT SUM(CntCdx_Deb) FROM CntCdx WHERE CntCdx_Clave = @p0", pol)), CDec(Escalar(BDCnt, "SELECT SUM(CntCdx_Hab) FROM CntCdx WHERE CntCdx_Clave = @p0", pol)))
+        Assert.Equal("P", CStr(Escalar(BDNom, "SELECT NomSeguridad_Tip FROM NomSeguridad WHERE NomSeguridad_Act LIKE 'Proceso Automático: Generar Nómina 00043001%'")))
     End Sub
 
     ''' <summary>Each report of a generated payroll (status 1), from its menu item to the viewer, with the net 6000 + 50 - 1012.35 = 5037.65.</summary>

@@ -533,7 +533,7 @@ Public Class TablasConceptosTests
     End Sub
 
     <Fact>
-    Public Sub Ahorro_AltaConFolioGrabaCxpYCd2YSaleEnElReporte()
+    Public Sub Ahorro_AltaConFolioGrabaCxpYCd2ElCambioConservaLaFechaYSaleEnElReporte()
         Dim m As frmNom_MenuPrincipal = Inicio()
         EmpleadoYFolios()
         Concepto("1", "90", "AHORRO PRUEBA")
@@ -555,6 +555,21 @@ Public Class TablasConceptosTests
         Assert.Equal(500D, CDec(r("NomCxp_Imp")))
         Dim d As DataRow = Consulta(BDNom, "SELECT * FROM NomCd2 WHERE NomCd2_Cve = @p0", strCve).Rows.Cast(Of DataRow).Single()
         Assert.Equal("1", CStr(d("NomCd2_Nat")))
+        ' The saving picked from its folio list: a new amount keeps its date.
+        Ventana(Of frmNom_AltaAhorros)(Sub() m.mnuAltAhorros.PerformClick(),
+            Sub(f)
+                f.txtEmp.Text = "90012"
+                Mientras(Sub() f.mnuConReg.PerformClick(), Function(x) TypeOf x Is frmNom_ConsultarAhorros AndAlso Cargada(x),
+                         Sub(x)
+                             ImssAnualesTests.Elegir(DirectCast(x, frmNom_ConsultarAhorros).grdCdx, "aCve", strCve)
+                             Llamar(x, "grdCdx_DoubleClick", x, EventArgs.Empty)
+                         End Sub)
+                f.txtImp.Text = "700" : Llamar(f, "txtImp_LostFocus", f.txtImp, EventArgs.Empty)
+                Pulsar(f.tbaPrincipal, 2)
+            End Sub)
+        Assert.Equal({New Date(2026, 3, 2), New Date(2026, 3, 2)}, {CDate(Escalar(BDNom, "SELECT NomCxp_Fec FROM NomCxp WHERE NomCxp_Cve = @p0", strCve)),
+                                                                   CDate(Escalar(BDNom, "SELECT NomCd2_Fec FROM NomCd2 WHERE NomCd2_Cve = @p0", strCve))})
+        Assert.Equal(700D, CDec(Escalar(BDNom, "SELECT NomCxp_Imp FROM NomCxp WHERE NomCxp_Cve = @p0", strCve)))
         Dim rpt As ReportDocument = Nothing
         Ventana(Of frmNom_ConsultarAhorros)(Sub() m.mnuRepAho.PerformClick(),
             Sub(f)

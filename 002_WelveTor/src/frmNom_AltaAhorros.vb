@@ -1170,7 +1170,7 @@ Public Class frmNom_AltaAhorros
                 If darCxp.Read() Then
                     Try
                         ' The time part is dropped. A date that cannot be read becomes today.
-                        dtpFec.Value = CDate(darCxp.GetDateTime(6).ToShortDateString)
+                        dtpFec.Value = CDate(darCxp.GetDateTime(5).ToShortDateString)
                     Catch ex As Exception
                         dtpFec.Value = CDate(Today.ToShortDateString)
                     End Try

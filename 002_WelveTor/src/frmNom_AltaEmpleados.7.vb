@@ -170,6 +170,7 @@ Partial Public Class frmNom_AltaEmpleados
         ErrorProv.SetError(txtEmp, "")
         ErrorProv.SetError(txtRfc, "")
         ErrorProv.SetError(txtNom, "")
+        ErrorProv.SetError(txtPat, "")
         ErrorProv.SetError(txtCiu, "")
         ErrorProv.SetError(txtPue, "")
         ErrorProv.SetError(txtDep, "")

@@ -270,6 +270,8 @@ Partial Public Class frmNom_AltaEmpleados
                 ErrorProv.SetError(ctlCampo, MsgErr(0))
                 ctlCampo.Focus()
                 Return False
+            ElseIf ErrorProv.GetError(ctlCampo) = MsgErr(0) Then
+                ErrorProv.SetError(ctlCampo, "")
             ElseIf ErrorProv.GetError(ctlCampo) <> "" Then
                 Beep()
                 ctlCampo.Focus()

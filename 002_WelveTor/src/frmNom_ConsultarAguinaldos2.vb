@@ -1017,9 +1017,15 @@ Public Class frmNom_ConsultarAguinaldos2
         End Try
         Select Case strTem
             Case "0"
-                strPla = "PLANTA"
+                strPla = "BASE"
             Case "1"
                 strPla = "EVENTUAL"
+            Case "2"
+                strPla = "CONFIANZA"
+            Case "3"
+                strPla = "SINDICALIZADO"
+            Case "4"
+                strPla = "A PRUEBA"
         End Select
         Try
             strTem = dr1("aTip")

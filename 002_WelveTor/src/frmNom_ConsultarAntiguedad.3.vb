@@ -161,8 +161,13 @@ Partial Public Class frmNom_ConsultarAntiguedad
 
                         Try
                             ' Read from the row after Asigna_Combos, so the row's daily wage is
-                            ' the one used below.
+                            ' the one used below. With a personal salary basis, aSpe replaces it,
+                            ' written back into the row so the report shows the wage used.
                             decSueDia = CType(dr1.Item("aSueDia"), Decimal)
+                            If strBas = "PERSONAL" Then
+                                dr1.Item("aSueDia") = dr1.Item("aSpe")
+                                decSueDia = CType(dr1.Item("aSpe"), Decimal)
+                            End If
                         Catch ex As Exception
                             decSueDia = 0
                         End Try

@@ -642,7 +642,7 @@ Public Class frmNom_ConsultarEmps
                         End Select
                         ' Read after the text columns are written, so a null aImg only skips the
                         ' photo.
-                        strNomImg = CStr(dr1.Item("aImg"))
+                        strNomImg = CStr(dr1.Item("aImg")).Trim
                         Call Cargar_Imagen()
                     Catch ex As Exception
                     End Try
@@ -1223,7 +1223,7 @@ Public Class frmNom_ConsultarEmps
         For intI = 0 To davEmp.Count - 1
             Try
                 dr1 = dasEmp.Tables("tabEmp").Rows(intI)
-                strNomImg = CStr(dr1.Item("aImg"))
+                strNomImg = CStr(dr1.Item("aImg")).Trim
                 Call Cargar_Imagen()
             Catch ex As Exception
             End Try

@@ -144,7 +144,6 @@ Partial Public Class frmNom_GenerarNomina
 #Region "DataSet"
 #End Region
 #Region "Strings"
-    Private strTipo As String
 #End Region
 #Region "DataView"
 #End Region
