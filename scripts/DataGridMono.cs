@@ -1,7 +1,8 @@
 // Mono's DataGrid.CurrentRowIndex is 0 on an empty list where .NET gives -1 (the list position), so the forms' usual
 // "If grd.CurrentRowIndex <> -1 Then grd.Select(0)" throws under Mono; and setting it on a grid that is not shown is
 // ignored, so code that walks a grid's rows reads the first row again. This writes a copy of System.Windows.Forms whose
-// CurrentRowIndex is the list position, as on .NET: args = source dll, target dll.
+// CurrentRowIndex is the list position, as on .NET, and whose members below do not throw where .NET's do not:
+// args = source dll, target dll.
 using System.Linq; using Mono.Cecil; using Mono.Cecil.Cil;
 class DataGridMono {
   static MethodDefinition M(TypeDefinition d, string n) { return d.Methods.First(x => x.Name == n); }
@@ -36,6 +37,20 @@ class DataGridMono {
     il.Append(il.Create(OpCodes.Ldarg_0)); il.Append(il.Create(OpCodes.Call, lm)); il.Append(il.Create(OpCodes.Ldarg_1));
     il.Append(il.Create(OpCodes.Callvirt, M(cm, "set_Position")));
     il.Append(fin);
+    // With no row (an empty list and no add row) Edit, run on entering the grid, and the CurrentCell setter, run by
+    // CurrentRowIndex = 0, do nothing, as on .NET; Mono reads row 0 and throws.
+    foreach (var v in new[] { M(t, "Edit"), c }) { var iv = v.Body.GetILProcessor(); var v0 = v.Body.Instructions[0];
+      foreach (var x in new[] { iv.Create(OpCodes.Ldarg_0), iv.Create(OpCodes.Ldfld, t.Fields.First(y => y.Name == "rows")), iv.Create(OpCodes.Ldlen), iv.Create(OpCodes.Brtrue, v0), iv.Create(OpCodes.Ret) }) iv.InsertBefore(v0, x); }
+    // The same table style added again is accepted, as on .NET; only another style with its mapping name is refused.
+    var gt = asm.MainModule.GetType("System.Windows.Forms.GridTableStylesCollection"); var ai = M(gt, "AddInternal"); var ia = ai.Body.GetILProcessor(); var a0 = ai.Body.Instructions[0];
+    foreach (var x in new[] { ia.Create(OpCodes.Ldarg_0), ia.Create(OpCodes.Ldfld, gt.Fields.First(y => y.Name == "items")), ia.Create(OpCodes.Ldarg_1),
+      ia.Create(OpCodes.Callvirt, asm.MainModule.ImportReference(typeof(System.Collections.ArrayList).GetMethod("Contains"))),
+      ia.Create(OpCodes.Brtrue, ai.Body.Instructions.First(y => y.OpCode == OpCodes.Throw).Next) }) ia.InsertBefore(a0, x);
+    // A form that its own Load closed is not made again when Mono's CreateControl, entered twice, goes on (.NET ends
+    // Application.Run quietly): Mono would set the menu of the destroyed window.
+    var oc = M(asm.MainModule.GetType("System.Windows.Forms.Form"), "OnCreateControl"); var io = oc.Body.GetILProcessor(); var o0 = oc.Body.Instructions[0];
+    foreach (var x in new[] { io.Create(OpCodes.Ldarg_0), io.Create(OpCodes.Call, M(asm.MainModule.GetType("System.Windows.Forms.Control"), "get_IsDisposed")),
+      io.Create(OpCodes.Brfalse, o0), io.Create(OpCodes.Ret) }) io.InsertBefore(o0, x);
     asm.Write(a[1]);
   }
 }

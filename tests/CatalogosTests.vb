@@ -243,9 +243,6 @@ Public Class CatalogosTests
             End Sub)
         Abrir(Of frmNom_ConsultarCiudades)(Sub() m.mnuRepCiu.PerformClick(),
             Sub(f)
-                ' Mono (not .NET) refuses to add the designer's table style a second time, so Load's grid fails: load it again without it.
-                f.grdCiudades.TableStyles.Clear()
-                GetType(frmNom_ConsultarCiudades).GetMethod("Exhibe_grid", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
                 Assert.Contains("615", Claves(Reporte(f.tbaPrincipal, 3)))
             End Sub)
         Ejecutar(BDNom, "DELETE FROM NomEmp WHERE NomEmp_Cve = '61501'")

@@ -46,12 +46,6 @@ Public Class MenuTests
     <Fact>
     Public Sub CadaElemento_AbreSuFormaEnSuModo()
         Dim m As frmNom_MenuPrincipal = Sesion()
-        ' Mono's DataGrid throws when an empty grid takes the focus: these lists get a row each.
-        Insertar(BDNom, "NomCiu", "NomCiu_Cve", "901", "NomCiu_Ciu", "CIUDAD MENU", "NomCiu_Edo", "ESTADO")
-        Insertar(BDNom, "NomVac", "NomVac_Cve", "90", "NomVac_Vac", 6)
-        Insertar(BDNom, "NomTac", "NomTac_Cla", "901", "NomTac_Dep", "901", "NomTac_Tip", "0", "NomTac_Pos", "01")
-        Insertar(BDNom, "NomPno", "NomPno_Fol", "90000000", "NomPno_Sta", "0", "NomPno_Mes", "03")
-        Insertar(BDNom, "NomPno", "NomPno_Fol", "90000001", "NomPno_Sta", "1", "NomPno_Mes", "03")
         Dim fallas As New List(Of String)
         For Each linea As String In Elementos
             Dim p() As String = linea.Split("|"c)

@@ -85,6 +85,20 @@ Public Class NominaGeneradaTests
         End Select
     End Sub
 
+    ''' <summary>A folio without payroll: the empty detail reaches the viewer with no rows.</summary>
+    <Fact>
+    Public Sub ReporteNomina_FolioSinNomina_LlegaAlVisorSinFilas()
+        Dim m As frmNom_MenuPrincipal = Sesion()
+        Dim rs As List(Of ReportDocument) = Nothing
+        Abrir(Of frmNom_ConsultarNomCdx)(Sub() m.mnuRepNom.PerformClick(),
+                                         Sub(f)
+                                             f.txtCve.Text = "00049999"
+                                             rs = Reportes(Sub() Pulsar(f.tbaPrincipal, 6))
+                                         End Sub)
+        Assert.NotEmpty(rs)
+        Assert.All(rs, Sub(r) Assert.Equal(0, r.DataSourceTable.Rows.Count))
+    End Sub
+
     ''' <summary>Runs accion and returns every report handed to the viewer meanwhile, closing each viewer.</summary>
     Friend Shared Function Reportes(accion As Action) As List(Of ReportDocument)
         Dim rs As New List(Of ReportDocument)
