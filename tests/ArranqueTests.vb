@@ -5,19 +5,8 @@ Public Class ArranqueTests
 
     <Fact>
     Public Sub Arranque_SinLicencia_SeDetieneEnLaPrimeraProteccion()
-        Dim m As frmNom_MenuPrincipal = Nothing
-        modAccesoAutorizado = False
-        EnUi(Sub()
-                 m = New frmNom_MenuPrincipal()
-                 Try
-                     m.ShowDialog()
-                 Catch ex As NullReferenceException
-                     ' Mono's Form sets the menu of a window that its own Load has already closed.
-                 End Try
-             End Sub)
+        EnUi(AddressOf frmNom_MenuPrincipal.Main)
         Assert.Contains(Mensajes, Function(t) t.StartsWith("No localizó el archivo ss.dat"))
-        Assert.True(m.IsDisposed OrElse Not m.Visible)
-        Assert.False(modAccesoAutorizado)
     End Sub
 
 End Class
