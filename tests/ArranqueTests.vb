@@ -20,4 +20,16 @@ Public Class ArranqueTests
         Assert.False(modAccesoAutorizado)
     End Sub
 
+    <Fact>
+    Public Sub Acceso_ElAdministradorDeLosScriptsEntra()
+        Preparar()
+        modstrCnnBDSEG = Cnn("BDSeg")
+        Abrir(Of frmNom_Acceso)(Sub() Call New frmNom_Acceso().ShowDialog(),
+                                Sub(f)
+                                    f.txtUsu.Text = "ADMIN" : f.txtPsw.Text = "ADMIN"
+                                    f.btnAceptar.PerformClick()
+                                End Sub)
+        Assert.Equal({"True", "ADMIN", "ADMINISTRADOR"}, {modPassword, modClaveUsuarioAcceso, modNombreUsuarioAcceso})
+    End Sub
+
 End Class

@@ -338,7 +338,7 @@ Public Class CatalogosTests
         Dim m As frmNom_MenuPrincipal = Sesion()
         Empleado("61800")
         ' The IMSS cap (25 UMAs) that txtSueInt checks against: the IMSS table row and the UMA of the parameters.
-        If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomIms WHERE NomIms_Cve = '0001'")) = 0 Then Insertar(BDNom, "NomIms", "NomIms_Cve", "0001", "NomIms_ToEm", 25D)
+        Ejecutar(BDNom, "UPDATE NomIms SET NomIms_ToEm = 25 WHERE NomIms_Cve = '0001'")
         mdecUma = 113.14D
         Ejecutar(BDNom, "DELETE FROM NomEmp WHERE NomEmp_Cve IN ('61800', '61801')")
         Ejecutar(BDNom, "DELETE FROM NomAbm WHERE NomAbm_Emp = '61801'")

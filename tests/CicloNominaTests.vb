@@ -130,9 +130,8 @@ Public Class CicloNominaTests
         Preparar()
         Datos()
         Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_Per = '03', NomPrm_SalMin = 113.14, NomPrm_SalMinDf = 278.80, NomPrm_FacDiaMes = 30.4, NomPrm_TipNom = 2, NomPrm_Ban = '13' WHERE NomPrm_Cve = '0001'")
-        Ejecutar(BDNom, "DELETE FROM NomIms WHERE NomIms_Cve = '0001'")
-        Insertar(BDNom, "NomIms", "NomIms_Cve", "0001", "NomIms_M3Em", 0.4D, "NomIms_EmDiEm", 0.25D, "NomIms_EmPeEm", 0.375D, "NomIms_IvEm", 0.625D,
-                 "NomIms_CvEm", 1.125D, "NomIms_ToEm", 25D, "NomIms_ToIv", 25D, "NomIms_ToIn", 25D, "NomIms_ToSa", 25D)
+        Ejecutar(BDNom, "UPDATE NomIms SET NomIms_M3Em = 0.4, NomIms_EmDiEm = 0.25, NomIms_EmPeEm = 0.375, NomIms_IvEm = 0.625, NomIms_CvEm = 1.125, " &
+                 "NomIms_ToEm = 25, NomIms_ToIv = 25, NomIms_ToIn = 25, NomIms_ToSa = 25 WHERE NomIms_Cve = '0001'")
         Dim m As frmNom_MenuPrincipal = Sesion()
         ' The main window's Load names the concepts the system defines (ordinary salary 01, ISPT 01, IMSS 02); Sesion skips Load.
         EnUi(Sub() GetType(frmNom_MenuPrincipal).GetMethod("ConceptosDefinidos_PorSistema", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, Nothing))

@@ -226,7 +226,6 @@ Public Class ConfiguracionTests
     <Fact>
     Public Sub Folios_Grabar_CambiaSoloElFolioEditado()
         Dim m As frmNom_MenuPrincipal = Sesion()
-        If Escalar(BDNom, "SELECT COUNT(*) FROM NomFol WHERE NomFol_Cve = '0001'") = 0 Then Insertar(BDNom, "NomFol", "NomFol_Cve", "0001")
         Dim intAnt As Object = Escalar(BDNom, "SELECT NomFol_07 FROM NomFol WHERE NomFol_Cve = '0001'")
         Dim intOtro As Object = Escalar(BDNom, "SELECT NomFol_08 FROM NomFol WHERE NomFol_Cve = '0001'")
         Try
@@ -391,7 +390,7 @@ Public Class ConfiguracionTests
         Ejecutar("master", "DROP DATABASE IF EXISTS " & bdNva)
         CrearBase(bdAnt, "BDNom.sql")
         Assert.Equal("False", New dllActualizaBDNom.ClaActBDNom().AutVerNom(Cnn(BDCnt), Cnn(bdAnt)))
-        Insertar(bdAnt, "NomPrm", "NomPrm_Cve", "0001", "NomPrm_Per", "12", "NomPrm_Ispt", "20")
+        Ejecutar(bdAnt, "UPDATE NomPrm SET NomPrm_Per = '12', NomPrm_Ispt = '20' WHERE NomPrm_Cve = '0001'")
         Insertar(bdAnt, "NomPue", "NomPue_Cve", "910", "NomPue_Des", "PUESTO DEL CIERRE")
         Insertar(bdAnt, "NomEmp", "NomEmp_Cve", "91001", "NomEmp_Nom", "EMPLEADO CIERRE", "NomEmp_StaBaj", "0")
         Insertar(bdAnt, "NomCon", "NomCon_Cve", "0", "NomCon_Pos", "01", "NomCon_Des", "SUELDO", "NomCon_Vec", New String("0"c, 100))

@@ -119,8 +119,9 @@ Public Module Entorno
     End Sub
 
     ''' <summary>
-    ''' Once a run: the stand-in, the three databases from the shipped scripts, BDNom brought to step 47 by
-    ''' 001, the SAT catalogue files where 001 reads them, and the rows the start and the login read.
+    ''' Once a run: the stand-in, the three databases from the shipped scripts with the rows the start and the
+    ''' login read, BDNom brought to step 47 by 001, the SAT catalogue files where 001 reads them, and the
+    ''' company's month, RFC and document type as the settings screens set them.
     ''' </summary>
     Public Sub Preparar()
         If bolPreparado Then Return
@@ -146,13 +147,7 @@ Public Module Entorno
         CrearBase(BDCnt, "BDCnt.sql")
         Dim resultado As String = New dllActualizaBDNom.ClaActBDNom().AutVerNom(Cnn(BDCnt), Cnn(BDNom))
         If resultado <> "False" Then Throw New InvalidOperationException("AutVerNom: " & resultado)
-        Insertar("BDSeg", "SegUsuarios", "SegUsuarios_Clave", "ADMIN", "SegUsuarios_Nombre", "ADMINISTRADOR",
-                 "SegUsuarios_Password", "CLAVE", "SegUsuarios_Status", "1")
-        Insertar("BDSeg", "SegOpciones", "SegOpciones_ClaveUsuarioSistema", "ADMIN06", "SegOpciones_Nombre", "ADMINISTRADOR",
-                 "SegOpciones_VectorOpciones", New String("1"c, 105) & "0")
-        Insertar("BDSeg", "SegAnos", "SegAnos_Clave", "0001", "SegAnos_VectorAnos", New String(" "c, 20) & Ano)
-        Insertar(BDNom, "NomPrm", "NomPrm_Cve", "0001", "NomPrm_Per", "03", "NomPrm_Rfc", "EPR010101AAA", "NomPrm_ArcExt", "1",
-                 "NomPrm_VecEsp", New String("0"c, 20))
+        Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_Per = @p0, NomPrm_Rfc = @p1, NomPrm_ArcExt = @p2 WHERE NomPrm_Cve = '0001'", "03", "EPR010101AAA", "1")
         bolPreparado = True
     End Sub
 

@@ -131,7 +131,6 @@ Public Class NominaGeneradaTests
                                        New String() {"2144", "AHORRO DEL PERSONAL"}, New String() {"1102", "BANCOS"}, New String() {"1150", "SUBSIDIO AL EMPLEO"}}
                 Insertar(BDCnt, "CntCat", "CntCat_Clave", c(0), "CntCat_Nom", c(1))
             Next
-            Insertar(BDCnt, "CntPrm", "CntPrm_Cve", "0001", "CntPrm_Nom", "CONTABILIDAD", "CntPrm_VecAud", "000000000000")
             Insertar(BDCnt, "CntTipPol", "CntTipPol_Clave", "PD", "CntTipPol_Des", "POLIZA DE DIARIO")
         End If
         Ejecutar(BDNom, "UPDATE NomBan SET NomBan_CtaCnt = '1102' WHERE NomBan_Num = '13'")

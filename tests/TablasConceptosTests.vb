@@ -200,7 +200,6 @@ Public Class TablasConceptosTests
     <Fact>
     Public Sub PorcentajesImss_GrabaLaFilaYElReporteLlegaAlVisor()
         Dim m As frmNom_MenuPrincipal = Inicio()
-        If Escalar(BDNom, "SELECT COUNT(*) FROM NomIms WHERE NomIms_Cve = '0001'") = 0 Then Insertar(BDNom, "NomIms", "NomIms_Cve", "0001")
         Ventana(Of frmNom_AltaPorImss)(Sub() m.mnuAltPorImss.PerformClick(),
             Sub(f)
                 f.txtRtPa.Text = "0.54355" : Llamar(f, "txtRtPa_LostFocus", f.txtRtPa, EventArgs.Empty)
@@ -469,7 +468,6 @@ Public Class TablasConceptosTests
         If Escalar(BDNom, "SELECT COUNT(*) FROM NomEmp WHERE NomEmp_Cve = '90012'") = 0 Then
             Insertar(BDNom, "NomEmp", "NomEmp_Cve", "90012", "NomEmp_Nom", "JUAN", "NomEmp_ApePat", "PEREZ", "NomEmp_ApeMat", "LOPEZ", "NomEmp_StaBaj", "0")
         End If
-        If Escalar(BDNom, "SELECT COUNT(*) FROM NomFol WHERE NomFol_Cve = '0001'") = 0 Then Insertar(BDNom, "NomFol", "NomFol_Cve", "0001")
     End Sub
 
     Private Shared Function Folio(strSerie As String) As Integer
@@ -482,7 +480,7 @@ Public Class TablasConceptosTests
         EmpleadoYFolios()
         Concepto("1", "88", "PRESTAMO PRUEBA")
         Ejecutar(BDNom, "UPDATE NomCon SET NomCon_Tip = '1', NomCon_Fol = '24' WHERE NomCon_Cve = '1' AND NomCon_Pos = '88'")
-        Dim intFol As Integer = Folio("24") + 1
+        Const intFol As Integer = 1 ' the first of its series on the shipped NomFol row
         Dim strCve As String = "24" & intFol.ToString("00000000")
         Ventana(Of frmNom_AltaPrestamos)(Sub() m.mnuAltPrestamos.PerformClick(),
             Sub(f)

@@ -8,6 +8,9 @@ CntPrm_Cve char(4) NOT NULL PRIMARY KEY,
 CntPrm_Nom char(80),
 CntPrm_VecAud char(12))
 GO
+-- The row '0001' that the payroll reads; no month audited.
+INSERT INTO CntPrm VALUES ('0001', '', '000000000000')
+GO
 CREATE TABLE CntCat (
 CntCat_Clave varchar(19) NOT NULL PRIMARY KEY,
 CntCat_Nom char(100))

@@ -1,4 +1,5 @@
--- BDNom: base schema before step 1 of ClaActBDNom (NomVersion seeded so that AutVerNom runs its 47 steps).
+-- BDNom: base schema before step 1 of ClaActBDNom (NomVersion seeded so that AutVerNom runs its 47 steps), with the
+-- rows '0001' of NomPrm, NomFol and NomIms that the program only reads and updates.
 CREATE TABLE NomVersion (NomVersion_Vector char(100))
 GO
 INSERT INTO NomVersion VALUES ('00000000000000000000000000000000000000000000000')
@@ -69,6 +70,9 @@ NomPrm_SueIni decimal(18,2),
 NomPrm_SueInc decimal(18,2),
 NomPrm_SueFac decimal(18,2))
 GO
+INSERT INTO NomPrm VALUES ('0001', '01', '', '', '', '', 1, '', '', '', '', '', 0, 0, '', '', '', '', '', '', '', '0', '', 0, 0, '20260101', 0,
+'', '', '', '', '', 0, '', '', '', '', '', '', 0, 0, 0, 0, 0, 0, 0, '', '0', 0, '', '', '', '', '', '', '', '', '', '0', 0, '', 0, 0, 0)
+GO
 CREATE TABLE NomFol (
 NomFol_Cve char(4) NOT NULL PRIMARY KEY,
 NomFol_01 int, NomFol_02 int, NomFol_03 int, NomFol_04 int, NomFol_05 int,
@@ -76,6 +80,8 @@ NomFol_06 int, NomFol_07 int, NomFol_08 int, NomFol_09 int, NomFol_10 int,
 NomFol_11 int, NomFol_12 int, NomFol_13 int, NomFol_14 int, NomFol_15 int,
 NomFol_16 int, NomFol_17 int, NomFol_18 int, NomFol_19 int, NomFol_20 int,
 NomFol_21 int, NomFol_22 int, NomFol_23 int, NomFol_24 int, NomFol_25 int)
+GO
+INSERT INTO NomFol VALUES ('0001', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0)
 GO
 CREATE TABLE NomEmp (
 NomEmp_Cve char(5) NOT NULL PRIMARY KEY,
@@ -218,6 +224,8 @@ NomIms_GuPa decimal(18,4), NomIms_GuEm decimal(18,4), NomIms_GuGo decimal(18,4),
 NomIms_CvPa decimal(18,4), NomIms_CvEm decimal(18,4), NomIms_CvGo decimal(18,4),
 NomIms_RePa decimal(18,4), NomIms_ReEm decimal(18,4), NomIms_ReGo decimal(18,4),
 NomIms_ToEm decimal(18,4), NomIms_ToIv decimal(18,4), NomIms_ToIn decimal(18,4), NomIms_ToSa decimal(18,4))
+GO
+INSERT INTO NomIms VALUES ('0001', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0)
 GO
 CREATE TABLE NomCon (
 NomCon_Con int PRIMARY KEY IDENTITY,
