@@ -130,12 +130,7 @@ Public Class ConfiguracionTests
     <Fact>
     Public Sub Parametros_CatalogosSat_SeRecarganDeSusArchivos()
         Dim m As frmNom_MenuPrincipal = Sesion()
-        Dim dir As String = Path.Combine(Trabajo, "pf", "Sistemas SIERRA", "Nomina", "CatSat")
-        Directory.CreateDirectory(dir)
-        Dim origen As String = Path.Combine(Raiz, "002_WelveTor", "db", "CatSat")
-        For Each n As String In {"c_TipoPercepcion.csv", "c_TipoDeduccion.csv"}
-            File.WriteAllLines(Path.Combine(dir, n), File.ReadAllLines(Path.Combine(origen, n)).Skip(4).Where(Function(l) l.Trim <> ""))
-        Next
+        Dim dir As String = Path.Combine(Raiz, "002_WelveTor", "db", "ActualizarCatalogosSat")
         Dim copias As New Dictionary(Of String, DataTable)
         For Each tabla As String In {"NomSatPer", "NomSatDed", "NomSatBan"}
             copias(tabla) = Consulta(BDNom, "SELECT * FROM " & tabla)
@@ -150,7 +145,7 @@ Public Class ConfiguracionTests
                                                f.cmbTabla.SelectedIndex = 7
                                                f.btnCrearTabla.PerformClick()
                                            End Sub)
-            ' Button 12 reads every line after the heading.
+            ' Button 12 reads every line after the heading of the shipped files (Entorno installs them).
             Assert.Equal(File.ReadAllLines(Path.Combine(dir, "c_TipoPercepcion.csv")).Length - 1, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomSatPer")))
             Assert.Equal(File.ReadAllLines(Path.Combine(dir, "c_TipoDeduccion.csv")).Length - 1, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomSatDed")))
             Assert.Equal("Sueldos Salarios Rayas y Jornales", CStr(Escalar(BDNom, "SELECT NomSatPer_Nom FROM NomSatPer WHERE NomSatPer_Cve = '001'")).Trim)

@@ -120,8 +120,8 @@ Public Module Entorno
 
     ''' <summary>
     ''' Once a run: the stand-in, the three databases from the shipped scripts with the rows the start and the
-    ''' login read, BDNom brought to step 47 by 001, the SAT catalogue files where 001 reads them, and the
-    ''' company's month, RFC and document type as the settings screens set them.
+    ''' login read, BDNom brought to step 47 by 001, the shipped SAT catalogue files where 001 and Parámetros
+    ''' read them, and the company's month, RFC and document type as the settings screens set them.
     ''' </summary>
     Public Sub Preparar()
         If bolPreparado Then Return
@@ -133,10 +133,12 @@ Public Module Entorno
         End Try
         Directory.CreateDirectory(Trabajo)
         Dim pf As String = Path.Combine(Trabajo, "pf")
-        For Each carpeta As String In {"Empresa Ejemplo", "Software Ejemplo"}
-            Dim destino As String = Path.Combine(pf, carpeta, "Nomina", "CatSat")
+        ' The maker's folder (modPathDirSie, strDirSie in Parámetros) holds the files that Actualizar catálogos SAT reads.
+        For Each par As String() In {New String() {"Empresa Ejemplo", "CatSat"}, New String() {"Software Ejemplo", "CatSat"},
+                                     New String() {modPathDirSie.TrimStart("\"c), "ActualizarCatalogosSat"}}
+            Dim destino As String = Path.Combine(pf, par(0), "Nomina", "CatSat")
             Directory.CreateDirectory(destino)
-            For Each f As String In Directory.GetFiles(Path.Combine(Raiz, "002_WelveTor", "db", "CatSat"))
+            For Each f As String In Directory.GetFiles(Path.Combine(Raiz, "002_WelveTor", "db", par(1)))
                 File.Copy(f, Path.Combine(destino, Path.GetFileName(f)), True)
             Next
         Next
