@@ -130,12 +130,7 @@ Public Class ConfiguracionTests
     <Fact>
     Public Sub Parametros_CatalogosSat_SeRecarganDeSusArchivos()
         Dim m As frmNom_MenuPrincipal = Sesion()
-        Dim dir As String = Path.Combine(Trabajo, "pf", "Sistemas SIERRA", "Nomina", "CatSat")
-        Directory.CreateDirectory(dir)
-        Dim origen As String = Path.Combine(Raiz, "002_WelveTor", "db", "CatSat")
-        For Each n As String In {"c_TipoPercepcion.csv", "c_TipoDeduccion.csv"}
-            File.WriteAllLines(Path.Combine(dir, n), File.ReadAllLines(Path.Combine(origen, n)).Skip(4).Where(Function(l) l.Trim <> ""))
-        Next
+        Dim dir As String = Path.Combine(Raiz, "002_WelveTor", "db", "ActualizarCatalogosSat")
         Dim copias As New Dictionary(Of String, DataTable)
         For Each tabla As String In {"NomSatPer", "NomSatDed", "NomSatBan"}
             copias(tabla) = Consulta(BDNom, "SELECT * FROM " & tabla)
@@ -150,7 +145,7 @@ Public Class ConfiguracionTests
                                                f.cmbTabla.SelectedIndex = 7
                                                f.btnCrearTabla.PerformClick()
                                            End Sub)
-            ' Button 12 reads every line after the heading.
+            ' Button 12 reads every line after the heading of the shipped files (Entorno installs them).
             Assert.Equal(File.ReadAllLines(Path.Combine(dir, "c_TipoPercepcion.csv")).Length - 1, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomSatPer")))
             Assert.Equal(File.ReadAllLines(Path.Combine(dir, "c_TipoDeduccion.csv")).Length - 1, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomSatDed")))
             Assert.Equal("Sueldos Salarios Rayas y Jornales", CStr(Escalar(BDNom, "SELECT NomSatPer_Nom FROM NomSatPer WHERE NomSatPer_Cve = '001'")).Trim)
@@ -226,7 +221,6 @@ Public Class ConfiguracionTests
     <Fact>
     Public Sub Folios_Grabar_CambiaSoloElFolioEditado()
         Dim m As frmNom_MenuPrincipal = Sesion()
-        If Escalar(BDNom, "SELECT COUNT(*) FROM NomFol WHERE NomFol_Cve = '0001'") = 0 Then Insertar(BDNom, "NomFol", "NomFol_Cve", "0001")
         Dim intAnt As Object = Escalar(BDNom, "SELECT NomFol_07 FROM NomFol WHERE NomFol_Cve = '0001'")
         Dim intOtro As Object = Escalar(BDNom, "SELECT NomFol_08 FROM NomFol WHERE NomFol_Cve = '0001'")
         Try
@@ -392,7 +386,7 @@ Public Class ConfiguracionTests
         Ejecutar("master", "DROP DATABASE IF EXISTS " & bdNva)
         CrearBase(bdAnt, "BDNom.sql")
         Assert.Equal("False", New dllActualizaBDNom.ClaActBDNom().AutVerNom(Cnn(BDCnt), Cnn(bdAnt)))
-        Insertar(bdAnt, "NomPrm", "NomPrm_Cve", "0001", "NomPrm_Per", "12", "NomPrm_Ispt", "20")
+        Ejecutar(bdAnt, "UPDATE NomPrm SET NomPrm_Per = '12', NomPrm_Ispt = '20' WHERE NomPrm_Cve = '0001'")
         Insertar(bdAnt, "NomPue", "NomPue_Cve", "910", "NomPue_Des", "PUESTO DEL CIERRE")
         Insertar(bdAnt, "NomEmp", "NomEmp_Cve", "91001", "NomEmp_Nom", "EMPLEADO CIERRE", "NomEmp_StaBaj", "0")
         Insertar(bdAnt, "NomCon", "NomCon_Cve", "0", "NomCon_Pos", "01", "NomCon_Des", "SUELDO", "NomCon_Vec", New String("0"c, 100))
