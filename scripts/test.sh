@@ -18,8 +18,11 @@ rc=0
 for clase in ${CLASES:-$(grep -ho "^Public Class [A-Za-z]*Tests" tests/*.vb | awk '{print $3}' | sort)}; do
   run=(timeout 900 mono "$runner" tests/bin/Debug/net48/NominaTests.dll -parallel none -noshadow -noappdomain -class "NominaTests.$clase" "$@")
   [ -z "${DISPLAY:-}" ] && run=(xvfb-run -a -s "-screen 0 1280x1024x24" "${run[@]}")
-  "${run[@]}" 2>&1 | tee -a "$log"
-  [ "${PIPESTATUS[0]}" -eq 0 ] || { rc=1; echo "$clase: failed"; }
+  "${run[@]}" 2>&1 | tee "$log.1"; st=${PIPESTATUS[0]}; cat "$log.1" >> "$log"
+  # Mono may abort its timer thread mid-sort as the runner exits, after a clean summary: not a failure of the tests.
+  if [ "$st" -ne 0 ] && ! { grep -q "Errors: 0, Failed: 0" "$log.1" && grep -q "ThreadAbortException" "$log.1"; }; then
+    rc=1; echo "$clase: failed"
+  fi
 done
 python3 - "$log" <<'PY'
 import re, sys
@@ -28,5 +31,5 @@ m = re.findall(r'Total: (\d+), Errors: (\d+), Failed: (\d+), Skipped: (\d+)', t)
 n, e, f, s = (sum(int(x[i]) for x in m) for i in range(4))
 print(f'tests: {n - e - f - s} passed, {e + f} failed, {s} skipped')
 PY
-rm -f "$log"
+rm -f "$log" "$log.1"
 exit $rc

@@ -15,7 +15,8 @@ Public Class Tds
 
     Public Sub New(c As TcpClient)
         ns = c.GetStream()
-        ses.Spid = Threading.Interlocked.Increment(ultimoSpid)
+        ' Session numbers are a smallint from 51 up, taken again once they run out, as SQL Server reuses them.
+        ses.Spid = 51 + (Threading.Interlocked.Increment(ultimoSpid) - 51) Mod 32000
     End Sub
 
     Public Sub Atender()
