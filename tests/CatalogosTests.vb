@@ -5,7 +5,7 @@ Imports WelveTor
 Public Class CatalogosTests
 
     ''' <summary>Like Abrir, from the UI thread: for a dialog that disparar opens modally inside another window.</summary>
-    Private Shared Function Dentro(Of T As Form)(disparar As Action, Optional accion As Action(Of T) = Nothing) As T
+    Friend Shared Function Dentro(Of T As Form)(disparar As Action, Optional accion As Action(Of T) = Nothing) As T
         Dim hallado As T = Nothing
         Dim fallo As Exception = Nothing
         Dim tmr As New Timer With {.Interval = 100}

@@ -14,7 +14,7 @@ Public Class MenuTests
         "mnuAltIncap|frmNom_AltaIncapacidades|", "mnuAltCalcPtu|frmNom_CalcularPtu|", "mnuAltCalIsptFav|frmNom_CalcularIspt|",
         "mnuAltCarta|frmNom_ConsultarCartas|modStaRep=0",
         "mnuAltHist|frmNom_AltaHistorial|modStaRep=0 mBan=0", "mnuAltCurVit|frmNom_AltaHistorial|modStaRep=0 mBan=1",
-        "mnuAltCont|frmNom_AltaHistorial|modStaRep=0 mBan=6", "mnuRepHist|frmNom_AltaHistorial|modStaRep=1 mBan=0",
+        "mnuAltCont|frmNom_AltaConcCont2|modStaRep=0", "mnuRepHist|frmNom_AltaHistorial|modStaRep=1 mBan=0",
         "mnuRepCurVi|frmNom_AltaHistorial|modStaRep=1 mBan=1", "mnuRepCred|frmNom_AltaHistorial|modStaRep=1 mBan=2",
         "mnuTarjTie|frmNom_AltaHistorial|modStaRep=1 mBan=3", "mnuRepTarEti|frmNom_AltaHistorial|modStaRep=1 mBan=4",
         "mnuRepTarjeton|frmNom_AltaHistorial|modStaRep=1 mBan=5",

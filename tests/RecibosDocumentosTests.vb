@@ -67,14 +67,11 @@ Public Class RecibosDocumentosTests
         Return m
     End Function
 
-    ''' <summary>A letter, a contract with clauses 1 and 3, Word documents as .rtf and the documents folder of this class.</summary>
+    ''' <summary>A letter, Word documents as .rtf and the documents folder of this class.</summary>
     Private Shared Function SesionDocumentos() As frmNom_MenuPrincipal
         Nomina()
-        If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomCto WHERE NomCto_Cve = '141'")) = 0 Then
+        If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomRep WHERE NomRep_Cve = '141'")) = 0 Then
             Insertar(BDNom, "NomRep", "NomRep_Cve", "141", "NomRep_Des", "CARTA 14 RECOMENDACION")
-            Insertar(BDNom, "NomCto", "NomCto_Cve", "141", "NomCto_Des", "CONTRATO 14 INDETERMINADO")
-            Insertar(BDNom, "NomCt2", "NomCt2_Cve", "141", "NomCt2_Pos", "01", "NomCt2_Nom", "PRIMERA", "NomCt2_Des", "CLAUSULA UNO")
-            Insertar(BDNom, "NomCt2", "NomCt2_Cve", "141", "NomCt2_Pos", "03", "NomCt2_Nom", "TERCERA", "NomCt2_Des", "CLAUSULA TRES")
         End If
         Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_ArcExt = '0', NomPrm_PathWord = '' WHERE NomPrm_Cve = '0001'")
         Dim m As frmNom_MenuPrincipal = Sesion()
@@ -255,7 +252,6 @@ Public Class RecibosDocumentosTests
     <InlineData("mnuRepHist", "Historial", "Historial")>
     <InlineData("mnuAltCurVit", "CurriculumVitae", "Curriculum")>
     <InlineData("mnuRepCurVi", "CurriculumVitae", "Curriculum")>
-    <InlineData("mnuAltCont", "Contratos", "Contrato")>
     Public Sub DocumentoWord_SeCopiaDeLaPlantillaParaElEmpleado(menu As String, carpeta As String, prefijo As String)
         Dim m As frmNom_MenuPrincipal = SesionDocumentos()
         Dim plantillas As String = Path.Combine(Trabajo, "pf", "Nortesoft", "Nomina", carpeta)
@@ -337,24 +333,6 @@ Public Class RecibosDocumentosTests
         Assert.Equal({"CARTA 14 RECOMENDACION"}, Filas(rpt, "aDes"))
     End Sub
 
-    ''' <summary>The contract prints each clause at its position; positions without a clause stay blank.</summary>
-    <Fact>
-    Public Sub Contrato_ClausulasEnSuPosicion()
-        Dim m As frmNom_MenuPrincipal = SesionDocumentos()
-        Dim rpt As ReportDocument = Nothing
-        ReportDocument.PrintLog.Clear()
-        Abrir(Of frmNom_ConsultarContratos)(Sub() m.mnuRepCont.PerformClick(),
-            Sub(f)
-                f.txtNombre.Text = "CONTRATO 14"
-                f.chkImp.Checked = True
-                Pulsar(f.tbaPrincipal, 8)
-                rpt = Campo(Of frmNom_ImpReportes)(f, "frmImp").Reporte
-            End Sub)
-        Assert.Equal({"Contrato000|1|False|0|0"}, ReportDocument.PrintLog.ToArray())
-        Dim par = rpt.DataDefinition.ParameterFields
-        Assert.Equal({"CLAUSULA UNO", "", "CLAUSULA TRES", ""}, {par("L01").CurrentValue, par("L02").CurrentValue, par("L03").CurrentValue, par("L04").CurrentValue})
-    End Sub
-
     ''' <summary>The digitised documents of the chosen employee and type: one file opens with its program, none is told.</summary>
     <Fact>
     Public Sub DocumentosDigitalizados_AbreElDelEmpleado()
@@ -385,41 +363,46 @@ Public Class RecibosDocumentosTests
     End Sub
 
     ''' <summary>
-    ''' A contract and its clauses, in the two forms that keep them (no menu item opens them: mnuAltCont opens the
-    ''' employee's Word contract): frmNom_AltaCont writes NomCto, frmNom_AltaConcCont2 writes NomCt2 and prints it.
+    ''' Altas > Contratos de trabajo: the contract is added from the key's context menu (frmNom_AltaCont) and its clauses
+    ''' 1 and 3 registered in the grid and saved; Reportes > Contratos lists it and prints each clause at its position.
     ''' </summary>
     <Fact>
-    Public Sub Contrato_AltaYClausulasSeGrabanEImprimen()
-        SesionDocumentos()
+    Public Sub Contrato_AltaConDosClausulasSeListaEImprime()
+        Dim m As frmNom_MenuPrincipal = SesionDocumentos()
         Ejecutar(BDNom, "DELETE FROM NomCt2 WHERE NomCt2_Cve = '143'")
         Ejecutar(BDNom, "DELETE FROM NomCto WHERE NomCto_Cve = '143'")
-        Abrir(Of frmNom_AltaCont)(Sub() Call New frmNom_AltaCont().ShowDialog(),
+        Abrir(Of frmNom_AltaConcCont2)(Sub() m.mnuAltCont.PerformClick(),
             Sub(f)
+                CatalogosTests.Dentro(Of frmNom_AltaCont)(Sub() f.mnuAltCto.PerformClick(),
+                    Sub(a)
+                        a.txtCve.Text = "143"
+                        a.txtDesc.Text = "CONTRATO 14 EVENTUAL"
+                        Pulsar(a.tbaPrincipal, 8)
+                    End Sub)
                 f.txtCve.Text = "143"
-                f.txtDesc.Text = "CONTRATO 14 EVENTUAL"
-                Pulsar(f.tbaPrincipal, 8)
+                For Each c As String() In {({"0", "PRIMERA", "CLAUSULA UNO"}), ({"2", "TERCERA", "CLAUSULA TRES"})}
+                    f.cmbNum.SelectedIndex = CInt(c(0))
+                    f.txtNom.Text = c(1)
+                    f.txtDes.Text = c(2)
+                    ' Enter in the description registers the clause in the grid, as the user does.
+                    GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.txtDes, {New KeyEventArgs(Keys.Enter)})
+                Next
+                Pulsar(f.tbaPrincipal, 2)
             End Sub)
         Assert.Equal("CONTRATO 14 EVENTUAL", CStr(Escalar(BDNom, "SELECT NomCto_Des FROM NomCto WHERE NomCto_Cve = '143'")).Trim())
         Dim rpt As ReportDocument = Nothing
-        Abrir(Of frmNom_AltaConcCont2)(Sub() Call New frmNom_AltaConcCont2().ShowDialog(),
+        ReportDocument.PrintLog.Clear()
+        Abrir(Of frmNom_ConsultarContratos)(Sub() m.mnuRepCont.PerformClick(),
             Sub(f)
-                f.txtCve.Text = "143"
-                f.cmbNum.SelectedIndex = 1
-                f.txtNom.Text = "SEGUNDA"
-                f.txtDes.Text = "CLAUSULA DOS"
-                ' Enter in the description registers the clause in the grid, as the user does.
-                GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.txtDes, {New KeyEventArgs(Keys.Enter)})
-                Pulsar(f.tbaPrincipal, 2)
-                f.txtCve.Text = ""
-                f.txtCve.Text = "143"
+                f.txtNombre.Text = "CONTRATO 14 EVENTUAL"
+                Assert.Equal({"143"}, Campo(Of DataView)(f, "davGpo").Cast(Of DataRowView).Select(Function(r) CStr(r("aCve")).Trim).ToArray())
                 f.chkImp.Checked = True
-                Pulsar(f.tbaPrincipal, 6)
+                Pulsar(f.tbaPrincipal, 8)
                 rpt = Campo(Of frmNom_ImpReportes)(f, "frmImp").Reporte
             End Sub)
-        Dim t As DataTable = Consulta(BDNom, "SELECT NomCt2_Pos, NomCt2_Nom, NomCt2_Des FROM NomCt2 WHERE NomCt2_Cve = '143'")
-        Assert.Equal({"02|SEGUNDA|CLAUSULA DOS"}, t.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray.Select(Function(x) CStr(x).Trim))).ToArray())
+        Assert.Equal({"Contrato000|1|False|0|0"}, ReportDocument.PrintLog.ToArray())
         Dim par = rpt.DataDefinition.ParameterFields
-        Assert.Equal({"", "CLAUSULA DOS"}, {par("L01").CurrentValue, par("L02").CurrentValue})
+        Assert.Equal({"CLAUSULA UNO", "", "CLAUSULA TRES", ""}, {par("L01").CurrentValue, par("L02").CurrentValue, par("L03").CurrentValue, par("L04").CurrentValue})
     End Sub
 
     ''' <summary>The vacation request: the days the table gives for the years worked, less the vacation days paid.</summary>

@@ -162,11 +162,10 @@ Partial Public Class frmNom_MenuPrincipal
     End Sub
 
     Private Sub mnuAltCont_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAltCont.Click
-        Dim frm As frmNom_AltaHistorial
+        Dim frm As frmNom_AltaConcCont2
         Cursor.Current = Cursors.WaitCursor
-        frm = New frmNom_AltaHistorial
+        frm = New frmNom_AltaConcCont2
         modStaRep = 0
-        mBan = 6
         frm.ShowDialog()
         Cursor.Current = Cursors.Default
     End Sub
