@@ -323,7 +323,7 @@ Public Class ConfiguracionTests
                                     End Sub)
         Assert.Equal("EMPLEADOS POR BANCO", CStr(Escalar(BDNom, "SELECT NomRep_Des FROM NomRep WHERE NomRep_Cve = '910'")).Trim)
         Respuestas.Enqueue("Yes")
-        AbrirL(Of frmNom_AltaRepPer)(Sub() m.mnuRepPer.PerformClick(),
+        AbrirL(Of frmNom_AltaRepPer)(Sub() m.mnuAltRepPer.PerformClick(),
                                     Sub(f)
                                         f.txtCve.Text = "910"
                                         Assert.Equal("EMPLEADOS POR BANCO", f.txtDesc.Text)
@@ -331,6 +331,17 @@ Public Class ConfiguracionTests
                                     End Sub)
         Assert.Equal(0, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomRep WHERE NomRep_Cve = '910'")))
         Assert.True(Bitacora("Alta: Reporte personalizado, 910") > 0)
+    End Sub
+
+    <Fact>
+    Public Sub ReportePersonalizado_ElReporteLlevaLosReportesAlVisor()
+        Dim m As frmNom_MenuPrincipal = Sesion()
+        Ejecutar(BDNom, "DELETE FROM NomRep WHERE NomRep_Cve = '911'")
+        Insertar(BDNom, "NomRep", "NomRep_Cve", "911", "NomRep_Des", "EMPLEADOS POR PUESTO")
+        Dim rpt = AbrirL(Of frmNom_ImpReportes)(Sub() m.mnuRepPer.PerformClick()).Reporte
+        Assert.Equal("cyrRepPer", rpt.ReportName())
+        Assert.Contains("911|EMPLEADOS POR PUESTO", rpt.DataSourceTable.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("aCve")).Trim & "|" & CStr(r("aDes")).Trim))
+        Assert.True(Bitacora("Reporte: Reportes personalizados.") > 0)
     End Sub
 
     <Fact>

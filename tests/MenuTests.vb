@@ -30,7 +30,7 @@ Public Class MenuTests
         "mnuRepTabAguVac|frmNom_ConsultarTabVacAgu|", "mnuRepTabAplCon|frmNom_ConsultarTabAplCon|",
         "mnuRepConIngDed|frmNom_ConsultarConceptos|", "mnuRepConDem|frmNom_ConsultarConceptosDem|",
         "mnuRepDecAnual|frmNom_ConsultarDecAnual|", "mnuRepPrest|frmNom_ConsultarPrestamos|",
-        "mnuRepAho|frmNom_ConsultarAhorros|", "mnuRepPer|frmNom_AltaRepPer|",
+        "mnuRepAho|frmNom_ConsultarAhorros|",
         "mnuRepAntig|frmNom_ConsultarAntiguedad|modStaRep=1 modTipRep=0", "mnuRepOnom|frmNom_ConsultarAntiguedad|modStaRep=1 modTipRep=1",
         "mnuRepVac|frmNom_ConsultarAntiguedad|modStaRep=1 modTipRep=2 mVac=0", "mnuRepCalcVac|frmNom_ConsultarAntiguedad|modStaRep=1 modTipRep=2 mVac=1",
         "mnuRepAgu|frmNom_ConsultarAguinaldos2|modStaRep=1 modTipRep=3",

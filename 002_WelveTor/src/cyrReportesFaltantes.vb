@@ -400,3 +400,10 @@ Public Class cyrCenCosto
     Public Overrides Property NewGenerator As Boolean = True
     Public Overrides Property FullResourceName As String = "WelveTor.cyrCenCosto.rpt"
 End Class
+
+Public Class cyrRepPer
+    Inherits ReportClass
+    Public Overrides Property ResourceName As String = "cyrRepPer.rpt"
+    Public Overrides Property NewGenerator As Boolean = True
+    Public Overrides Property FullResourceName As String = "WelveTor.cyrRepPer.rpt"
+End Class

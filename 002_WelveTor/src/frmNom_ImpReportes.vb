@@ -75,6 +75,7 @@ Public Class frmNom_ImpReportes
             Case 14 : Return New cyrTabAplCon
             Case 15 : Return New cyrPorcImss
             Case 16 : Return New cyrPatrones
+            Case 17 : Return New cyrRepPer
             Case 19 : Return New cyrEmpleadosCla
             Case 20 : Return New cyrTablaSubEmp
             Case 21 : Return New cyrPreNominab

@@ -200,10 +200,21 @@ Partial Public Class frmNom_MenuPrincipal
     End Sub
 
     Private Sub mnuRepPer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuRepPer.Click
-        Dim frm As frmNom_AltaRepPer
+        Dim dasRep As New DataSet
+        Dim dapRep As New SqlClient.SqlDataAdapter("SELECT * FROM vwRep ORDER BY aCve", modstrcnnBDNom)
         Cursor.Current = Cursors.WaitCursor
-        frm = New frmNom_AltaRepPer
-        frm.ShowDialog()
+        Try
+            dapRep.Fill(dasRep, "tblRep")
+            modRep = 17
+            modDataView = dasRep.Tables("tblRep").DefaultView
+            Dim frmImp As New frmNom_ImpReportes
+            frmImp.ShowDialog()
+            strTipo = "R"
+            strActividad = "Reporte: Reportes personalizados."
+            Registra_seguridad()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+        End Try
         Cursor.Current = Cursors.Default
     End Sub
 
