@@ -212,13 +212,18 @@ Public Class TablasConceptosTests
         Assert.Equal(0.5436D, CDec(r("NomIms_RtPa")))
         Assert.Equal(1.125D, CDec(r("NomIms_CvEm")))
         Assert.Equal(25D, CDec(r("NomIms_ToSa")))
-        Dim rpt As ReportDocument = Nothing
-        Ventana(Of frmNom_ConsultarPorcImss)(Sub() m.mnuRepPorImss.PerformClick(),
-            Sub(f)
-                Assert.Equal("1.1250", f.txtCvEm.Text)
-                rpt = Reporte(Sub() Pulsar(f.tbaPrincipal, 2))
-            End Sub)
-        Assert.Equal("cyrPorcImss", rpt.ReportName())
+        ' The report reads NomIms, not the view a new session (Module1) or an earlier report (the vacation table) left.
+        For Each anterior As DataView In {New DataView, Consulta(BDNom, "SELECT * FROM vwVac").DefaultView}
+            modDataView = anterior
+            Dim rpt As ReportDocument = Nothing
+            Ventana(Of frmNom_ConsultarPorcImss)(Sub() m.mnuRepPorImss.PerformClick(),
+                Sub(f)
+                    Assert.Equal("1.1250", f.txtCvEm.Text)
+                    rpt = Reporte(Sub() Pulsar(f.tbaPrincipal, 2))
+                End Sub)
+            Assert.Equal("cyrPorcImss", rpt.ReportName())
+            Assert.Equal(1.125D, CDec(rpt.DataSourceTable.Select("NomIms_Cve = '0001'")(0)("NomIms_CvEm")))
+        Next
     End Sub
 
     ' --- Vacaciones y aguinaldo ---

@@ -34,6 +34,12 @@ Public Class frmNom_ImpReportes
                 MsgBox("No existe el reporte " & modRep.ToString, MsgBoxStyle.Exclamation, "Reportes")
                 Return DialogResult.Cancel
             End If
+            If modRep = 15 Then 'El formato de porcentajes de IMSS lee la fila de NomIms
+                Dim dasIms As New DataSet
+                Dim dapIms As New SqlClient.SqlDataAdapter("SELECT * FROM NomIms", modstrcnnBDNom)
+                dapIms.Fill(dasIms, "tblIms")
+                modDataView = dasIms.Tables("tblIms").DefaultView
+            End If
             rptReporte.SetDataSource(modDataView)
             Asignar_Parametros()
             If modRep = 33 AndAlso (mPathPdf & "") <> "" Then
