@@ -20,4 +20,25 @@ Public Class ArranqueTests
         Assert.False(modAccesoAutorizado)
     End Sub
 
+    ''' <summary>The login (shown by the start, behind the checks) stays for another try after each wrong password, until Cancelar.</summary>
+    <Fact>
+    Public Sub Acceso_ContrasenaErronea_LaVentanaSigueAbiertaHastaCancelar()
+        Preparar()
+        modstrCnnBDSEG = Cnn("BDSeg")
+        Mensajes.Clear()
+        Abrir(Of frmNom_Acceso)(Sub() Call New frmNom_Acceso().ShowDialog(),
+            Sub(f)
+                For i As Integer = 1 To 4
+                    f.txtUsu.Text = "ADMIN"
+                    f.txtPsw.Text = "MALA"
+                    f.btnAceptar.PerformClick()
+                    Assert.True(f.Visible)
+                Next
+                f.btnCancelar.PerformClick()
+                Assert.False(f.Visible)
+            End Sub)
+        Assert.Equal(4, Mensajes.Where(Function(t) t = "Usuario o contraseña incorrectos.").Count())
+        Assert.Equal("False", modPassword)
+    End Sub
+
 End Class

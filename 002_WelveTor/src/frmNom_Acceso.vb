@@ -15,14 +15,11 @@ Partial Public Class frmNom_Acceso
     Private cmdUsu As New SqlCommand
     Private darUsu As SqlDataReader
     Private strUsu As String
-    Private intIntentos As Integer
-    Private intMaxIntentos As Integer = 3
 #End Region
 
     'Todo camino de salida deja modPassword en "True"/"False" y los nombres en "" (nunca Nothing)
     Private Sub frmNom_Acceso_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Inicializar_Acceso()
-        intIntentos = 0
         lblEmp.Text = modClaveLicencia & "  " & modNombreEmpresa
         txtUsu.Focus()
     End Sub
@@ -41,13 +38,6 @@ Partial Public Class frmNom_Acceso
             Exit Sub
         End If
         If Valida_Usuario() Then
-            Me.Close()
-            Exit Sub
-        End If
-        intIntentos = intIntentos + 1
-        If intIntentos >= intMaxIntentos Then
-            MessageBox.Show("Excedió el número de intentos permitidos.", "Acceso no autorizado", MessageBoxButtons.OK, MessageBoxIcon.Stop)
-            Inicializar_Acceso()
             Me.Close()
             Exit Sub
         End If
