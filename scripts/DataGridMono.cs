@@ -1,7 +1,7 @@
 // Mono's DataGrid.CurrentRowIndex is 0 on an empty list where .NET gives -1 (the list position), so the forms' usual
 // "If grd.CurrentRowIndex <> -1 Then grd.Select(0)" throws under Mono; and setting it on a grid that is not shown is
 // ignored, so code that walks a grid's rows reads the first row again. This writes a copy of System.Windows.Forms whose
-// CurrentRowIndex is the list position, as on .NET, and whose members below do not throw where .NET's do not:
+// CurrentRowIndex is the list position, as on .NET, and whose members below act as .NET's do:
 // args = source dll, target dll.
 using System.Linq; using Mono.Cecil; using Mono.Cecil.Cil;
 class DataGridMono {
@@ -51,6 +51,12 @@ class DataGridMono {
     var oc = M(asm.MainModule.GetType("System.Windows.Forms.Form"), "OnCreateControl"); var io = oc.Body.GetILProcessor(); var o0 = oc.Body.Instructions[0];
     foreach (var x in new[] { io.Create(OpCodes.Ldarg_0), io.Create(OpCodes.Call, M(asm.MainModule.GetType("System.Windows.Forms.Control"), "get_IsDisposed")),
       io.Create(OpCodes.Brfalse, o0), io.Create(OpCodes.Ret) }) io.InsertBefore(o0, x);
+    // ComboBox.SelectedItem given a value that is not Nothing and that its list does not hold changes nothing, as on .NET;
+    // Mono clears the selection and raises SelectedIndexChanged. Nothing still clears it.
+    var cb = asm.MainModule.GetType("System.Windows.Forms.ComboBox"); var si = M(cb, "set_SelectedItem"); var isi = si.Body.GetILProcessor(); var s0 = si.Body.Instructions[0];
+    var items = M(cb, "get_Items"); var iof = M(cb.NestedTypes.First(y => y.Name == "ObjectCollection"), "IndexOf");
+    foreach (var x in new[] { isi.Create(OpCodes.Ldarg_1), isi.Create(OpCodes.Brfalse, s0), isi.Create(OpCodes.Ldarg_0), isi.Create(OpCodes.Call, items),
+      isi.Create(OpCodes.Ldarg_1), isi.Create(OpCodes.Callvirt, iof), isi.Create(OpCodes.Ldc_I4_0), isi.Create(OpCodes.Bge, s0), isi.Create(OpCodes.Ret) }) isi.InsertBefore(s0, x);
     asm.Write(a[1]);
   }
 }

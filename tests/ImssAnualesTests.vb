@@ -211,7 +211,7 @@ Public Class ImssAnualesTests
     <Fact>
     Public Sub Plazas_CadaUnaConSuNombreYSusMeses()
         Dim m As frmNom_MenuPrincipal = Sesion15()
-        Dim plazas As String() = {"BASE", "EVENTUAL", "CONFIANZA", "SINDICALIZADO", "A PRUEBA"}
+        Dim plazas As String() = {"PLANTA", "EVENTUAL", "CONFIANZA", "SINDICALIZADO", "A PRUEBA"}
         For i As Integer = 0 To 4
             Empleado("1504" & (i + 1))
             Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_CmbPla = @p0 WHERE NomEmp_Cve = @p1", i.ToString, "1504" & (i + 1))

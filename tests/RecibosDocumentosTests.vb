@@ -364,7 +364,7 @@ Public Class RecibosDocumentosTests
 
     ''' <summary>
     ''' Altas > Contratos de trabajo: the contract is added from the key's context menu (frmNom_AltaCont) and its clauses
-    ''' 1 and 3 registered in the grid and saved; Reportes > Contratos lists it and prints each clause at its position.
+    ''' 1 and 3 registered in the grid and saved with no message; Reportes > Contratos lists it and prints each clause at its position.
     ''' </summary>
     <Fact>
     Public Sub Contrato_AltaConDosClausulasSeListaEImprime()
@@ -387,7 +387,9 @@ Public Class RecibosDocumentosTests
                     ' Enter in the description registers the clause in the grid, as the user does.
                     GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.txtDes, {New KeyEventArgs(Keys.Enter)})
                 Next
+                Mensajes.Clear()
                 Pulsar(f.tbaPrincipal, 2)
+                Assert.Empty(Mensajes)
             End Sub)
         Assert.Equal("CONTRATO 14 EVENTUAL", CStr(Escalar(BDNom, "SELECT NomCto_Des FROM NomCto WHERE NomCto_Cve = '143'")).Trim())
         Dim rpt As ReportDocument = Nothing

@@ -1017,7 +1017,7 @@ Public Class frmNom_ConsultarAguinaldos2
         End Try
         Select Case strTem
             Case "0"
-                strPla = "BASE"
+                strPla = "PLANTA"
             Case "1"
                 strPla = "EVENTUAL"
             Case "2"

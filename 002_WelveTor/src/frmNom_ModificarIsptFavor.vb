@@ -732,7 +732,7 @@ Public Class frmNom_ModificarIsptFavor
             strTem = "0"
         End Try
         Select Case strTem
-            Case "0" : strPla = "BASE"
+            Case "0" : strPla = "PLANTA"
             Case "1" : strPla = "EVENTUAL"
             Case "2" : strPla = "CONFIANZA"
             Case "3" : strPla = "SINDICALIZADO"
