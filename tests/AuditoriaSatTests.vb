@@ -59,31 +59,6 @@ Public Class AuditoriaSatTests
         Return XElement.Parse(strRes).Descendants("UUID").First().Value
     End Function
 
-    ''' <summary>Like Abrir, from inside a window already open on the UI thread.</summary>
-    Private Shared Function Dentro(Of T As Form)(disparar As Action, accion As Action(Of T)) As T
-        Dim hallado As T = Nothing
-        Dim fallo As Exception = Nothing
-        Dim tmr As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                                 If f Is Nothing OrElse hallado IsNot Nothing Then Return
-                                 hallado = f
-                                 tmr.Stop()
-                                 Try
-                                     accion(f)
-                                 Catch ex As Exception
-                                     fallo = ex
-                                 End Try
-                                 If Not f.IsDisposed Then f.Close()
-                             End Sub
-        tmr.Start()
-        disparar()
-        tmr.Stop()
-        Soltar(hallado)
-        If fallo IsNot Nothing Then Throw New Exception(fallo.Message, fallo)
-        Return hallado
-    End Function
-
     ''' <summary>Disposes a closed dialog on the UI thread, so that Mono's finalizer does not (it fails at unload).</summary>
     Private Shared Sub Soltar(f As Form)
         If f IsNot Nothing AndAlso Not f.IsDisposed Then f.Dispose()
@@ -120,7 +95,7 @@ Public Class AuditoriaSatTests
                       strFolios = a.lblFolios.Text
                       filas = Campo(Of DataView)(a, "davCdx").ToTable()
                       bolCanc = a.btnCanc.Enabled
-                      rep = Dentro(Of frmNom_ImpReportes)(Sub() Pulsar(a.tbaPrincipal, 4), Sub(r) Assert.NotNull(r.Reporte)).Reporte
+                      rep = ConfiguracionTests.Dentro(Of frmNom_ImpReportes)(Sub() Pulsar(a.tbaPrincipal, 4), Sub(r) Assert.NotNull(r.Reporte)).Reporte
                       Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
                       a.btnCanc.PerformClick()
                   End Sub)
@@ -146,7 +121,7 @@ Public Class AuditoriaSatTests
         Liberar(Abrir(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
             Sub(p)
                 Respuestas.Enqueue("Yes")
-                aud = Dentro(Of frmNom_AuditoriaSat)(Sub() Pulsar(p.tbaPrincipal, 8),
+                aud = ConfiguracionTests.Dentro(Of frmNom_AuditoriaSat)(Sub() Pulsar(p.tbaPrincipal, 8),
                     Sub(a)
                         ' As the picker gives them: no Kind.
                         a.dtpInicial.Value = New Date(Today.Year, Today.Month, Today.Day).AddDays(-1)
@@ -201,7 +176,7 @@ Public Class AuditoriaSatTests
                       Pulsar(a.tbaPrincipal, 6)
                       filas = Campo(Of DataView)(a, "davCdx").ToTable()
                       bolCanc = a.btnCanc.Enabled
-                      rep = Dentro(Of frmNom_ImpReportes)(Sub() Pulsar(a.tbaPrincipal, 4), Sub(r) Assert.NotNull(r.Reporte)).Reporte
+                      rep = ConfiguracionTests.Dentro(Of frmNom_ImpReportes)(Sub() Pulsar(a.tbaPrincipal, 4), Sub(r) Assert.NotNull(r.Reporte)).Reporte
                   End Sub)
         Dim mias = filas.Rows.Cast(Of DataRow)().Where(Function(r) CStr(r("aFol")) = "AUD16003").ToList()
         Assert.Equal({"16032"}, mias.Select(Function(r) CStr(r("aEmp")).Trim).ToArray())
@@ -240,16 +215,16 @@ Public Class AuditoriaSatTests
         Dim strEdo As String = "", strLbl As String = "", strOtra As String = ""
         Liberar(Abrir(Of frmNom_AltaCiudades)(Sub() m.mnuAltCiud.PerformClick(),
             Sub(c)
-                Dentro(Of frmNom_ConsultarCatalogosSat2)(Sub() c.ConsultarEstadosToolStripMenuItem.PerformClick(),
+                ConfiguracionTests.Dentro(Of frmNom_ConsultarCatalogosSat2)(Sub() c.ConsultarEstadosToolStripMenuItem.PerformClick(),
                     Sub(f)
                         f.txtNombre.Text = "Baja"
-                        rep = Dentro(Of frmNom_ImpReportes)(Sub() Pulsar(f.tbaPrincipal, 6), Sub(r) Assert.NotNull(r.Reporte)).Reporte
+                        rep = ConfiguracionTests.Dentro(Of frmNom_ImpReportes)(Sub() Pulsar(f.tbaPrincipal, 6), Sub(r) Assert.NotNull(r.Reporte)).Reporte
                         Pulsar(f.tbaPrincipal, 4)
                     End Sub)
                 strEdo = c.cstrNombreEstado.Text
                 strLbl = c.lblEdo.Text
                 c.cstrNombreEstado.Text = "JAL"
-                Dentro(Of frmNom_ConsultarCatalogosSat2)(Sub() c.ConsultarEstadosToolStripMenuItem.PerformClick(), Sub(f) f.Close())
+                ConfiguracionTests.Dentro(Of frmNom_ConsultarCatalogosSat2)(Sub() c.ConsultarEstadosToolStripMenuItem.PerformClick(), Sub(f) f.Close())
                 strOtra = c.cstrNombreEstado.Text
             End Sub))
         Assert.Equal("cyrCatalogoSat2", rep.ReportName())
@@ -268,7 +243,7 @@ Public Class AuditoriaSatTests
         Dim rep As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
         Liberar(Abrir(Of frmNom_AltaEmpleados)(Sub() m.mnuAltEmp.PerformClick(),
             Sub(e)
-                Dentro(Of frmNom_ConsultarCatalogosSat)(Sub() e.ConsultarTipoRegimenToolStripMenuItem.PerformClick(),
+                ConfiguracionTests.Dentro(Of frmNom_ConsultarCatalogosSat)(Sub() e.ConsultarTipoRegimenToolStripMenuItem.PerformClick(),
                     Sub(f)
                         f.txtNombre.Text = "Jubil"
                         Pulsar(f.tbaPrincipal, 4)
@@ -278,17 +253,17 @@ Public Class AuditoriaSatTests
         Liberar(Abrir(Of frmNom_AltaConceptos)(Sub() m.mnuAltConIngDed.PerformClick(),
             Sub(c)
                 c.cmbTab.SelectedIndex = 0
-                Dentro(Of frmNom_ConsultarConSat)(Sub() c.ConsultarConceptosSATToolStripMenuItem.PerformClick(),
+                ConfiguracionTests.Dentro(Of frmNom_ConsultarConSat)(Sub() c.ConsultarConceptosSATToolStripMenuItem.PerformClick(),
                     Sub(f)
                         f.txtNombre.Text = "Gratificación"
-                        rep = Dentro(Of frmNom_ImpReportes)(Sub() Pulsar(f.tbaPrincipal, 6), Sub(r) Assert.NotNull(r.Reporte)).Reporte
+                        rep = ConfiguracionTests.Dentro(Of frmNom_ImpReportes)(Sub() Pulsar(f.tbaPrincipal, 6), Sub(r) Assert.NotNull(r.Reporte)).Reporte
                         Pulsar(f.tbaPrincipal, 4)
                     End Sub)
                 strCon = c.txtCveSat.Text
             End Sub))
         Liberar(Abrir(Of frmNom_AltaBancos)(Sub() m.mnuAltaBancos.PerformClick(),
             Sub(b)
-                Dentro(Of frmNom_ConsultarBcoSat)(Sub() b.ConsultarBancosSATToolStripMenuItem.PerformClick(),
+                ConfiguracionTests.Dentro(Of frmNom_ConsultarBcoSat)(Sub() b.ConsultarBancosSATToolStripMenuItem.PerformClick(),
                     Sub(f)
                         f.txtNombre.Text = "BANOBRAS"
                         Pulsar(f.tbaPrincipal, 4)

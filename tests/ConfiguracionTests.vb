@@ -14,7 +14,7 @@ Public Class ConfiguracionTests
     ''' window T it opens (not one left open before), once lista says it is ready (Abrir acts as soon as it shows,
     ''' even while its Load waits on a message box).
     ''' </summary>
-    Private Shared Function Dentro(Of T As Form)(disparar As Action, Optional accion As Action(Of T) = Nothing, Optional lista As Func(Of T, Boolean) = Nothing) As T
+    Friend Shared Function Dentro(Of T As Form)(disparar As Action, Optional accion As Action(Of T) = Nothing, Optional lista As Func(Of T, Boolean) = Nothing) As T
         Dim hallado As T = Nothing
         Dim fallo As Exception = Nothing
         Dim antes As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()

@@ -28,21 +28,7 @@ Public Class ImssAnualesTests
 
     ''' <summary>Runs accion (a toolbar click) and returns the report the viewer was handed, closing the viewer.</summary>
     Friend Shared Function Reporte(accion As Action) As ReportDocument
-        Dim rpt As ReportDocument = Nothing
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 Dim f As frmNom_ImpReportes = Application.OpenForms.OfType(Of frmNom_ImpReportes)().FirstOrDefault(Function(x) x.Visible)
-                                 If f Is Nothing Then Return
-                                 rpt = f.Reporte
-                                 f.Close()
-                             End Sub
-        tmr.Start()
-        Try
-            accion()
-        Finally
-            tmr.Stop()
-        End Try
-        Return rpt
+        Return NominaGeneradaTests.Reportes(accion).LastOrDefault()
     End Function
 
     ''' <summary>Clicks the grid row whose column holds the value, as the user does.</summary>
