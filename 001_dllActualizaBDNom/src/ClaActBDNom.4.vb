@@ -11,6 +11,7 @@ Partial Public Class ClaActBDNom
         Asignar_strArch()
         'Abre archivo
         FileOpen(1, strArch, OpenMode.Input)
+        Try
 
         'Alta de tablas
         Select Case intSel
@@ -124,9 +125,11 @@ Partial Public Class ClaActBDNom
             End If
         End While
 
-        cnnBDNom.Close()
-        cnnBDNom.Dispose()
-        FileClose(1)
+        Finally
+            cnnBDNom.Close()
+            cnnBDNom.Dispose()
+            FileClose(1)
+        End Try
     End Sub
     ''' <summary>
     ''' intSel 1 to 7 selects the catalog file under strProgFile. Any other value leaves strArch
@@ -250,6 +253,7 @@ Partial Public Class ClaActBDNom
                 davEmp = dasEmp.Tables("tabEmp").DefaultView
             End If
         Catch ex As Exception
+            Throw
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
