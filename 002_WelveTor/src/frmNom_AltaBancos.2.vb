@@ -62,6 +62,7 @@ Partial Public Class frmNom_AltaBancos
                 Try
                     Dim fConsultar As New frmNom_ConsultarBancos()
                     fConsultar.ShowDialog()
+                    fConsultar.Dispose()
 
                     ' An empty modClaveBan means the dialog closed without a choice.
                     If modClaveBan = "" Then
@@ -271,8 +272,12 @@ Partial Public Class frmNom_AltaBancos
         Try
             ' The path is a plain concatenation with no separators added. Environment's
             ' program-files value has no trailing backslash, so modPathDirSie must begin with one.
-            imgLogo = Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & cmbBan.SelectedItem)
+            Dim imgAnterior As Image = PicLogoBanco.Image
+            Using imgArchivo As Image = Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & cmbBan.SelectedItem)
+                imgLogo = New Bitmap(imgArchivo)
+            End Using
             PicLogoBanco.Image = imgLogo
+            If imgAnterior IsNot Nothing AndAlso imgAnterior IsNot imgLogo Then imgAnterior.Dispose()
         Catch ex As Exception
             ' Any failure (no selection, missing or unreadable file) leaves imgLogo Nothing.
             ' PicLogoBanco keeps whatever image it showed before.
@@ -390,6 +395,7 @@ Partial Public Class frmNom_AltaBancos
     Private Sub cmnuConCatCen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnuConCatCen.Click
         Dim fConsultar As New frmNom_ConsultarBancos()
         fConsultar.ShowDialog()
+        fConsultar.Dispose()
 
         If modClaveBan = "" Then
             txtBan.Focus()
@@ -406,6 +412,7 @@ Partial Public Class frmNom_AltaBancos
             ' Set before ShowDialog so the dialog sees it when it loads.
             mTipRep = 1
             fConsultar.ShowDialog()
+            fConsultar.Dispose()
 
             If mCveSat = "" Then
                 txtCveSat.Focus()
@@ -424,6 +431,7 @@ Partial Public Class frmNom_AltaBancos
         Try
             Dim fConsultar As New frmNom_CatCtaDesMay()
             fConsultar.ShowDialog()
+            fConsultar.Dispose()
 
             If modClaveCnt = "" Then
                 txtCc1.Focus()
@@ -486,6 +494,7 @@ Partial Public Class frmNom_AltaBancos
         Try
             Dim fConsultar As New frmNom_CatCtaDesMay()
             fConsultar.ShowDialog()
+            fConsultar.Dispose()
 
             If modClaveCnt = "" Then
                 txtCc1x.Focus()
