@@ -6,6 +6,8 @@ Imports System.Data.SqlClient
 Partial Public Class frmNom_AltaBancos
     Inherits System.Windows.Forms.Form
 
+    Private bolDatosGrabados As Boolean
+
 
     '*************************************************************************
     '*                 VALIDA SI EXISTE EL BANCO                      *
@@ -124,8 +126,12 @@ Partial Public Class frmNom_AltaBancos
                         strBan = darBan.GetString(9).Trim
                         cmbBan.SelectedItem = strBan
 
-                        imgLogo = System.Drawing.Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & cmbBan.SelectedItem)
+                        Dim imgAnt As System.Drawing.Image = PicLogoBanco.Image
+                        Using imgArc As System.Drawing.Image = System.Drawing.Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & cmbBan.SelectedItem)
+                            imgLogo = New System.Drawing.Bitmap(imgArc)
+                        End Using
                         PicLogoBanco.Image = imgLogo
+                        If imgAnt IsNot Nothing Then imgAnt.Dispose()
 
                     Catch ex As Exception
                         imgLogo = Nothing
@@ -368,6 +374,7 @@ Partial Public Class frmNom_AltaBancos
                 dapBan.UpdateCommand = New SqlClient.SqlCommand(strBan, cnnBDNom)
                 strDatos = strBan
                 Actualiza_datos()
+                If Not bolDatosGrabados Then Exit Try
                 strTipo = "M"
                 strActividad = "Modificación: Banco, " & txtBan.Text & ", " & txtNom.Text
                 Registra_seguridad()
@@ -399,6 +406,7 @@ Partial Public Class frmNom_AltaBancos
                 dapBan.InsertCommand = New SqlClient.SqlCommand(strBan, cnnBDNom)
                 strDatos = strBan
                 Actualiza_datos()
+                If Not bolDatosGrabados Then Exit Try
                 strTipo = "A"
                 strActividad = "Alta: Banco, " & txtBan.Text & ", " & txtNom.Text
                 Registra_seguridad()
@@ -435,6 +443,7 @@ Partial Public Class frmNom_AltaBancos
                 dapBan.DeleteCommand = New SqlClient.SqlCommand(strBan, cnnBDNom)
                 strDatos = strBan
                 Actualiza_datos()
+                If Not bolDatosGrabados Then Exit Try
                 strTipo = "B"
                 strActividad = "Baja: Banco, " & txtBan.Text & ", " & txtNom.Text
                 Registra_seguridad()
@@ -453,10 +462,12 @@ Partial Public Class frmNom_AltaBancos
     '*************************************************************************
     Private Sub Actualiza_datos()
         Try
+            bolDatosGrabados = False
             cnnBDNom.ConnectionString = modstrcnnBDNom
             cnnBDNom.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
+            bolDatosGrabados = True
         Catch Exc As Exception
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
