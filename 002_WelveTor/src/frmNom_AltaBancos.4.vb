@@ -470,6 +470,7 @@ Partial Public Class frmNom_AltaBancos
     ''' missing.
     ''' </summary>
     Private Sub Leer_NomCta()
+        strCtaM123 = Nothing
         Try
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
             cnnBDCntNomCta.Open()
