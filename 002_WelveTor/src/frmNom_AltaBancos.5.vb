@@ -14,7 +14,7 @@ Partial Public Class frmNom_AltaBancos
         strClave = ((Me.txtCc1x.Text.Trim & Me.txtcc2x.Text.Trim & Me.txtcc3x.Text.Trim & Me.txtcc4x.Text.Trim)).Trim
         If Len(strClave) <> 0 Then
             'Crea la nueva cta
-            Agregar_espacios()
+            Espaciar_Clave()
 
             Inicializa_MensajeCuentax()
             'Verificar si la cta siguiente existe, para luego verificar si la clave es valida,
@@ -109,6 +109,10 @@ Partial Public Class frmNom_AltaBancos
 
 
         strClave = ((Me.txtCc1.Text.Trim & Me.txtCc2.Text.Trim & Me.txtCc3.Text.Trim & Me.txtCc4.Text.Trim)).Trim
+        Espaciar_Clave()
+    End Sub
+
+    Private Sub Espaciar_Clave()
 
         'cta de la cabecera
         strCtaContab = ""
@@ -355,6 +359,8 @@ Partial Public Class frmNom_AltaBancos
             Beep()
             Me.ErrorProv.SetError(Me.txtCveSat, "No existe el banco SAT")
             Return False
+        Else
+            Me.ErrorProv.SetError(Me.txtCveSat, "")
         End If
 
         'Cta de banco
