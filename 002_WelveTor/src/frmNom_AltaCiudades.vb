@@ -117,7 +117,7 @@ Public Class frmNom_AltaCiudades
         ' Lets a key shorter than three characters be looked up.
         If e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
             Proceso_claveCiudad()
-            txtClaveCiudad.Enabled = False
+            If txtClaveCiudad.Text <> "" Then txtClaveCiudad.Enabled = False
         End If
     End Sub
 
@@ -181,9 +181,10 @@ Public Class frmNom_AltaCiudades
                 dapCiudades.UpdateCommand = New System.Data.SqlClient.SqlCommand(strCiudades, cnnBDNom)
 
                 strDatos = strCiudades
-                ' Actualiza_datos catches and shows its own errors, so the audit entry below is
-                ' still written when the statement fails.
+                ' Actualiza_datos catches and shows its own errors and sets bolError, so the audit
+                ' entry below is skipped when the statement fails.
                 Actualiza_datos()
+                If bolError = True Then Exit Try
 
                 modClaveCiudad = txtClaveCiudad.Text
                 ' The type code goes with the activity text: "A" for an insert, "M" for an update,
@@ -206,6 +207,7 @@ Public Class frmNom_AltaCiudades
 
 				strDatos = strCiudades
 				Actualiza_datos()
+				If bolError = True Then Exit Try
 
 				modClaveCiudad = txtClaveCiudad.Text
 				strTipo = "A"
@@ -242,6 +244,7 @@ Public Class frmNom_AltaCiudades
 
                 strDatos = strCiudades
                 Actualiza_datos()
+                If bolError = True Then Exit Try
 				strTipo = "B"
                 strActividad = "Baja: Ciudad, " & txtClaveCiudad.Text & ", " & cstrNombreCiudad.Text
                 Registra_seguridad()
@@ -313,13 +316,14 @@ Public Class frmNom_AltaCiudades
         Finally
             cmdCiudades.Dispose()
             dapCiudades.Dispose()
-            darCiudades.Close()
+            If darCiudades IsNot Nothing Then darCiudades.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
     End Sub
 
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDNom.ConnectionString = modstrcnnBDNom
             cnnBDNom.Open()
@@ -328,6 +332,7 @@ Public Class frmNom_AltaCiudades
             cmdDatos.ExecuteNonQuery()
 
         Catch exc As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -449,11 +454,12 @@ Public Class frmNom_AltaCiudades
                 bolExiste = True
             End If
         Catch excSQL As System.Exception
+            bolExiste = True
             MessageBox.Show(excSQL.Message.ToString)
         Finally
             cmdTrans.Dispose()
             dapTrans.Dispose()
-            darTrans.Close()
+            If darTrans IsNot Nothing Then darTrans.Close()
             cnnBDNomTrans.Close()
             cnnBDNomTrans.Dispose()
         End Try
