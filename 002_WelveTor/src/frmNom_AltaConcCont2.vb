@@ -186,6 +186,9 @@ Public Class frmNom_AltaConcCont2
         If bolNuevoCdx Then
             strPos = cmbNum.SelectedItem
             Leer_Cdx()
+            For Each drvPos As DataRowView In davCdx
+                If drvPos.Item("aPos").ToString.Trim = strPos Then bolExisteCt2 = True
+            Next
             If bolExisteCt2 Then
                 Beep()
                 ErrorProv.SetError(cmbNum, "Ya existe el registro")
@@ -410,7 +413,7 @@ Public Class frmNom_AltaConcCont2
         Finally
             cmdCto.Dispose()
             dapCto.Dispose()
-            darCto.Close()
+            If darCto IsNot Nothing Then darCto.Close()
             cnnBDCto.Close()
             cnnBDCto.Dispose()
         End Try
@@ -492,14 +495,15 @@ Public Class frmNom_AltaConcCont2
 
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
+            Exit Sub
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
             cnnBDNomCdx.Dispose()
         End Try
 
-        ' After saving, the screen goes back to the empty format and the contract key is cleared,
-        ' even if the save failed.
+        ' After a successful save, the screen goes back to the empty format and the contract key
+        ' is cleared.
         Proceso_cancelar()
         Inicializar_Tabla()
         cmbNum.Focus()
@@ -571,7 +575,7 @@ Public Class frmNom_AltaConcCont2
         Finally
             cmdCt2.Dispose()
             dapCt2.Dispose()
-            darCt2.Close()
+            If darCt2 IsNot Nothing Then darCt2.Close()
             cnnBDCt2.Close()
             cnnBDCt2.Dispose()
         End Try
