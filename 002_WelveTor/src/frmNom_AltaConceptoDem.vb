@@ -168,7 +168,7 @@ Partial Public Class frmNom_AltaConceptoDem
     Dim strGrupo As String
     Dim strTemporal As String
     Dim strCiu As String
-    Dim strTip As String
+    Dim strTip As String = "0"
     Dim strDtip As String
     Dim strDmod As String
     Dim strMon As String        '"Sistema o Extranjero" moneda en Bco's y Prv's
@@ -218,24 +218,24 @@ Partial Public Class frmNom_AltaConceptoDem
     Dim strCtaPrv As String
     Dim strCtaPrv2 As String
     Dim strConcepto As String
-    Dim strFol As String
+    Dim strFol As String = "00"
     Dim strNomAlm As String
     Dim strNomIva As String
     Dim strNomPrv As String
     Dim strNomPrv2 As String
     Dim strPrm As String
-    Dim strUni As String
-    Dim strHab As String
-    Dim strSue As String
+    Dim strUni As String = "0"
+    Dim strHab As String = "0"
+    Dim strSue As String = "0"
     Dim strCta As String
     Dim strNom As String
     Dim strRef As String
     Dim strDuni As String
     Dim strDsue As String
     Dim strDhab As String
-    Dim strMod As String
+    Dim strMod As String = "0"
     Dim strCid As String
-    Dim strIngVar As String
+    Dim strIngVar As String = "0"
     Dim strDingVar As String
     Dim strCon As String
 
@@ -256,7 +256,7 @@ Partial Public Class frmNom_AltaConceptoDem
     Dim strVec As String
     Dim strRen As String
 
-    Dim strPtu As String
+    Dim strPtu As String = "0"
     Dim strDptu As String
 
     Dim strDem As String
@@ -287,8 +287,8 @@ Partial Public Class frmNom_AltaConceptoDem
     Dim intMaxOpc As Integer = 6
     Dim ctrlMenu(intMaxOpc) As System.Windows.Forms.MenuItem
 
-    Dim strEspOpc As String
-    Dim strEspSue As String
+    Dim strEspOpc As String = "0"
+    Dim strEspSue As String = "0"
     Dim decEspPor As Decimal
     Dim decEspFij As Decimal
 
@@ -375,11 +375,11 @@ Partial Public Class frmNom_AltaConceptoDem
     Private Sub txtRen_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRen.TextChanged
 
         ' Acts only once both digits are present (MaxLength 2), either typed or padded by
-        ' txtRen_KeyDown. For a new entry the position is looked up within this concept type, and
-        ' an existing one stops here with the error shown.
+        ' txtRen_KeyDown. For a new entry, or an edited row whose code was changed, the position is
+        ' looked up within this concept type, and an existing one stops here with the error shown.
         If Len(txtRen.Text) = txtRen.MaxLength Then
             '******
-            If bolNuevoCdx Then
+            If bolNuevoCdx OrElse txtRen.Text.Trim <> davCdx.Item(grdCdx.CurrentRowIndex).Item("aPos").ToString.Trim Then
                 strRen = txtRen.Text.Trim
                 ' The connection is disposed after every use, so ConnectionString is set again
                 ' before each Open.
@@ -1133,6 +1133,7 @@ Partial Public Class frmNom_AltaConceptoDem
             '*****************************************************************************************************************
             dapCdx.Update(dasCdx, "tblCdx") 'Aplicar las acciones del DataAdapter, Update al DataSet
             Beep()
+            Exhibe_Conceptos()
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
         Finally
@@ -1140,8 +1141,8 @@ Partial Public Class frmNom_AltaConceptoDem
             cnnBDNomCdx.Close()
             cnnBDNomCdx.Dispose()
         End Try
-        ' After saving, the form is cleared, but the grid keeps the rows already in dasCdx and is
-        ' not reloaded from the database.
+        ' After a successful save the grid is reloaded from the database; then the form is
+        ' cleared.
         Proceso_cancelar()
         Inicializar_Tabla()  'sólo inicializa el grid de detalle
         txtRen.Focus()
@@ -1208,7 +1209,7 @@ Partial Public Class frmNom_AltaConceptoDem
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
-            darTab.Close()
+            If darTab IsNot Nothing Then darTab.Close()
         End Try
 
     End Sub
