@@ -412,7 +412,9 @@ Partial Public Class frmNom_AltaConceptos
             If Len(txtCveSat.Text) <> 0 Then
                 ' Left-pads the SAT key to three characters, for example "5" becomes "005".
                 txtCveSat.Text = StrDup(3 - Len(txtCveSat.Text), "0") & txtCveSat.Text
-                cmbUni.Focus()
+                If Me.ErrorProv.GetError(txtCveSat) = "" Then
+                    cmbUni.Focus()
+                End If
             Else
                 txtCveSat.Focus()
             End If
