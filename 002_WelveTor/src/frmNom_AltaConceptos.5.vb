@@ -1067,7 +1067,7 @@ Private Sub Crear_DeduccionesAut()
     If bolExisteTab = False Then
         bolNuevoCdx = True
         strDesc = "PENSION ALIMENTICIA"
-        strTip = "2"
+        strTip = "0"       'Valor
         strDtip = "Valor"
         Registra_EnGridAut()
     End If
