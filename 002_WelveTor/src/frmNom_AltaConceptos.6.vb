@@ -289,7 +289,7 @@ Partial Public Class frmNom_AltaConceptos
             ' found.
             cmdCdx3.Dispose()
             dapCdx3.Dispose()
-            darCdx3.Close()
+            If darCdx3 IsNot Nothing Then darCdx3.Close()
             cnnBDNomCdx3.Close()
             cnnBDNomCdx3.Dispose()
         End Try
