@@ -53,6 +53,8 @@ Partial Public Class frmNom_AltaConceptos
                     drvBusca("aFol") = strFol
                     drvBusca("aMod") = strMod
                     drvBusca("aDmod") = strDmod
+                    drvBusca("aPtu") = strPtu
+                    drvBusca("aDptu") = strDptu
                     drvBusca("aIng") = strIngVar
                     drvBusca("aDiv") = strDingVar
                     drvBusca("aDem") = strDem
