@@ -194,8 +194,9 @@ Partial Public Class frmNom_AltaConceptos
         End Select
 
         Try
-            Dim forma As New frmNom_ConsultarConSat
-            forma.ShowDialog()
+            Using forma As New frmNom_ConsultarConSat
+                forma.ShowDialog()
+            End Using
 
             ' An empty mCveSat after the dialog closes means no key was picked, so txtCveSat keeps
             ' its text.
