@@ -201,7 +201,7 @@ Partial Public Class frmNom_AltaCont
             cmdRep.Dispose()
             dapRep.Dispose()
             ' The reader is closed before its connection is closed.
-            darRep.Close()
+            If darRep IsNot Nothing Then darRep.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
@@ -297,7 +297,7 @@ Partial Public Class frmNom_AltaCont
         Finally
             cmdRep.Dispose()
             dapRep.Dispose()
-            darRep.Close()
+            If darRep IsNot Nothing Then darRep.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
@@ -310,7 +310,7 @@ Partial Public Class frmNom_AltaCont
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch excError As Exception
-            MessageBox.Show(excError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
