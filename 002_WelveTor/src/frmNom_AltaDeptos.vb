@@ -336,7 +336,7 @@ Public Class frmNom_AltaDeptos
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
-            darDep.Close()
+            If darDep IsNot Nothing Then darDep.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
@@ -368,7 +368,7 @@ Public Class frmNom_AltaDeptos
         Finally
             cmdCec.Dispose()
             dapCec.Dispose()
-            darCec.Close()
+            If darCec IsNot Nothing Then darCec.Close()
             cnnBDNomCec.Close()
             cnnBDNomCec.Dispose()
         End Try
@@ -398,8 +398,8 @@ Public Class frmNom_AltaDeptos
                 ' Actualiza_datos executes strDatos and always binds @Cve, @Des and @Cec. A
                 ' statement given to it may use any of those names.
                 strDatos = strDep
-                ' Actualiza_datos shows its own errors and does not rethrow. The audit call below
-                ' therefore runs even when the write failed.
+                ' Actualiza_datos rethrows its errors, and the Catch below shows them. The audit
+                ' call below therefore runs only when the write succeeded.
                 Actualiza_datos()
                 ' Audit type codes used on this screen: M change, A add, B delete. They are set
                 ' together with strActividad just before Registra_seguridad.
@@ -486,10 +486,11 @@ Public Class frmNom_AltaDeptos
             Exit Sub
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString())
+            bolExisteDep = True
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
-            darDep.Close()
+            If darDep IsNot Nothing Then darDep.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
@@ -505,7 +506,7 @@ Public Class frmNom_AltaDeptos
             cmdDatos.Parameters.AddWithValue("@Cec", ValorParam(strCenCto))
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
