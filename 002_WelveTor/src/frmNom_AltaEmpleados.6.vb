@@ -299,10 +299,11 @@ Partial Public Class frmNom_AltaEmpleados
                     End Try
 
                     Try
-                        ' Seniority is whole days divided by 365 and truncated. For example, 1,000
-                        ' days gives 2.739, shown as "2". The week arguments have no effect on a
-                        ' day interval.
-                        lblAnt.Text = Fix(DateDiff(DateInterval.Day, dtpFecIng.Value.Date, Now(), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 365).ToString
+                        ' Seniority is the anniversaries already reached, so a year counts only
+                        ' from the actual anniversary date.
+                        Dim lngAnt As Long = DateDiff(DateInterval.Year, dtpFecIng.Value.Date, Today.Date)
+                        If DateAdd(DateInterval.Year, lngAnt, dtpFecIng.Value.Date) > Today.Date Then lngAnt = lngAnt - 1
+                        lblAnt.Text = lngAnt.ToString
                     Catch ex As Exception
                         lblAnt.Text = ""
                     End Try
@@ -518,7 +519,7 @@ Partial Public Class frmNom_AltaEmpleados
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Error al leer el empleado: " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
 
             ' Runs on every path, including when no row was found, so the reader and connection
