@@ -45,7 +45,6 @@ Partial Public Class frmNom_AltaEmpleados
                     Catch ex As Exception
                         cmbCauBaj.SelectedIndex = 0
                     End Try
-                    bolExisteDep = True
                 End If
             End If
 
