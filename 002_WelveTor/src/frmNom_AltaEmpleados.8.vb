@@ -715,6 +715,12 @@ Partial Public Class frmNom_AltaEmpleados
 
                         Select Case txtTipReg.Text
 
+                            Case "" 'Si el tipo de régimen aún no se ha capturado
+
+                                lblTipCto.Text = strDesSat
+                                ErrorProv.SetError(txtTipCto, "")
+                                Me.txtCtaBcoDesp.Focus()
+
                             Case Is < "05"
 
                                 lblTipCto.Text = strDesSat
