@@ -286,6 +286,7 @@ Partial Public Class frmNom_AltaFolNomProt
             Case 2
                 ' Saving always closes the form afterwards.
                 Grabar_Tabla()
+                If bolError Then Exit Sub
                 Inicializar_camposTxt()
                 txtCve.Enabled = True
                 Me.Close()
@@ -579,6 +580,7 @@ Partial Public Class frmNom_AltaFolNomProt
     End Sub
 
     Private Sub Proceso_cancelar()
+        bolNuevoCdx = True
         Limpiar_Registro()
         ActivarInactivar_Registro(False)
         Inicializa_Registro()
@@ -642,13 +644,15 @@ Partial Public Class frmNom_AltaFolNomProt
     End Sub
 
     Private Sub Grabar_Tabla()
+        bolError = False
         Try
             cnnBDNomCdx.ConnectionString = modstrcnnBDNom
             cnnBDNomCdx.Open()
             'Inserción
             Dim cmdCdxIns As New SqlCommand("Insert NomPrc " & _
                                             "(NomPrc_Cve,NomPrc_Tab,NomPrc_Des) " & _
-                                            "values (@aCve,@aTab,@aDes)")
+                                            "values (@aCve,@aTab,@aDes); " & _
+                                            "SELECT CAST(SCOPE_IDENTITY() AS int) AS aCon")
 
             ' Parameter sizes follow the table columns. Key is 3 characters (txtCve.MaxLength),
             ' period code is 1 character ("0" to "4"), and description is 80. SqlClient cuts a
@@ -691,6 +695,7 @@ Partial Public Class frmNom_AltaFolNomProt
             Beep()
 
         Catch ex As Exception
+            bolError = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             dapCdx.Dispose()
@@ -728,7 +733,7 @@ Partial Public Class frmNom_AltaFolNomProt
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
-            darTab.Close()
+            If darTab IsNot Nothing Then darTab.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
