@@ -762,4 +762,17 @@ Module Module1
         claRegSeg.Actividad = strActividad.Trim()
         claRegSeg.Registra_Seguridad()
     End Sub
+
+    Public Function EscapaLike(ByVal strValor As String) As String
+        ' Brackets make each LIKE special character match itself; a leading wildcard stays one.
+        Dim sbValor As New System.Text.StringBuilder
+        For Each chrValor As Char In strValor
+            If chrValor = "["c OrElse chrValor = "]"c OrElse ((chrValor = "*"c OrElse chrValor = "%"c) AndAlso sbValor.Length > 0) Then
+                sbValor.Append("[").Append(chrValor).Append("]")
+            Else
+                sbValor.Append(chrValor)
+            End If
+        Next
+        Return sbValor.ToString
+    End Function
 End Module

@@ -197,12 +197,14 @@ Public Class frmNom_AltaHistorial
                     Asigna_campos()
                     Me.Close()
                 Catch excepcion As Exception
+                    MessageBox.Show(excepcion.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6
                 ' Exhibir documento de empleados desde Word
                 Select Case mBan
                     Case 0, 1, 6    ' Historial, Curriculum y contrato de trabajo
 
+                        If Me.grdGpo.CurrentRowIndex = -1 Then Exit Sub
                         strEmp = davGpo(Me.grdGpo.CurrentRowIndex)("aEmp").ToString.Trim
                         strNomEmp = davGpo(Me.grdGpo.CurrentRowIndex)("aNemp").ToString.Trim
                         Select Case mBan
@@ -368,6 +370,7 @@ Public Class frmNom_AltaHistorial
                                     Else
                                         Exhibe_grid()
                                         carga_Vista()
+                                        Procesa_grid()
                                     End If
                                 End If
 
@@ -505,6 +508,7 @@ Public Class frmNom_AltaHistorial
                             Else
                                 Exhibe_grid()
                                 carga_Vista()
+                                Procesa_grid()
                             End If
                         End If
 
@@ -526,6 +530,7 @@ Public Class frmNom_AltaHistorial
                         Else
                             Exhibe_grid()
                             carga_Vista()
+                            Procesa_grid()
                         End If
                 End Select
                 ' Registrar en bitácora de seguridad    
@@ -749,7 +754,7 @@ Public Class frmNom_AltaHistorial
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If darFol IsNot Nothing Then darFol.Close()
             cnnBDNomFol.Close()
             cnnBDNomFol.Dispose()
         End Try
@@ -785,7 +790,7 @@ Public Class frmNom_AltaHistorial
     Private Sub Ejecuta_Proceso()
         ' These are DataView filter expressions. The trailing "*" makes a prefix match, e.g.
         ' "JUAN" becomes (aNemp LIKE 'JUAN*').
-        strFilNombre = "(aNemp LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNemp LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         strFilTipo = "(aBaj = " & PreparaStr(cmbTipo.SelectedIndex.ToString) & ")"
         ' cmbMes index n matches hire month n, and index 0 (blank) adds no condition. For example,
         ' index 3 keeps employees hired in March.
@@ -981,9 +986,9 @@ Public Class frmNom_AltaHistorial
     Private Sub Cargar_Imagen()
         Try
             If System.IO.File.Exists(modPathEmpleados & strNomImg) Then
-                fs = New System.IO.FileStream(modPathEmpleados & strNomImg, System.IO.FileMode.Open)
+                fs = New System.IO.FileStream(modPathEmpleados & strNomImg, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Else
-                fs = New System.IO.FileStream("C:\NortesoftDocs\Imag\nortesoft1x.png", System.IO.FileMode.Open)
+                fs = New System.IO.FileStream("C:\NortesoftDocs\Imag\nortesoft1x.png", System.IO.FileMode.Open, System.IO.FileAccess.Read)
             End If
             br = New System.IO.BinaryReader(fs)
             Dim foto(fs.Length) As Byte
@@ -1128,7 +1133,11 @@ Public Class frmNom_AltaHistorial
             grdGpo.UnSelect(intI)
             grdGpo.CurrentRowIndex = intI
         Next
-        strFiltro = "(aFil = " & PreparaStr("1") & ")"
+        If strFiltro = "" Then
+            strFiltro = "(aFil = " & PreparaStr("1") & ")"
+        Else
+            strFiltro = strFiltro & " AND (aFil = " & PreparaStr("1") & ")"
+        End If
         davGpo.RowFilter = strFiltro
         grdGpo.DataSource = davGpo
         lblReg.Text = davGpo.Count.ToString
@@ -1165,9 +1174,10 @@ Public Class frmNom_AltaHistorial
     ''' </summary>
     Private Sub Calcular_DiasVac()
         Try
-            ' This counts whole years as elapsed days divided by 365, truncated. For example, 1100
-            ' days gives 3.01, which becomes 3.
-            decAntig = Fix(CDec(DateDiff(DateInterval.Day, mDatFecIng.Date, Now()) / 365))
+            ' Whole years are the anniversaries already reached, so a year counts only from the
+            ' actual anniversary date.
+            decAntig = DateDiff(DateInterval.Year, mDatFecIng.Date, Today.Date)
+            If DateAdd(DateInterval.Year, decAntig, mDatFecIng.Date) > Today.Date Then decAntig = decAntig - 1
         Catch Exc As Exception
             decAntig = 0
         End Try
@@ -1177,9 +1187,8 @@ Public Class frmNom_AltaHistorial
             decAntigMes = 0
         End Try
         Try
-            ' DateDiff by year counts calendar-year boundaries, not full years. Someone hired on
-            ' Dec 31 shows mAntig = 1 on Jan 1 while decAntig is still 0.
-            mAntig = CType(DateDiff(DateInterval.Year, mDatFecIng.Date, Today.Date), Integer)
+            ' The printed seniority uses the same whole years as the vacation-day lookup.
+            mAntig = CType(decAntig, Integer)
         Catch Exc As Exception
             mAntig = 0
         End Try
