@@ -173,6 +173,7 @@ Public Class frmNom_AltaHistorialDig
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6
                 Try
@@ -228,10 +229,13 @@ Public Class frmNom_AltaHistorialDig
                 End Select
                 ' Files are matched by name prefix and any extension. With key 12, both 12A.pdf
                 ' and 123.pdf are counted.
-                Dim objArchivos = My.Computer.FileSystem.GetFiles _
+                Dim objArchivos As System.Collections.Generic.IEnumerable(Of String) = New String() {}
+                If System.IO.Directory.Exists(strPdf) Then
+                    objArchivos = My.Computer.FileSystem.GetFiles _
                             (strPdf, _
                              Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, _
                              strCveEmp & "*.*")
+                End If
 
                 intK = 0
                 ' Counts the matches and keeps the last path, which is used only when exactly one
@@ -399,7 +403,7 @@ Public Class frmNom_AltaHistorialDig
     Private Sub Ejecuta_Proceso()
 
         'Procesa filtro Nombre
-        strFilNombre = "(aNemp LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNemp LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
 
         'Procesa filtro Tipo
         strFilTipo = "(aBaj = " & PreparaStr(Me.cmbTipo.SelectedIndex.ToString) & ")"
@@ -578,9 +582,9 @@ Public Class frmNom_AltaHistorialDig
         Try
             ' A missing employee picture falls back to a fixed default image.
             If System.IO.File.Exists(modPathEmpleados & strNomImg) Then
-                fs = New System.IO.FileStream(modPathEmpleados & strNomImg, System.IO.FileMode.Open)
+                fs = New System.IO.FileStream(modPathEmpleados & strNomImg, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
             Else
-                fs = New System.IO.FileStream("C:\EjemploDocs\Imag\ejemplo1x.png", System.IO.FileMode.Open)
+                fs = New System.IO.FileStream("C:\EjemploDocs\Imag\ejemplo1x.png", System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
             End If
             br = New System.IO.BinaryReader(fs)
             Dim arrImgPer(CInt(fs.Length)) As Byte  'Arreglo de bytes
@@ -600,6 +604,9 @@ Public Class frmNom_AltaHistorialDig
     Private Sub Leer_Emp()
         Try
             bolExisteEmp = False
+            strNom = ""
+            strPat = ""
+            strMat = ""
             ' Columns are read by position from SELECT *. Ordinals 3, 4 and 5 are the name parts
             ' and 36 is the hire date, so changing the column order of NomEmp breaks these reads.
             strEmp = "SELECT * FROM NomEmp WHERE NomEmp_Cve = @Cve"
@@ -681,14 +688,15 @@ Public Class frmNom_AltaHistorialDig
     Private Sub Calcular_DiasVac()
         Cargar_TabVac()
         Try
-            ' Seniority in whole years is the day count divided by 365 and truncated, ignoring
-            ' leap days. For example, 800 days gives 2 and 1095 days gives 3.
-            decAntig = Fix(DateDiff(DateInterval.Day, mDatFecIng.Date, Now) / 365)
+            ' Whole years are the anniversaries already reached, so a year counts only from the
+            ' actual anniversary date.
+            decAntig = DateDiff(DateInterval.Year, mDatFecIng.Date, Today.Date)
+            If DateAdd(DateInterval.Year, decAntig, mDatFecIng.Date) > Today.Date Then decAntig = decAntig - 1
         Catch ex As Exception
             decAntig = 0
         End Try
         Try
-            ' DateDiff by month likewise counts month boundaries crossed. A hire on Jan 31 gives 1
+            ' DateDiff by month counts month boundaries crossed. A hire on Jan 31 gives 1
             ' on Feb 1.
             decAntigMes = DateDiff(DateInterval.Month, mDatFecIng.Date, Today.Date)
         Catch ex As Exception
