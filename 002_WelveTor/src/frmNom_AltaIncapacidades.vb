@@ -353,7 +353,7 @@ Public Class frmNom_AltaIncapacidades
         Finally
             cmdInc.Dispose()
             dapInc.Dispose()
-            darInc.Close()
+            If darInc IsNot Nothing Then darInc.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
@@ -362,6 +362,7 @@ Public Class frmNom_AltaIncapacidades
     Private Sub Leer_Emp()
         Try
             bolExisteEmp = False
+            strNom = "" : strPat = "" : strMat = ""
             cnnBDNomEmp.ConnectionString = modstrcnnBDNom
             cnnBDNomEmp.Open()
             strEmp = "SELECT * FROM NomEmp WHERE NomEmp_Cve = " & PreparaStr(txtEmp.Text.Trim)
@@ -400,7 +401,7 @@ Public Class frmNom_AltaIncapacidades
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If darEmp IsNot Nothing Then darEmp.Close()
             cnnBDNomEmp.Close()
             cnnBDNomEmp.Dispose()
         End Try
@@ -446,6 +447,7 @@ Public Class frmNom_AltaIncapacidades
                 dapInc.UpdateCommand = New SqlClient.SqlCommand(strInc, cnnBDNom)
                 strDatos = strInc
                 Actualiza_datos()
+                If bolError Then Exit Try
                 strTipo = "M"
                 strActividad = "Modificación: Incapacidad, " & txtCve.Text & ", " & txtEmp.Text.Trim & ", " & lblEmp.Text.Trim
                 Registra_seguridad()
@@ -468,6 +470,7 @@ Public Class frmNom_AltaIncapacidades
                 dapInc.InsertCommand = New SqlClient.SqlCommand(strInc, cnnBDNom)
                 strDatos = strInc
                 Actualiza_datos()
+                If bolError Then Exit Try
                 strTipo = "A"
                 strActividad = "Alta: Incapacidad, " & txtCve.Text & ", " & txtEmp.Text.Trim & ", " & lblEmp.Text.Trim
                 Registra_seguridad()
@@ -500,6 +503,7 @@ Public Class frmNom_AltaIncapacidades
                     dapInc.DeleteCommand = New SqlClient.SqlCommand(strInc, cnnBDNom)
                     strDatos = strInc
                     Actualiza_datos()
+                    If bolError Then Exit Try
                     strTipo = "B"
                     strActividad = "Baja: Incapacidad, " & txtCve.Text & ", " & txtEmp.Text.Trim & ", " & lblEmp.Text.Trim
                     Registra_seguridad()
@@ -515,12 +519,14 @@ Public Class frmNom_AltaIncapacidades
     End Sub
 
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDNom.ConnectionString = modstrcnnBDNom
             cnnBDNom.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
