@@ -60,15 +60,15 @@ Partial Public Class frmNom_AltaNomProt2
                 modRep = 29
                 modDataView = davCdx
                 frmImp.ShowDialog()
-                Proceso_cancelar()
-                txtCve.Enabled = True
-                txtCve.Focus()
                 Cursor.Current = Cursors.Default
                 'REGISTRA SEGURIDAD________________________________________________________
                 strTipo = "R"
                 strActividad = "Reporte: Nomina Prototipo " + txtCve.Text + "  " + lblDescNom.Text.Trim
                 Registra_seguridad()
                 '__________________________________________________________________________
+                Proceso_cancelar()
+                txtCve.Enabled = True
+                txtCve.Focus()
             Case 8
                 Try
                     Dim frmNom_ConsultarEmps_A As New frmNom_ConsultarEmps()
