@@ -303,9 +303,11 @@ Partial Public Class frmNom_AltaNomProt2
                     ' view. They match only while the view has no sort, filter or deleted rows,
                     ' e.g. after btnBorrar.
                     dr1 = dasCdx.Tables("tblCdx").Rows(intI)
-                    ' A failed name lookup is ignored, and the row keeps its previous aNemp.
+                    ' A key with no match leaves aNemp empty. An error reading the key or storing
+                    ' the name is ignored, and the row keeps its previous aNemp.
                     Try
                         strClave = dr1.Item("aEmp")
+                        Me.strNomEmp = ""
                         Leer_Emp2()
                         dr1.Item("aNemp") = Me.strNomEmp.Trim
                     Catch ex As Exception
@@ -382,7 +384,7 @@ Partial Public Class frmNom_AltaNomProt2
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If darEmp IsNot Nothing Then darEmp.Close()
             cnnBDNomEmp.Close()
             cnnBDNomEmp.Dispose()
         End Try
@@ -421,7 +423,7 @@ Partial Public Class frmNom_AltaNomProt2
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If darEmp IsNot Nothing Then darEmp.Close()
             cnnBDNomEmp.Close()
             cnnBDNomEmp.Dispose()
         End Try
