@@ -662,7 +662,7 @@ Partial Public Class frmNom_AltaNomProt2
             cmdEmp.Dispose()
             ' Liberamos el objeto
             dapEmp.Dispose()
-            darEmp.Close()
+            If darEmp IsNot Nothing Then darEmp.Close()
             ' Cerramos la conexión
             cnnBDNomEmp.Close()
             ' Liberamos el objeto
