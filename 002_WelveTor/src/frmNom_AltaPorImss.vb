@@ -63,6 +63,9 @@ Public Class frmNom_AltaPorImss
         Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
             Case 2
                 Try
+                    ' Moving focus to the next box runs the current box's LostFocus, which copies
+                    ' the box into its module-level value before the save.
+                    Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
                     Call Proceso_grabar()
                 Catch ex As Exception
                 End Try
