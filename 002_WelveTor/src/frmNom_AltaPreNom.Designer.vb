@@ -324,7 +324,7 @@ Partial Class frmNom_AltaPreNom
         '
         Me.lblNomMes.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblNomMes.ForeColor = System.Drawing.Color.Red
-        Me.lblNomMes.Location = New System.Drawing.Point(442, 674)
+        Me.lblNomMes.Location = New System.Drawing.Point(600, 620)
         Me.lblNomMes.Name = "lblNomMes"
         Me.lblNomMes.Size = New System.Drawing.Size(128, 24)
         Me.lblNomMes.TabIndex = 100
