@@ -192,8 +192,8 @@ Public Class frmNom_AltaPreNom
                 If Respuesta = MsgBoxResult.Yes Then
                     Try
                         ' Each statement goes through Actualiza_datos, which opens its own
-                        ' connection and shows its own errors. A failing DELETE does not stop the
-                        ' ones after it, and no transaction groups them.
+                        ' connection, shows its own errors and rethrows them. A failing DELETE
+                        ' stops the ones after it, but no transaction groups them.
                         strCdx = "DELETE NomPno " & _
                                  "WHERE NomPno_Fol = " & PreparaStr(txtCve.Text)
                         dapCdx.DeleteCommand = New SqlCommand(strCdx, cnnBDNom)
@@ -264,6 +264,7 @@ Public Class frmNom_AltaPreNom
 
                         Exhibe_Nominas()
                         Cargar_Vista()
+                        Procesa_grid()
                         Beep()
 
                     Catch exc As Exception
@@ -345,7 +346,7 @@ Public Class frmNom_AltaPreNom
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If Not darFol Is Nothing Then darFol.Close()
             cnnBDNomFol.Close()
             cnnBDNomFol.Dispose()
         End Try
@@ -726,7 +727,7 @@ Public Class frmNom_AltaPreNom
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If Not darFol Is Nothing Then darFol.Close()
             cnnBDNomFol.Close()
             cnnBDNomFol.Dispose()
         End Try
@@ -782,7 +783,7 @@ Public Class frmNom_AltaPreNom
                         strMsg = "Mensual"
                 End Select
                 strTipo = "A"
-                strActividad = "Alta: PreNómina, " & txtCve.Text & ", " & _
+                strActividad = "Alta: PreNómina, " & mstrFolNom & ", " & _
                                dtpFec1.Value.Date.ToShortDateString & " al " & _
                                dtpFec2.Value.Date.ToShortDateString & ", Ispt " & strMsg & ", " & _
                                txtDes.Text.Trim
@@ -813,13 +814,14 @@ Public Class frmNom_AltaPreNom
             strTipo = "M"
             strActividad = "Modificación: PreNómina, " & txtCve.Text & ", " & _
                            dtpFec1.Value.Date.ToShortDateString & " al " & _
-                           dtpFec2.Value.Date.ToShortDateString & ", Ispt " & strMsg & ", " & _
+                           dtpFec2.Value.Date.ToShortDateString & ", Ispt " & cmbTab.SelectedItem & ", " & _
                            txtDes.Text.Trim
             Registra_seguridad()
         End If
 
         Exhibe_Nominas()
         Cargar_Vista()
+        Procesa_grid()
 
         Beep()
 
@@ -836,6 +838,7 @@ Public Class frmNom_AltaPreNom
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -853,6 +856,7 @@ Public Class frmNom_AltaPreNom
             intFolio = cmdFolio.ExecuteScalar
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
+            Throw
         Finally
             cmdFolio.Dispose()
             cnnBDCntfolio.Close()
@@ -997,7 +1001,7 @@ Public Class frmNom_AltaPreNom
                     Try
                         datFec1 = darFol.GetDateTime(1)
                     Catch exc As Exception
-                        datFec2 = Today
+                        datFec1 = Today
                     End Try
                     Try
                         datFec2 = darFol.GetDateTime(2)
@@ -1036,7 +1040,7 @@ Public Class frmNom_AltaPreNom
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If Not darFol Is Nothing Then darFol.Close()
             cnnBDNomFol.Close()
             cnnBDNomFol.Dispose()
         End Try
