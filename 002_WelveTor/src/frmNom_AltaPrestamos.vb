@@ -528,13 +528,6 @@ Public Class frmNom_AltaPrestamos
             strStaFij = "0"
         End If
         If bolExistePre = False Then
-            'Buscar el documento en cxc
-            Leer_Cxc()
-            If bolExisteCxc = True Then 'Ya existe el documento
-                MessageBox.Show("El documento " & lblFol1.Text.Trim & lblFol2.Text.Trim & " ya existe", "Registro no autorizado...", MessageBoxButtons.OK)
-                Exit Sub
-            End If
-
             'Asignar el número de folio
             Seleccionar_Folio()
             If bolError = True Then
@@ -547,6 +540,7 @@ Public Class frmNom_AltaPrestamos
             ' "0700000043". strFolio always has 8 characters, so strCveFol is never empty here.
             strFolio = StrDup(8 - Len(intFolio.ToString), "0") & intFolio.ToString
             strCveFol = lblFol1.Text.Trim & strFolio
+            lblFol2.Text = strFolio
             If strCveFol = "" Then
                 Beep()
                 Me.ErrorProv.SetError(lblFol1, "No tiene folio asignado")
@@ -554,6 +548,12 @@ Public Class frmNom_AltaPrestamos
                 Exit Sub
             Else
                 Me.ErrorProv.SetError(lblFol1, "")
+            End If
+            'Buscar el documento en cxc
+            Leer_Cxc()
+            If bolExisteCxc = True Then 'Ya existe el documento
+                MessageBox.Show("El documento " & lblFol1.Text.Trim & lblFol2.Text.Trim & " ya existe", "Registro no autorizado...", MessageBoxButtons.OK)
+                Exit Sub
             End If
             'Alta del prestamo
             Try
@@ -1231,7 +1231,7 @@ Public Class frmNom_AltaPrestamos
         End If
         If decPag < 0 Then
             Beep()
-            Me.ErrorProv.SetError(txtImp, "Importe de la cantidad a pagar por nomina es inválida")
+            Me.ErrorProv.SetError(txtPag, "Importe de la cantidad a pagar por nomina es inválida")
             txtPag.Focus()
             Return False
         End If
