@@ -338,6 +338,7 @@ Public Class frmNom_AltaPuestos
             txtDesc.Focus()
             Exit Sub
         End If
+        Calcular_SueldoHora()
         ' grabar
         Try
             If bolExistePue Then
@@ -355,7 +356,7 @@ Public Class frmNom_AltaPuestos
                 ' with the text just before the audit call.
                 strTipo = "M"
                 strActividad = "Modificación: Puesto, " + txtCve.Text + ", " + txtDesc.Text.Trim
-                Registra_seguridad()
+                If Not bolError Then Registra_seguridad()
                 Beep()
             Else
                 bolExistePue = True
@@ -371,7 +372,7 @@ Public Class frmNom_AltaPuestos
                 Actualiza_datos()
                 strTipo = "A"
                 strActividad = "Alta: Puesto, " + txtCve.Text + ", " + txtDesc.Text.Trim
-                Registra_seguridad()
+                If Not bolError Then Registra_seguridad()
                 Beep()
             End If
         Catch errManto As Exception
@@ -406,7 +407,7 @@ Public Class frmNom_AltaPuestos
                 Actualiza_datos()
                 strTipo = "B"
                 strActividad = "Baja: Puesto, " + txtCve.Text + ", " + txtDesc.Text.Trim
-                Registra_seguridad()
+                If Not bolError Then Registra_seguridad()
                 Beep()
             Catch errMant As Exception
                 MessageBox.Show(errMant.Message.ToString)
@@ -448,12 +449,14 @@ Public Class frmNom_AltaPuestos
     ''' carries on.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDNom.ConnectionString = modstrcnnBDNom
             cnnBDNom.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch errManto As Exception
+            bolError = True
             MessageBox.Show(errManto.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
