@@ -273,7 +273,7 @@ Public Class frmNom_AltaTabAguVac
                         ' "12".
                         strAno = StrDup(2 - Len(intAno.ToString()), "0") + intAno.ToString()
                         Leer_Cdx()
-                        If Not bolExisteTab Then
+                        If Not Existe_AnoEnGrid(strAno, bolExisteTab) Then
                             ' Makes Registra_EnGrid append a row rather than overwrite the grid's
                             ' current row.
                             bolNuevoCdx = True
@@ -294,10 +294,7 @@ Public Class frmNom_AltaTabAguVac
                     ' Deleting here only marks rows as deleted in dasCdx; nothing leaves NomVac
                     ' until Grabar_Tabla runs.
                     For intI = 0 To davCdx.Count - 1
-                        If Not grdCdx.CurrentRowIndex = -1 Then
-                            davCdx.Delete(grdCdx.CurrentRowIndex)
-                            grdCdx.CurrentRowIndex = intI
-                        End If
+                        davCdx.Delete(0)
                     Next
                     Verifica_Botones()
                     ' Verifica_Botones disables Grabar once the view is empty, but the rows are
@@ -416,8 +413,8 @@ Public Class frmNom_AltaTabAguVac
         txtLimSup.Text = Format(decAgu, "#,##0.00")
     End Sub
     ''' <summary>
-    ''' Prima is parsed only on Enter or Down, not on LostFocus, and either key also registers the
-    ''' row. Unparseable text becomes 0.
+    ''' Prima is parsed on Enter or Down, not on LostFocus, and either key also registers the row.
+    ''' btnGrabar parses it the same way. Unparseable text becomes 0.
     ''' </summary>
     Private Sub txtFij_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtFij.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
@@ -482,6 +479,11 @@ Public Class frmNom_AltaTabAguVac
         bolNuevoCdx = True
     End Sub
     Private Sub btnGrabar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabar.Click
+        Try
+            decPri = CDec(txtFij.Text)
+        Catch ex As Exception
+            decPri = 0
+        End Try
         Proceso_Registrar()
     End Sub
     Private Sub Verifica_Botones()
@@ -688,9 +690,26 @@ Public Class frmNom_AltaTabAguVac
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
-            darTab.Close()
+            If Not darTab Is Nothing Then
+                darTab.Close()
+            End If
         End Try
     End Sub
+
+    Private Function Existe_AnoEnGrid(ByVal strValor As String, ByVal bolEnBD As Boolean) As Boolean
+        ' A year shown in the grid exists; a saved year whose row is marked deleted does not.
+        Dim objRow As DataRow
+        For Each objRow In davCdx.Table.Rows
+            If objRow.RowState = DataRowState.Deleted Then
+                If objRow("aCve", DataRowVersion.Original).ToString().Trim() = strValor Then
+                    bolEnBD = False
+                End If
+            ElseIf objRow("aCve").ToString().Trim() = strValor Then
+                Return True
+            End If
+        Next
+        Return bolEnBD
+    End Function
 
     Private Sub Botones_ImprimeModifica()
         ' Cancelar stays enabled either way; only printing depends on having rows.
