@@ -132,6 +132,7 @@ Public Class frmNom_AltaTabAplCon
                        "conexión a la Base de Datos de Contabilidad " & modstrBDCnt, _
                        "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.Close()
+            Exit Sub
         End If
         Inicializar_Campos()
 
@@ -308,7 +309,7 @@ Public Class frmNom_AltaTabAplCon
                         txtCon.Focus()
                     Case Else
                         Beep()
-                        ErrorProv.SetError(txtDep, "No existe el tipo. 0=Percepciones  1=Deducciones")
+                        ErrorProv.SetError(txtTip, "No existe el tipo. 0=Percepciones  1=Deducciones")
                         strDesTip = ""
                         txtTip.Focus()
                         Exit Sub
@@ -319,7 +320,7 @@ Public Class frmNom_AltaTabAplCon
 
     Private Sub txtTip_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTip.KeyDown
         If ((e.KeyCode = Keys.Enter) Or (e.KeyCode = Keys.Down)) Then
-            If Len(txtDep.Text) <> 0 Then
+            If Len(txtTip.Text) <> 0 Then
                 txtTip.Text = StrDup((1 - Len(txtTip.Text)), "0") & txtTip.Text
             Else
                 txtTip.Focus()
@@ -543,6 +544,7 @@ Public Class frmNom_AltaTabAplCon
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         End Try
         Cursor.Current = Cursors.Default
     End Sub
@@ -581,7 +583,8 @@ Public Class frmNom_AltaTabAplCon
                 If Len(txtTip.Text) Then
                     If Len(txtCon.Text) Then
                         '** A partir de: 9 de Diciembre de 2005
-                        If Len(strCtaContab) Then
+                        Verifica_Cc()
+                        If Len(strClave) <> 0 AndAlso bolExisteCnt AndAlso Not bolExisteNivInf Then
                             Proceso_Registrar()
                             ErrorProv.SetError(txtCla, "")
                             ErrorProv.SetError(txtDep, "")
@@ -648,6 +651,7 @@ Public Class frmNom_AltaTabAplCon
     Private Sub Leer_Cla()
         Try
             bolExisteCla = False
+            strDesCla = ""
             strCla = "SELECT * FROM NomCla WHERE NomCla_Cve = " & PreparaStr(strCveCla)
             cmdCla = New SqlClient.SqlCommand(strCla, cnnBDNomCla)
             dapCla.SelectCommand = New SqlClient.SqlCommand(strCla, cnnBDNomCla)
@@ -675,6 +679,7 @@ Public Class frmNom_AltaTabAplCon
     Private Sub Leer_Dep()
         Try
             bolExisteDep = False
+            strDesDep = ""
             strDep = "SELECT * FROM NomDep WHERE NomDep_Cve = " & PreparaStr(strCveDep)
             cmdDep = New SqlClient.SqlCommand(strDep, cnnBDNomDep)
             dapDep.SelectCommand = New SqlClient.SqlCommand(strDep, cnnBDNomDep)
@@ -702,6 +707,7 @@ Public Class frmNom_AltaTabAplCon
     Private Sub Leer_Con()
         Try
             bolExisteCon = False
+            strDesCon = ""
             ' A concept is identified by two values: NomCon_Cve holds the 0/1 type and NomCon_Pos
             ' the two-digit code, e.g. '1' and '05'.
             strCon = "SELECT * FROM NomCon WHERE NomCon_Cve = " & PreparaStr(strCveTip) & " AND NomCon_Pos = " & PreparaStr(strCveCon)
@@ -1542,6 +1548,7 @@ Public Class frmNom_AltaTabAplCon
 
     Private Sub Leer_NomCta()
         Try
+            strCtaM123 = Nothing
             ' While bLoad is True the caller must already have opened cnnBDCntNomCta.
             ' Exhibe_TablaAplCon opens it before Carga_Cdx and closes it afterwards, so during the
             ' load this routine neither opens nor closes it.
