@@ -395,6 +395,7 @@ Public Class frmNom_AltaTablaSubEmp
         txtRen.Enabled = False
         ActivarInactivar_Registro(False)
         cmbTab.Enabled = True
+        cmbTab.SelectedIndex = -1
         Carga_FormatoCdx()
         Inicializar_Campos()
         btnBorrar.Visible = False
@@ -454,10 +455,9 @@ Public Class frmNom_AltaTablaSubEmp
     End Sub
 
     Private Sub Grabar_Tabla()
-        ' Built once per save from the table code plus whatever txtRen holds at that moment. Every
-        ' inserted row gets this same value. After a row is registered txtRen is empty, so the
-        ' weekly table gives "07" + "" = "07".
-        strClaveTab = strTabIspt + txtRen.Text
+        ' Built once per save from the table code. Every inserted row gets this same value, so the
+        ' weekly table gives "07".
+        strClaveTab = strTabIspt
         Try
             cnnBDNomCdx.ConnectionString = modstrcnnBDNom
             cnnBDNomCdx.Open()
@@ -561,7 +561,7 @@ Public Class frmNom_AltaTablaSubEmp
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
-            darTab.Close()
+            If Not darTab Is Nothing Then darTab.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
