@@ -376,6 +376,7 @@ Public Class frmNom_AltaTablas
         txtRen.Enabled = False
         ActivarInactivar_Registro(False)
         cmbTab.Enabled = True
+        cmbTab.SelectedIndex = -1
         ' Reloading the empty format drops every grid change that was not saved.
         Carga_FormatoCdx()
         Inicializar_Campos()
@@ -447,9 +448,9 @@ Public Class frmNom_AltaTablas
     ''' rows through update and deleted rows through delete, both matched by aCon.
     ''' </summary>
     Private Sub Grabar_Tabla()
-        ' This one value is used for every row the adapter writes. After a row is registered
-        ' txtRen is empty, so table "15" gives "15".
-        strClaveTab = strTabIspt + txtRen.Text
+        ' This one value is used for every row the adapter writes. It is the period code alone,
+        ' so table "15" gives "15".
+        strClaveTab = strTabIspt
         Try
             ' Instrucciones INSERT, UPDATE Y DELETE
             cnnBDNomCdx.ConnectionString = modstrcnnBDNom
@@ -576,7 +577,9 @@ Public Class frmNom_AltaTablas
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
-            darTab.Close()
+            If Not (darTab Is Nothing) Then
+                darTab.Close()
+            End If
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
@@ -856,6 +859,7 @@ Public Class frmNom_AltaTablas
             cnnBDNom.ConnectionString = modstrcnnBDNom
             cnnBDNom.Open()
 
+            bolError = False
             For intI = 0 To davTab.Count - 1
 
                 Try
@@ -891,7 +895,9 @@ Public Class frmNom_AltaTablas
                     objStreamWriter.WriteLine(strLinea, False)
                     objStreamWriter.Close()
                 Catch excep As Exception
-
+                    MessageBox.Show(excep.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    bolError = True
+                    Exit For
                 End Try
             Next
             strTipo = "P" ' Proceso
@@ -899,9 +905,11 @@ Public Class frmNom_AltaTablas
             Call Registra_seguridad()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
+            If Not bolError Then
+                Beep()
+                MessageBox.Show("Fin de proceso...", "Exportar tabla ISPT...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
         End If
-        Beep()
-        MessageBox.Show("Fin de proceso...", "Exportar tabla ISPT...", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     ''' <summary>
