@@ -188,6 +188,7 @@ Partial Public Class frmNom_CalcularIspt
     Private datFecIng As Date
     'Declarar una Instancia con NEW.
     Private claRegSeg As New claseRegistraSeguridad
+    Private intErrIspt As Integer    'Almacena la cantidad de empleados con error en el cálculo
 
     Public Sub New()
         MyBase.New()
@@ -226,9 +227,9 @@ Partial Public Class frmNom_CalcularIspt
                 Respuesta = MessageBox.Show("Este proceso:" & Chr(13) & Chr(13) & "1.- Calcula el ISPT anual." & Chr(13) & "2.- Calcula el ISPT retenido." & Chr(13) & "3.- Registra el ISPT a favor, o en contra." & Chr(13), "Confirmar!", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
                 If Respuesta = MsgBoxResult.Yes Then
                     Calcular_EmpsIspt()
-                    ' The count is the number of rows loaded, including any employee whose
-                    ' calculation ended in an empty Catch.
-                    MessageBox.Show("Se registró el cálculo de " & davEmp.Count.ToString & " empleados.", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    ' The count is the number of rows loaded, less any employee whose
+                    ' calculation failed.
+                    MessageBox.Show("Se registró el cálculo de " & (davEmp.Count - intErrIspt).ToString & " empleados.", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
 
             Case 4
@@ -306,6 +307,7 @@ Partial Public Class frmNom_CalcularIspt
     End Sub
 
     Private Sub Calcular_IsptFavor()
+        intErrIspt = 0
         If davEmp.Count > 0 Then
             Carga_TablaIspt()
             ' The progress bar gets one step per employee row.
@@ -327,6 +329,7 @@ Partial Public Class frmNom_CalcularIspt
                     ' Rows are taken from the table in table order, not from the view sorted on
                     ' aCve. The view's count only sets the number of iterations.
                     dr1 = dasEmp.Tables.Item("tabEmp").Rows(intI)
+                    dr1.AcceptChanges()
                     Try
                         strClave = dr1.Item("aCve")
                         ' Leer_Emp2 uses cnnBDNomEmp, which must be open. It also sets strNomCom,
@@ -415,14 +418,6 @@ Partial Public Class frmNom_CalcularIspt
                             decSubEmp = 0
                         End Try
 
-                        If strStaBaj = "1" Then '1.- Baja
-                            decIsptFav = 0 : decIsptSal = 0
-                        Else
-                            If DateDiff(DateInterval.Year, datFecIng, Today) < 1 Then
-                                decIsptFav = 0 : decIsptSal = 0
-                            End If
-                        End If
-
                         dr1.Item("aIngGra") = decIngGra
                         dr1.Item("aIsptAnual") = decTotIsptAno
 
@@ -438,9 +433,17 @@ Partial Public Class frmNom_CalcularIspt
                         dr1.Item("aIsptRet") = decTotIsptRet
 
                         decIsptFav = decTotIsptRet - decIsptNeto
-                        dr1.Item("aIsptFav") = decIsptFav
-                        ' The balance column always gets the same value as the amount in favour.
+                        ' The balance column gets the same value as the amount in favour, except
+                        ' for terminated or recently hired employees, where both are zero.
                         decIsptSal = decIsptFav
+                        If strStaBaj = "1" Then '1.- Baja
+                            decIsptFav = 0 : decIsptSal = 0
+                        Else
+                            If DateDiff(DateInterval.Year, datFecIng, Today) < 1 Then
+                                decIsptFav = 0 : decIsptSal = 0
+                            End If
+                        End If
+                        dr1.Item("aIsptFav") = decIsptFav
                         dr1.Item("aIsptSal") = decIsptSal
 
                         ' Grabar_IsptFav runs its UPDATE on cnnBDNom without opening it. It
@@ -449,6 +452,9 @@ Partial Public Class frmNom_CalcularIspt
                         Grabar_IsptFav()
 
                     Catch exc As Exception
+                        dr1.RejectChanges()
+                        intErrIspt += 1
+                        MessageBox.Show(strClave & ": " & exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 Catch exc As Exception
                     MessageBox.Show(exc.Message.ToString)
