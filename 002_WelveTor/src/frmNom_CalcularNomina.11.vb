@@ -262,9 +262,9 @@ Partial Public Class frmNom_CalcularNomina
                     chkNoIngMes.Checked = True
                 End If
                 If Not chkNoIngMes.Checked Then
-                    ' Month-to-date base: earlier net taxable income plus this period's total
-                    ' minus its exemptions, e.g. 8500 + 2000 − 300 = 10200.
-                    decTotIng = (decIngGravAnt + decTotIngAnt) - decTotExe
+                    ' Month-to-date base: earlier net taxable income plus this period's taxable
+                    ' income minus its exemptions, e.g. 8500 + 2000 − 300 = 10200.
+                    decTotIng = (decIngGravAnt + decIngGrav) - decTotExe
                 Else
                     decTotIng = decIngGrav - decTotExe
                 End If
