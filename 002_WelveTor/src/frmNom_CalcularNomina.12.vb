@@ -100,13 +100,16 @@ Partial Public Class frmNom_CalcularNomina
             dasPre = New DataSet
             dapPre.Fill(dasPre, "tblPre")
             datPre = dasPre.Tables("tblPre")
-            ' Exceptions are swallowed, so on failure davPre keeps the view from the previous
-            ' read.
+            ' On failure the error is shown and the view from the previous read is emptied.
             If dasPre Is Nothing = False Then
                 davPre = New DataView
                 davPre = dasPre.Tables("tblPre").DefaultView
             End If
         Catch ex As Exception
+            If davPre IsNot Nothing AndAlso davPre.Table IsNot Nothing Then
+                davPre.Table.Clear()
+            End If
+            MessageBox.Show(ex.Message.ToString)
         Finally
             dapPre.Dispose()
             dasPre.Dispose()
@@ -129,12 +132,16 @@ Partial Public Class frmNom_CalcularNomina
             dasAho = New DataSet
             dapAho.Fill(dasAho, "tblAho")
             datAho = dasAho.Tables("tblAho")
-            ' As with loans, on failure davAho keeps the view from the previous read.
+            ' As with loans, on failure the error is shown and davAho is emptied.
             If dasAho Is Nothing = False Then
                 davAho = New DataView
                 davAho = dasAho.Tables("tblAho").DefaultView
             End If
         Catch ex As Exception
+            If davAho IsNot Nothing AndAlso davAho.Table IsNot Nothing Then
+                davAho.Table.Clear()
+            End If
+            MessageBox.Show(ex.Message.ToString)
         Finally
             dapAho.Dispose()
             dasAho.Dispose()
