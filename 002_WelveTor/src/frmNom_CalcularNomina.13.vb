@@ -101,7 +101,7 @@ Partial Public Class frmNom_CalcularNomina
     End Sub
 
     Private Sub Calcular_HrsExt04()
-        decExt = ((decCan * 2) * decUniSf)
+        decExt = ((decCan * 3) * decUniSf)
         Calcular_Exento()
     End Sub
 
