@@ -70,7 +70,9 @@ Partial Public Class frmNom_CalcularNomina
             ' A negative total subsidy is clamped to zero so it cannot lower the net amount.
             If decTotSub < 0 Then
                 decTotSub = 0
-                davCdx(grdCdx.CurrentRowIndex).Item("aSub") = decTotSub
+                For intI = 0 To davCdx.Count - 1
+                    If davCdx(intI).Item("aTip") = "1" Then davCdx(intI).Item("aSub") = decTotSub
+                Next intI
             End If
             ' A "1" in the second character of strVecEmp cancels the subsidy even when the rows
             ' carry one.
@@ -223,6 +225,7 @@ Partial Public Class frmNom_CalcularNomina
             If staPre <> 1 Then Beep()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
+            Exit Sub
         Finally
             dapCdx.Dispose()
             If bolMul = False Then
