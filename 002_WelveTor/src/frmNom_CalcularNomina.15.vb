@@ -83,8 +83,10 @@ Partial Public Class frmNom_CalcularNomina
                         strCvePue = lblPue.Text
                         ' Leer_Pue must run before the pay base switch below. It sets decSueDia,
                         ' decHrs and decSueHor from the position, and base "0" uses those values
-                        ' as they stand. If the position is not found, they keep whatever an
-                        ' earlier call left.
+                        ' as they stand. decSueDia and decSueHor are cleared first, so a missing
+                        ' position leaves them at 0.
+                        decSueDia = 0
+                        decSueHor = 0
                         Leer_Pue()
                     Catch exc As Exception
                         lblPue.Text = ""
@@ -202,7 +204,7 @@ Partial Public Class frmNom_CalcularNomina
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If darEmp IsNot Nothing Then darEmp.Close()
         End Try
     End Sub
 
@@ -293,7 +295,7 @@ Partial Public Class frmNom_CalcularNomina
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If darEmp IsNot Nothing Then darEmp.Close()
         End Try
     End Sub
 
@@ -346,7 +348,7 @@ Partial Public Class frmNom_CalcularNomina
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
-            darPue.Close()
+            If darPue IsNot Nothing Then darPue.Close()
         End Try
     End Sub
 
@@ -373,7 +375,7 @@ Partial Public Class frmNom_CalcularNomina
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
-            darCla.Close()
+            If darCla IsNot Nothing Then darCla.Close()
         End Try
     End Sub
 
@@ -400,7 +402,7 @@ Partial Public Class frmNom_CalcularNomina
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
-            darDep.Close()
+            If darDep IsNot Nothing Then darDep.Close()
         End Try
     End Sub
 
@@ -500,7 +502,7 @@ Partial Public Class frmNom_CalcularNomina
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
-            darCon.Close()
+            If darCon IsNot Nothing Then darCon.Close()
         End Try
     End Sub
 
@@ -539,7 +541,7 @@ Partial Public Class frmNom_CalcularNomina
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
-            darCon.Close()
+            If darCon IsNot Nothing Then darCon.Close()
             ' The connection is closed and disposed here, so a later call has to reopen it through
             ' the assignment and Open above.
             cnnBDNomCon.Close()
