@@ -216,14 +216,14 @@ Partial Public Class frmNom_CalcularNomina
     End Sub    'Leer_Cxp
 
     ''' <summary>
-    ''' intEmp stays 0 when no row matches. bolExisteEmp is only ever set True here, so a miss keeps
-    ''' its earlier value.
+    ''' intEmp stays 0 when no row matches. bolExisteEmp is cleared first, so a miss leaves it
+    ''' False.
     ''' </summary>
     Private Sub Leer_Nemp()
         'Codigo para leer la tabla de Emp y retornar número de empleado
         intEmp = 0
         Try
-            bolExisteCxc = False
+            bolExisteEmp = False
             If bolMul = False Then 'Si NO es multicompania
                 cnnBDNomEmp2.ConnectionString = modstrcnnBDNom  'Indico la cadena de conexion
                 cnnBDNomEmp2.Open()                             'Abro la conexion
@@ -264,6 +264,7 @@ Partial Public Class frmNom_CalcularNomina
         'Código para cargar las nóminas tal cual viene de los checadores electornicos de tiempo
         '----------------------------------------------------------------------------------------
         FileOpen(1, strTxt, OpenMode.Input)        'Abro el archivo de texto para leerlo
+        Try
         intLinea = 0
         dasNomPro.Clear()                        'Vacío el DataSet de conceptos...
         davNomPro = New DataView          'Creo nuevamente el vist donde meteré mi información
@@ -326,9 +327,11 @@ Partial Public Class frmNom_CalcularNomina
             intLinea += 1                               'Paso a la siguiente línea
         End While
 
+        Finally
         FileClose(1)                             'Cierro el archivo de texto
         cnnBDNomEmp.Close()                        'Cierro la conexión
         cnnBDNomEmp.Dispose()
+        End Try
     End Sub        'Carga_NomProtReloj
 
     Private Sub Asignar_Variables()
@@ -341,9 +344,8 @@ Partial Public Class frmNom_CalcularNomina
             strCveEmpReloj = "0"
         End Try
         ' Left-pads the employee number to five characters, e.g. "42" becomes "00042". A value
-        ' longer than five makes the count negative, and StrDup rejects that with an exception
-        ' that is not caught here.
-        strCveEmpReloj = StrDup(5 - Len(strCveEmpReloj), "0") & strCveEmpReloj 'le agrego ceros
+        ' longer than five is left as it is.
+        If Len(strCveEmpReloj) < 5 Then strCveEmpReloj = StrDup(5 - Len(strCveEmpReloj), "0") & strCveEmpReloj 'le agrego ceros
         ' Runs after padding, so Leer_Emp2 sees the five-character key.
         Leer_Emp2()
         ' A missing column raises an index error, which is caught and becomes 0. Val reads only
