@@ -61,8 +61,8 @@ Partial Public Class frmNom_CalcularNomina
     End Sub
 
     Private Sub Inicializar_Tabla()
-        txtCon.Enabled = True
         ActivarInactivar_Registro(False)
+        txtCon.Enabled = True
         Inicializa_Registro()
         txtCon.Focus()
     End Sub
@@ -501,10 +501,12 @@ Partial Public Class frmNom_CalcularNomina
     Private Sub Calcular_SubAnt()
         ' Indexes 0 to 2 take no prior subsidy. Index 3 sums within month mMes. Index 4 sums every
         ' period. Only rows with type and status "1" count.
+        Dim strEmpSub As String = If(bolPtu, CStr(strClave), txtEmp.Text).Trim
         Select Case cmbTab.SelectedIndex
             Case 0, 1, 2
-                ' Only decSubAnt is cleared here; decFijAnt keeps its previous value.
+                ' Both prior amounts are cleared here.
                 decSubAnt = 0
+                decFijAnt = 0
             Case 3
                 cnnBDNomSub.ConnectionString = modstrcnnBDNom
                 cnnBDNomSub.Open()
@@ -516,7 +518,7 @@ Partial Public Class frmNom_CalcularNomina
                      & " AND aSta = " & PreparaStr("1")
 
                 cmdSum = New SqlClient.SqlCommand(strSum, cnnBDNomSub)
-                cmdSum.Parameters.AddWithValue("@Emp", txtEmp.Text.Trim)
+                cmdSum.Parameters.AddWithValue("@Emp", strEmpSub)
                 cmdSum.Parameters.AddWithValue("@Mes", CStr(mMes).Trim)
                 Try
                     decSubAnt = cmdSum.ExecuteScalar
@@ -531,7 +533,7 @@ Partial Public Class frmNom_CalcularNomina
                      & " AND aSta = " & PreparaStr("1")
 
                 cmdSum = New SqlClient.SqlCommand(strSum, cnnBDNomSub)
-                cmdSum.Parameters.AddWithValue("@Emp", txtEmp.Text.Trim)
+                cmdSum.Parameters.AddWithValue("@Emp", strEmpSub)
                 cmdSum.Parameters.AddWithValue("@Mes", CStr(mMes).Trim)
                 Try
                     decFijAnt = cmdSum.ExecuteScalar
@@ -552,7 +554,7 @@ Partial Public Class frmNom_CalcularNomina
                      & " AND aSta = " & PreparaStr("1")
 
                 cmdSum = New SqlClient.SqlCommand(strSum, cnnBDNomSub)
-                cmdSum.Parameters.AddWithValue("@Emp", txtEmp.Text.Trim)
+                cmdSum.Parameters.AddWithValue("@Emp", strEmpSub)
                 Try
                     decSubAnt = cmdSum.ExecuteScalar
                 Catch ex As Exception
@@ -565,7 +567,7 @@ Partial Public Class frmNom_CalcularNomina
                      & " AND aSta = " & PreparaStr("1")
 
                 cmdSum = New SqlClient.SqlCommand(strSum, cnnBDNomSub)
-                cmdSum.Parameters.AddWithValue("@Emp", txtEmp.Text.Trim)
+                cmdSum.Parameters.AddWithValue("@Emp", strEmpSub)
                 Try
                     decFijAnt = cmdSum.ExecuteScalar
                 Catch ex As Exception
