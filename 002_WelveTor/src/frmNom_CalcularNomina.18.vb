@@ -86,6 +86,7 @@ Partial Public Class frmNom_CalcularNomina
         Cursor.Current = Cursors.WaitCursor
         cnnBDNomEmp.ConnectionString = modstrcnnBDNom
         cnnBDNomEmp.Open()
+        Try
         Do While Not EOF(2)
             Dim strArr() As String
             strLinea = LineInput(2)
@@ -97,10 +98,9 @@ Partial Public Class frmNom_CalcularNomina
                 Catch ex As Exception
                     strCveEmpReloj = "0"
                 End Try
-                ' Left-pads the clock key to five characters, e.g. "42" becomes "00042". This
-                ' assumes keys of at most five characters; a longer key gives StrDup a negative
-                ' count, which throws.
-                strCveEmpReloj = StrDup(5 - Len(strCveEmpReloj), "0") & strCveEmpReloj
+                ' Left-pads the clock key to five characters, e.g. "42" becomes "00042". A longer
+                ' key is left as it is.
+                If Len(strCveEmpReloj) < 5 Then strCveEmpReloj = StrDup(5 - Len(strCveEmpReloj), "0") & strCveEmpReloj
                 Leer_Emp2()
                 Try
                     ' Val yields 0 for non-numeric text, and the Catch covers lines with fewer
@@ -172,11 +172,13 @@ Partial Public Class frmNom_CalcularNomina
             End If
             intLinea = intLinea + 1
         Loop
-        cnnBDNomEmp.Close()
-        cnnBDNomEmp.Dispose()
-        Cursor.Current = Cursors.Default
-        FileClose(2)
-        FileClose(3)
+        Finally
+            cnnBDNomEmp.Close()
+            cnnBDNomEmp.Dispose()
+            Cursor.Current = Cursors.Default
+            FileClose(2)
+            FileClose(3)
+        End Try
 
     End Sub
 
@@ -529,6 +531,8 @@ Partial Public Class frmNom_CalcularNomina
                             ' decFijAnt.
                             decUnit = decIsptMes - decTotIsptMes - decSubMes
                             If decUnit < 0 Then
+                                decSubFijo = decSubMes - decFijAnt
+                                decSubPago = Math.Abs(decUnit)
                                 If decSubFijo < decSubPago Then
                                     decSubFijo = decSubMes - decFijAnt
                                     decSubPago = Math.Abs(decUnit)
