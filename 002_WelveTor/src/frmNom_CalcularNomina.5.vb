@@ -157,6 +157,8 @@ Partial Public Class frmNom_CalcularNomina
                     modFol = ""
                 Else
                     Call Carga_SueNet()
+                    Dim strTabIsptAnt As String = strTabIspt
+                    Dim decSalMinDedAnt As Decimal = decSalMinDed
                     ' The table ignores cmbTab and always uses the monthly "30" table.
                     ' decSalMinDed is set the same way as option 3 in cmbTab_SelectedIndexChanged.
                     strTabIspt = "30"
@@ -259,6 +261,11 @@ Partial Public Class frmNom_CalcularNomina
                     strTipo = "R"
                     strActividad = "Reporte: Sueldos Netos."
                     Call Registra_seguridad()
+
+                    strTabIspt = strTabIsptAnt
+                    decSalMinDed = decSalMinDedAnt
+                    Call Carga_TablaIspt()
+                    Call Carga_TablaSubsidio()
                 End If
 
                 Cursor.Current = Cursors.Default
