@@ -495,7 +495,8 @@ Partial Public Class frmNom_CalcularNomina
         ' 396 it is "11" and at 451 it is "17".
         Select Case txtCon.Text
             Case "16", "17"
-                intAntig = Fix(decAntig)
+                intAntig = DateDiff(DateInterval.Year, datFecIng.Date, Today.Date)
+                If DateAdd(DateInterval.Year, intAntig, datFecIng.Date) > Today.Date Then intAntig = intAntig - 1
             Case Else
                 ' Any fraction counts as a started year. For example, 2.19 becomes 3 here, but 2
                 ' for codes 16 and 17.
@@ -517,6 +518,7 @@ Partial Public Class frmNom_CalcularNomina
     Private Sub Calcular_DiasParaAguinaldo()
         cnnBDSum.ConnectionString = modstrcnnBDNom
         cnnBDSum.Open()
+        Try
         decDiasTrabParaAgui = 0
         strSum = "SELECT SUM(NomNom_Can) FROM NomNom " & _
                 "WHERE NomNom_Emp = @Emp AND NomNom_Tip = " & PreparaStr("0") & " AND " & _
@@ -526,7 +528,7 @@ Partial Public Class frmNom_CalcularNomina
         cmdSum.Parameters.AddWithValue("@Emp", txtEmp.Text)
         Try
             decSum = cmdSum.ExecuteScalar()
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum = 0
         End Try
         ' decCantOrd keeps the concept 01 total on its own, before concept 02 is added.
@@ -539,7 +541,7 @@ Partial Public Class frmNom_CalcularNomina
         cmdSum.Parameters.AddWithValue("@Emp", txtEmp.Text)
         Try
             decSum = cmdSum.ExecuteScalar()
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum = 0
         End Try
         decDiasTrabParaAgui += decSum
@@ -550,12 +552,14 @@ Partial Public Class frmNom_CalcularNomina
         cmdSum.Parameters.AddWithValue("@Emp", txtEmp.Text)
         Try
             decSum = cmdSum.ExecuteScalar()
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum = 0
         End Try
         decDiasVac = decSum
+        Finally
         cnnBDSum.Close()
         cnnBDSum.Dispose()
+        End Try
     End Sub
 
 End Class
