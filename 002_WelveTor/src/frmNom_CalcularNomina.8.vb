@@ -104,8 +104,9 @@ Partial Public Class frmNom_CalcularNomina
                                     Buscar_ConceptoIng()
                                     Iniciar_Registrar()
                             End Select
-                            ' Flag 4 is tested only inside the flag 3 block, so concept 29 is
-                            ' registered only when flag 3 is also set.
+                        End If
+                            ' Flag 4 is tested on its own, so concept 29 is registered whether
+                            ' or not flag 3 is set.
                             If Mid(mVecEsp, 4, 1) = "1" Then '    Dominical Imm.
                                 txtCon.Text = "29"
                                 decCan = 0
@@ -117,7 +118,6 @@ Partial Public Class frmNom_CalcularNomina
                                 Buscar_ConceptoIng()
                                 Iniciar_Registrar()
                             End If
-                        End If
 
 
                     Case "1" '       Deducción
@@ -293,6 +293,7 @@ Partial Public Class frmNom_CalcularNomina
                 ' disposed at the end of this branch.
                 cnnBDNomCon3.ConnectionString = modstrcnnBDNom
                 cnnBDNomCon3.Open()
+                Try
                 ' This branch does not set strCveTip, so it keeps its previous value.
                 Select Case strCmbTip
                     Case "0" '           Percepciones
@@ -332,8 +333,10 @@ Partial Public Class frmNom_CalcularNomina
                         End If
                     Case "1" '           Deducciones
                 End Select
+                Finally
                 cnnBDNomCon3.Close()
                 cnnBDNomCon3.Dispose()
+                End Try
 #End Region
 #Region "SC003"
             Case 4
