@@ -17,7 +17,8 @@ Partial Public Class frmNom_CalcularNomina
         Parametros_ProgressBar()
         intKemp = 0
         ' Every connection is opened once before the loop and stays open for all employees. They
-        ' are closed only after the last row.
+        ' are closed once the loop ends, whether it finishes or stops early.
+        Try
         cnnBDNomCdx.ConnectionString = modstrcnnBDNom
         cnnBDNomCdx.Open()
         cnnBDNom.ConnectionString = modstrcnnBDNom
@@ -202,7 +203,8 @@ Partial Public Class frmNom_CalcularNomina
             ' Moves to the next row. The loop reads the employee from this index, not from intNom.
             grdNomPro2.CurrentRowIndex = intNom + 1
         Next
-        ' Each connection is closed and disposed only after every employee has been processed.
+        Finally
+        ' Each connection is closed and disposed once the loop ends, whether it finishes or stops early.
         cnnBDNomCdx.Close()
         cnnBDNomCdx.Dispose()
         cnnBDNom.Close()
@@ -237,6 +239,7 @@ Partial Public Class frmNom_CalcularNomina
         cnnBDNomCxc2.Dispose()
         cnnBDNomCon2.Close()
         cnnBDNomCon2.Dispose()
+        End Try
         Me.PBar1.Visible = False
     End Sub
 
@@ -253,6 +256,7 @@ Partial Public Class frmNom_CalcularNomina
         grdNomPro.CurrentRowIndex = 0
         Parametros_ProgressBar()
         intKemp = 0
+        Try
         cnnBDNomCdx.ConnectionString = modstrcnnBDNom
         cnnBDNomCdx.Open()
         cnnBDNom.ConnectionString = modstrcnnBDNom
@@ -296,7 +300,7 @@ Partial Public Class frmNom_CalcularNomina
                 bolIng = False
                 ' Only aCon0 to aCon3 and their amounts are read in this pass, while the clock
                 ' pass reads ten slots.
-                For intJ = 0 To 4
+                For intJ = 0 To 3
                     Select Case intJ
                         Case 0
                             Try
@@ -373,6 +377,7 @@ Partial Public Class frmNom_CalcularNomina
             grdNomPro.UnSelect(grdNomPro.CurrentRowIndex)
             grdNomPro.CurrentRowIndex = intNom + 1
         Next
+        Finally
         bolNomProt = False
         cnnBDNomCdx.Close()
         cnnBDNomCdx.Dispose()
@@ -408,6 +413,7 @@ Partial Public Class frmNom_CalcularNomina
         cnnBDNomCxc2.Dispose()
         cnnBDNomCon2.Close()
         cnnBDNomCon2.Dispose()
+        End Try
         Me.PBar1.Visible = False
     End Sub
 
@@ -424,6 +430,7 @@ Partial Public Class frmNom_CalcularNomina
         grdNomPro.CurrentRowIndex = 0
         Parametros_ProgressBar()
         intKemp = 0
+        Try
         cnnBDNomCdx.ConnectionString = modstrcnnBDNom
         cnnBDNomCdx.Open()
         cnnBDNom.ConnectionString = modstrcnnBDNom
@@ -484,7 +491,7 @@ Partial Public Class frmNom_CalcularNomina
                     ' DBNull. CDec then throws and the catch turns it into 0, so a missing pay
                     ' item counts as zero instead of stopping the run.
                     decOrd = CDec(cmdSum.ExecuteScalar)
-                Catch ex As Exception
+                Catch ex As InvalidCastException
                     decOrd = 0
                 End Try
                 Me.strSum = "SELECT SUM(aExt) FROM vwNom WHERE aEmp = @aEmp AND aTip = @aTip AND aPos = @aPos AND aFolNom = @aFolNom"
@@ -495,7 +502,7 @@ Partial Public Class frmNom_CalcularNomina
                 cmdSum.Parameters.AddWithValue("@aFolNom", modClaveNomVales)
                 Try
                     decSep = CDec(cmdSum.ExecuteScalar)
-                Catch ex As Exception
+                Catch ex As InvalidCastException
                     decSep = 0
                 End Try
                 Me.strSum = "SELECT SUM(aExt) FROM vwNom WHERE aEmp = @aEmp AND aTip = @aTip AND aPos = @aPos AND aFolNom = @aFolNom"
@@ -506,7 +513,7 @@ Partial Public Class frmNom_CalcularNomina
                 cmdSum.Parameters.AddWithValue("@aFolNom", modClaveNomVales)
                 Try
                     decVac = CDec(cmdSum.ExecuteScalar)
-                Catch ex As Exception
+                Catch ex As InvalidCastException
                     decVac = 0
                 End Try
                 decSum = decOrd + decSep + decVac
@@ -542,6 +549,7 @@ Partial Public Class frmNom_CalcularNomina
             grdNomPro.UnSelect(grdNomPro.CurrentRowIndex)
             grdNomPro.CurrentRowIndex = intNom + 1
         Next
+        Finally
         bolNomProt = False
         cnnBDNomCdx.Close()
         cnnBDNomCdx.Dispose()
@@ -579,6 +587,7 @@ Partial Public Class frmNom_CalcularNomina
         cnnBDNomCon2.Dispose()
         cnnBDNomSum.Close()
         cnnBDNomSum.Dispose()
+        End Try
         Me.PBar1.Visible = False
     End Sub
 
