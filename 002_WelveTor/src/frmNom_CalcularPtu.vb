@@ -264,10 +264,12 @@ Partial Public Class frmNom_CalcularPtu
                 End If
 
                 ' This count only feeds the confirmation text. If the query fails, it reads as
-                ' zero, and the message says everyone participates.
+                ' -1, and the message says the count could not be determined.
                 Calcular_EmpsNoPtu()
                 If intNoPtu = 0 Then
                     strMensaje = "** Todos los empleados participan para PTU"
+                ElseIf intNoPtu < 0 Then
+                    strMensaje = "** No se pudo determinar cuántos empleados no participan para PTU"
                 Else
                     strMensaje = "** Se seleccionaron " + intNoPtu.ToString + " empleados, que no participan para PTU"
                 End If
@@ -288,11 +290,11 @@ Partial Public Class frmNom_CalcularPtu
                     intKont = davEmp.Count
                     Cargar_Ptu()
 
-                    ' Runs after Cargar_Ptu, so any employee whose capped income ended at zero
-                    ' loses both shares, even one with days. Borrar_Ptu zeroed NomEmp_IngAnual on
+                    ' Runs after Cargar_Ptu and clears only rows whose days and capped income both
+                    ' ended at zero. Borrar_Ptu zeroed NomEmp_IngAnual on
                     ' every row, so this also clears amounts left from an earlier run on rows this
                     ' run never wrote. PreparaStr(0) yields '0', not NULL.
-                    strEmp = "UPDATE NomEmp SET NomEmp_ImpPtuDia = " + PreparaStr(0) + " ,NomEmp_ImpPtuPer = " + PreparaStr(0) + " ,NomEmp_ImpPtuTot = " + PreparaStr(0) + " WHERE NomEmp_IngAnual = " + PreparaStr(0)
+                    strEmp = "UPDATE NomEmp SET NomEmp_ImpPtuDia = " + PreparaStr(0) + " ,NomEmp_ImpPtuPer = " + PreparaStr(0) + " ,NomEmp_ImpPtuTot = " + PreparaStr(0) + " WHERE NomEmp_IngAnual = " + PreparaStr(0) + " AND NomEmp_DiasTrab = " + PreparaStr(0)
                     dapEmp.UpdateCommand = New SqlCommand(strEmp, cnnBDNom2)
                     strDatos = strEmp
                     cnnBDNom2.ConnectionString = modstrcnnBDNom
@@ -460,7 +462,7 @@ Partial Public Class frmNom_CalcularPtu
         Try
             intNoPtu = CInt(cmdSum.ExecuteScalar)
         Catch ex As Exception
-            intNoPtu = 0
+            intNoPtu = -1
         End Try
         cnnBDNomEmp.Close()
         cnnBDNomEmp.Dispose()
@@ -538,8 +540,8 @@ Partial Public Class frmNom_CalcularPtu
                         If strBasSue = "1" Then
                             ' Hours only become days when the position's pay basis is "1". For
                             ' example, 1,000 hours at 8 hours a day is 125 days. If the position
-                            ' stores 0 hours per day, the division throws, the empty Catch below
-                            ' swallows it, and this employee's row is never written.
+                            ' stores 0 hours per day, the division throws, the Catch below
+                            ' reports it, and this employee's row is never written.
                             decTotDiasTemp = decTotHrs / decHrsDia
                         End If
                         decTotDia = decTotDia + decTotDiasTemp
@@ -583,6 +585,7 @@ Partial Public Class frmNom_CalcularPtu
 
                         Grabar_Ptu()
                     Catch ex As Exception
+                        MessageBox.Show(strClave + " " + ex.Message.ToString)
                     End Try
                 Catch ue As Exception
                     MessageBox.Show(ue.Message.ToString)
