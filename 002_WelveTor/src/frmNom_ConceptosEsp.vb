@@ -390,19 +390,19 @@ Partial Public Class frmNom_ConceptosEsp
         Mid(strVecPos, 5, 2) = txtC3.Text
         Mid(strVecPos, 7, 2) = txtC4.Text
         '-- Premio
-        decPremio = txtPre.Text
+        Decimal.TryParse(txtPre.Text, decPremio)
         '-- Horas
-        Mid(strVecHrs, 1, 5) = txtH1.Text
+        Mid(strVecHrs, 1, 5) = txtH1.Text.Trim.PadLeft(5, "0"c)
 
-        Mid(strVecHrs, 6, 5) = txtH2.Text
+        Mid(strVecHrs, 6, 5) = txtH2.Text.Trim.PadLeft(5, "0"c)
 
-        Mid(strVecHrs, 11, 5) = txtH3.Text
+        Mid(strVecHrs, 11, 5) = txtH3.Text.Trim.PadLeft(5, "0"c)
         '-- Factores
-        Mid(strVecFac, 1, 4) = txtF1.Text
+        Mid(strVecFac, 1, 4) = txtF1.Text.Trim.PadLeft(4, "0"c)
 
-        Mid(strVecFac, 5, 4) = txtF2.Text
+        Mid(strVecFac, 5, 4) = txtF2.Text.Trim.PadLeft(4, "0"c)
 
-        Mid(strVecFac, 9, 4) = txtF3.Text
+        Mid(strVecFac, 9, 4) = txtF3.Text.Trim.PadLeft(4, "0"c)
 
 
         bolExisteRegistro = True
@@ -423,10 +423,12 @@ Partial Public Class frmNom_ConceptosEsp
                 strDatos = strCdx
                 Actualiza_datos()
                 ' The audit entry uses type "M" with the key and description.
-                modClave = txtClave.Text
-                strTipo = "M"
-                strActividad = "Modificación Concepto especial " & txtClave.Text.Trim & " " & txtDes.Text.Trim
-                Call Registra_seguridad()
+                If Not bolError Then
+                    modClave = txtClave.Text
+                    strTipo = "M"
+                    strActividad = "Modificación Concepto especial " & txtClave.Text.Trim & " " & txtDes.Text.Trim
+                    Call Registra_seguridad()
+                End If
             Catch exc As Exception
                 MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
@@ -475,7 +477,7 @@ Partial Public Class frmNom_ConceptosEsp
     End Sub
     Private Sub Proceso_borrar()
         Try
-            strCdx = "DELETE FROM NomEsp WHERE AnvSal_Cve = " & PreparaStr(txtClave.Text)
+            strCdx = "DELETE FROM NomEsp WHERE NomEsp_Cve = " & PreparaStr(txtClave.Text)
             dapCdx.DeleteCommand = New SqlCommand(strCdx, cnnBDNom)
             strDatos = strCdx
             Actualiza_datos()
@@ -566,7 +568,7 @@ Partial Public Class frmNom_ConceptosEsp
         Finally
             cmdCdx.Dispose()
             dapCdx.Dispose()
-            DarCdx.Close()
+            If DarCdx IsNot Nothing Then DarCdx.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
@@ -576,6 +578,7 @@ Partial Public Class frmNom_ConceptosEsp
     ''' following steps still run.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolError = False
         'Apertura conexión
         Try
             '------------- CreaComando
@@ -585,6 +588,7 @@ Partial Public Class frmNom_ConceptosEsp
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
