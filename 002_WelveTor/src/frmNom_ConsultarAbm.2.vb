@@ -68,12 +68,12 @@ Partial Public Class frmNom_ConsultarAbm
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
             Case 4
-                ' If Asigna_campos throws, the form stays open and no message is shown.
+                ' If Asigna_campos throws, the form stays open and the error message is shown.
                 Try
                     Asigna_campos()
                     Close()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
             Case 6
                 'Imprimir Reporte
@@ -413,7 +413,7 @@ Partial Public Class frmNom_ConsultarAbm
         frmNom_ConsultarPuestos.ShowDialog()
 
         If modClavePue = "" Then
-            txtCla.Focus()
+            txtPue.Focus()
         Else
             txtPue.Text = modClavePue
         End If
@@ -537,6 +537,11 @@ Partial Public Class frmNom_ConsultarAbm
 
                                 decCanI = dr1("aCan")
                                 strUnidI = "DIAS"
+                                If decCanI = 0 Then
+                                    decUniI = dr1("aExt")
+                                Else
+                                    decUniI = dr1("aExt") / decCanI
+                                End If
                                 decExtI = dr1("aExt")
 
                                 If intIngr > davEgre.Count - 1 Then
@@ -594,7 +599,11 @@ Partial Public Class frmNom_ConsultarAbm
 
                                 decCanE = dr1("aCan")
                                 strUnidE = "DIAS"
-                                decUniE = dr1("aExt")
+                                If decCanE = 0 Then
+                                    decUniE = dr1("aExt")
+                                Else
+                                    decUniE = dr1("aExt") / decCanE
+                                End If
                                 decExtE = dr1("aExt")
                                 If modCveIspt = strConE Then
                                     decSub = dr1("aSub")
@@ -703,16 +712,15 @@ Partial Public Class frmNom_ConsultarAbm
             drvNom.Item("aIngCan") = decCanI
             drvNom.Item("aIngUnid") = strUnidI
             drvNom.Item("aIngUnit") = decUniI
-            ' The amount written here is recomputed as quantity times unit, not copied from aExt.
-            ' For example, 15 × 100 gives 1500, but a zero quantity always writes 0 whatever the
-            ' unit holds.
-            drvNom.Item("aIngExt") = decCanI * decUniI
+            ' The amount written here is copied from aExt, not recomputed as quantity times unit,
+            ' so a zero quantity still writes the full amount.
+            drvNom.Item("aIngExt") = decExtI
             drvNom.Item("aEgrCve") = strConE.Trim
             drvNom.Item("aEgrNom") = strNconE.Trim
             drvNom.Item("aEgrCan") = decCanE
             drvNom.Item("aEgrUnid") = strUnidE
             drvNom.Item("aEgrUnit") = decUniE
-            drvNom.Item("aEgrExt") = decCanE * decUniE
+            drvNom.Item("aEgrExt") = decExtE
             drvNom.Item("aRfc") = strRfc
             drvNom.Item("aCurp") = strCur
             drvNom.Item("aIms") = strIms
