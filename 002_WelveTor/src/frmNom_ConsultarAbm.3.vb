@@ -171,10 +171,12 @@ Partial Public Class frmNom_ConsultarAbm
                     Try
                         strCvePue = darEmp.GetString(17).Trim()
                         ' Leer_Pue runs only when the key column could be read. Otherwise the
-                        ' position name is not refreshed.
+                        ' position name and daily salary are cleared.
                         Leer_Pue()
                     Catch exc As Exception
                         strCvePue = ""
+                        strNomPue = ""
+                        decSueDia = 0
                     End Try
                     Try
                         strCveDep = darEmp.GetString(18).Trim()
@@ -186,7 +188,7 @@ Partial Public Class frmNom_ConsultarAbm
                         strCveGpo = darEmp.GetString(19).Trim()
                         Leer_Gpo()
                     Catch exc As Exception
-                        strGpo = ""
+                        strNomGpo = ""
                     End Try
                     Try
                         decSueInt = darEmp.GetDecimal(35)
@@ -207,7 +209,7 @@ Partial Public Class frmNom_ConsultarAbm
                         ' of the connections opened by carga_Vista.
                         Leer_ClaCon()
                     Catch exc As Exception
-                        strCla = ""
+                        strNomCla = ""
                     End Try
                     bolExisteEmp = True
                 End If
@@ -386,6 +388,8 @@ Partial Public Class frmNom_ConsultarAbm
     End Sub
 
     Private Sub Leer_Pue()
+        strNomPue = ""
+        decSueDia = 0
         bolExistePue = False
         Try
             strPue = "SELECT * FROM NomPue WHERE NomPue_Cve = @Cve"
@@ -491,11 +495,11 @@ Partial Public Class frmNom_ConsultarAbm
     Private Sub Ejecuta_Proceso()
         ' Each text box becomes a prefix match. The "*" is the DataView LIKE wildcard, so typing a
         ' partial name matches every name that starts with it.
-        strFilNombre = "(aNom LIKE " & PreparaStr((txtNombre.Text + "*")) & ")"
-        strFilCla = "(aCla LIKE " & PreparaStr((txtCla.Text + "*")) & ")"
-        strFilDep = "(aDep LIKE " & PreparaStr((txtDep.Text + "*")) & ")"
-        strFilPue = "(aPue LIKE " & PreparaStr((txtPue.Text + "*")) & ")"
-        strFilGpo = "(aGpo LIKE " & PreparaStr((txtGpo.Text + "*")) & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr((EscapaLike(txtNombre.Text) + "*")) & ")"
+        strFilCla = "(aCla LIKE " & PreparaStr((EscapaLike(txtCla.Text) + "*")) & ")"
+        strFilDep = "(aDep LIKE " & PreparaStr((EscapaLike(txtDep.Text) + "*")) & ")"
+        strFilPue = "(aPue LIKE " & PreparaStr((EscapaLike(txtPue.Text) + "*")) & ")"
+        strFilGpo = "(aGpo LIKE " & PreparaStr((EscapaLike(txtGpo.Text) + "*")) & ")"
 
         ' The combo box index is used directly as the status code. Indexes 0, 1 and 2 match aSta
         ' codes 0, 1 and 2.
