@@ -44,9 +44,9 @@ Partial Public Class frmNom_ConsultarAbm
             ' When an employee has no photo file, the default image is stored in aJpg instead.
             If File.Exists(modPathEmpleados & strNomImg) Then
                 '--fotitografia del empleado
-                fs = New FileStream(modPathEmpleados & strNomImg, FileMode.Open)
+                fs = New FileStream(modPathEmpleados & strNomImg, FileMode.Open, FileAccess.Read)
             Else
-                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open)
+                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open, FileAccess.Read)
             End If
             br = New BinaryReader(fs)
             Dim imgImagen(fs.Length) As Byte
@@ -145,8 +145,8 @@ Partial Public Class frmNom_ConsultarAbm
     End Sub
     Private Sub Calcular_Abm()
         '-- Calcula altas de empleados
-        strFilFecha = "(aFecMov >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) _
-            & " AND aFecMov <= " & PreparaStr(dtpFechaFin.Value.ToShortDateString) & ")"
+        strFilFecha = "(aFecMov >= " & PreparaStr(Format(dtpFechaIni.Value.Date, "yyyyMMdd")) _
+            & " AND aFecMov <= " & PreparaStr(Format(dtpFechaFin.Value.Date, "yyyyMMdd")) & ")"
         cnnBDAbm.ConnectionString = modstrcnnBDNom
         cnnBDAbm.Open()
         ' PreparaStr turns the status into a quoted literal; for example, 0 becomes '0'. Status 0
@@ -183,6 +183,7 @@ Partial Public Class frmNom_ConsultarAbm
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            davAbm = New DataView(New DataTable())
         Finally
             dapAbm.Dispose()
             dasAbm.Dispose()
@@ -218,6 +219,11 @@ Partial Public Class frmNom_ConsultarAbm
                             strNconI = dr1("aDcon")
                             decCanI = dr1("aCan")
                             strUnidI = "DIAS"
+                            If decCanI = 0 Then
+                                decUniI = dr1("aExt")
+                            Else
+                                decUniI = dr1("aExt") / decCanI
+                            End If
                             decExtI = dr1("aExt")
                             ' Calcular_Numero reads strCveTip and strCvePos, so both must be set
                             ' before each call: "0" for income concepts, "1" for deductions.
@@ -298,7 +304,11 @@ Partial Public Class frmNom_ConsultarAbm
                             strNconE = dr1("aDcon")
                             decCanE = dr1("aCan")
                             strUnidE = "DIAS"
-                            decUniE = dr1("aExt")
+                            If decCanE = 0 Then
+                                decUniE = dr1("aExt")
+                            Else
+                                decUniE = dr1("aExt") / decCanE
+                            End If
                             decExtE = dr1("aExt")
                             strCveTip = "1"
                             strCvePos = strConE
@@ -483,16 +493,15 @@ Partial Public Class frmNom_ConsultarAbm
             drv("aIngCan") = decCanI
             drv("aIngUnid") = strUnidI
             drv("aIngUnit") = decUniI
-            ' The extension is recomputed as quantity times unit value instead of being copied
-            ' from aExt. For example, 15 × 100 gives back 1500, but a zero quantity always yields
-            ' 0 here even when aExt was not zero.
-            drv("aIngExt") = decCanI * decUniI
+            ' The extension is copied from aExt, not recomputed as quantity times unit value, so a
+            ' zero quantity still writes the full amount.
+            drv("aIngExt") = decExtI
             drv("aEgrCve") = strConE.Trim
             drv("aEgrNom") = strNconE.Trim
             drv("aEgrCan") = decCanE
             drv("aEgrUnid") = strUnidE
             drv("aEgrUnit") = decUniE
-            drv("aEgrExt") = decCanE * decUniE
+            drv("aEgrExt") = decExtE
             drv("aSub") = decSub
             drv("aNumI") = decNumI
             drv("aNumE") = decNumE
