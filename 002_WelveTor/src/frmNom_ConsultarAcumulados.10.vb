@@ -5,22 +5,22 @@ Partial Public Class frmNom_ConsultarAcumulados
     Private Sub Cargar_Nomina2()
         Crear_davNom2()
 
-        cnnBDNomIngr.ConnectionString = modstrcnnBDNom
-        cnnBDNomIngr.Open()
-
-        cnnBDNomEgre.ConnectionString = modstrcnnBDNom
-        cnnBDNomEgre.Open()
-
-        cnnBDNomCon.ConnectionString = modstrcnnBDNom
-        cnnBDNomCon.Open()
-
-        cnnBDNomNume.ConnectionString = modstrcnnBDNom
-        cnnBDNomNume.Open()
-
-        cnnBDSum.ConnectionString = modstrcnnBDNom
-        cnnBDSum.Open()
-
         Try
+            cnnBDNomIngr.ConnectionString = modstrcnnBDNom
+            cnnBDNomIngr.Open()
+
+            cnnBDNomEgre.ConnectionString = modstrcnnBDNom
+            cnnBDNomEgre.Open()
+
+            cnnBDNomCon.ConnectionString = modstrcnnBDNom
+            cnnBDNomCon.Open()
+
+            cnnBDNomNume.ConnectionString = modstrcnnBDNom
+            cnnBDNomNume.Open()
+
+            cnnBDSum.ConnectionString = modstrcnnBDNom
+            cnnBDSum.Open()
+
             Carga_davIngr2()
             Carga_ConIngr2()
             Carga_davEgre2()
@@ -39,6 +39,11 @@ Partial Public Class frmNom_ConsultarAcumulados
                             strNConI = CStr(dr1.Item("aDcon"))
                             decCanI = CDec(dr1.Item("aCan"))
                             strUnidI = CStr(dr1.Item("aUni"))
+                            If decCanI = 0.0 Then
+                                decUniI = CDec(dr1.Item("aExt"))
+                            Else
+                                decUniI = CDec(dr1.Item("aExt") / decCanI)
+                            End If
                             decExtI = CDec(dr1.Item("aExt"))
                             strCveTip = "0"
                             strCvePos = strConI
@@ -109,7 +114,11 @@ Partial Public Class frmNom_ConsultarAcumulados
                             strNConE = CStr(dr1.Item("aDcon"))
                             decCanE = CDec(dr1.Item("aCan"))
                             strUnidE = CStr(dr1.Item("aUni"))
-                            decUniE = CDec(dr1.Item("aExt"))
+                            If decCanE = 0.0 Then
+                                decUniE = CDec(dr1.Item("aExt"))
+                            Else
+                                decUniE = CDec(dr1.Item("aExt") / decCanE)
+                            End If
                             decExtE = CDec(dr1.Item("aExt"))
                             strCveTip = "1"
                             strCvePos = strConE
@@ -341,6 +350,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                     davNume = dasNume.Tables("tabNume").DefaultView
                 End If
             Catch ex As Exception
+                davNume = Nothing
                 MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Finally
@@ -504,9 +514,9 @@ Partial Public Class frmNom_ConsultarAcumulados
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCon.Dispose()
+            If Not cmdCon Is Nothing Then cmdCon.Dispose()
             dapCon.Dispose()
-            darCon.Close()
+            If Not darCon Is Nothing Then darCon.Close()
             Me.cnnBDNomCon.Close()
             Me.cnnBDNomCon.Dispose()
         End Try
@@ -533,6 +543,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             Actualiza_datos()
             Beep()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
