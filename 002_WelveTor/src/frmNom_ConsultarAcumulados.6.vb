@@ -12,7 +12,7 @@ Partial Public Class frmNom_ConsultarAcumulados
         ' An empty key after the dialog means nothing was picked, and the text box is left
         ' unchanged.
         If modClavePue = "" Then
-            txtCla.Focus()
+            txtPue.Focus()
         Else
             txtPue.Text = modClavePue
         End If
@@ -323,6 +323,11 @@ Partial Public Class frmNom_ConsultarAcumulados
                                 Leer_Con()
                                 strUnidI = strUniCon
                                 strCveCon = strCveConAnt
+                                If decCanI = 0 Then
+                                    decUniI = dr1("aExt")
+                                Else
+                                    decUniI = dr1("aExt") / decCanI
+                                End If
                                 decExtI = dr1("aExt")
                                 decExe = dr1("aExe")
                                 If intIngr > davEgre.Count - 1 Then
@@ -375,7 +380,11 @@ Partial Public Class frmNom_ConsultarAcumulados
                                 strNconE = dr1("aDcon")
                                 decCanE = dr1("aCan")
                                 strUnidE = dr1("aUni")
-                                decUniE = dr1("aExt")
+                                If decCanE = 0 Then
+                                    decUniE = dr1("aExt")
+                                Else
+                                    decUniE = dr1("aExt") / decCanE
+                                End If
                                 decExtE = dr1("aExt")
                                 If modCveIspt = strConE Then
                                     decSub = dr1("aSub")
@@ -498,6 +507,11 @@ Partial Public Class frmNom_ConsultarAcumulados
                             strNconI = dr1("aDcon")
                             decCanI = dr1("aCan")
                             strUnidI = dr1("aUni")
+                            If decCanI = 0 Then
+                                decUniI = dr1("aExt")
+                            Else
+                                decUniI = dr1("aExt") / decCanI
+                            End If
                             decExtI = dr1("aExt")
                             decExe = dr1("aExe")
                             strConE = ""
@@ -505,6 +519,8 @@ Partial Public Class frmNom_ConsultarAcumulados
                             decCanE = 0
                             strUnidE = ""
                             decUniE = 0
+                            decExtE = 0
+                            decSub = 0
                             Registrar_EnGrid()
                         Catch ex As Exception
                             MessageBox.Show(ex.Message.ToString)
