@@ -85,6 +85,11 @@ Partial Public Class frmNom_ConsultarAcumulados
                                 ' index, and the loop moves on.
                                 decCanI = dr1.Item("aCan") '* Cantidad.
                                 strUnidI = dr1.Item("aUni") '* Clave de la Unidad en la que está medido el Concepto.
+                                If decCanI = 0 Then '* No hay cantidad en Percepciones.
+                                    decUniI = dr1.Item("aExt") '* Valor Unitario (Monto).
+                                Else
+                                    decUniI = dr1.Item("aExt") / decCanI '* Valor Unitario (Monto dividido entre la Cantidad).
+                                End If
                                 decExtI = dr1.Item("aExt") '* Valor (Monto del Concepto).
 
                                 '* Se compara la contabilidad vs. las Deducciones.
@@ -146,7 +151,11 @@ Partial Public Class frmNom_ConsultarAcumulados
                                 strNconE = dr1.Item("aDcon") '* Nombre del Concepto.
                                 decCanE = dr1.Item("aCan") '* Cantidad.
                                 strUnidE = dr1.Item("aUni") '* Clave de la Unidad en la que está medido el Concepto.
-                                decUniE = dr1.Item("aExt") '* Valor Unitario (Monto).
+                                If decCanE = 0 Then '* No hay cantidad en Deducciones.
+                                    decUniE = dr1.Item("aExt") '* Valor Unitario (Monto).
+                                Else
+                                    decUniE = dr1.Item("aExt") / decCanE '* Valor Unitario (Monto dividido entre la Cantidad).
+                                End If
                                 decExtE = dr1.Item("aExt") '* Valor (Monto del Concepto).
                                 ' The subsidy is kept only for the modCveIspt concept; every other
                                 ' deduction carries 0.
@@ -274,6 +283,12 @@ Partial Public Class frmNom_ConsultarAcumulados
                         strConI = dr1.Item("aPos") '* Clave del Concepto.
                         strNconI = dr1.Item("aDcon") '* Nombre del Concepto.
                         decCanI = dr1.Item("aCan") '* Cantidad.
+                        strUnidI = dr1.Item("aUni") '* Clave de la Unidad en la que está medido el Concepto.
+                        If decCanI = 0 Then '* No hay cantidad en Percepciones.
+                            decUniI = dr1.Item("aExt") '* Valor Unitario (Monto).
+                        Else
+                            decUniI = dr1.Item("aExt") / decCanI '* Valor Unitario (Monto dividido entre la Cantidad).
+                        End If
                         decExtI = dr1.Item("aExt") '* Valor (Monto del Concepto).
 
                         '* Se compara la contabilidad vs. las Deducciones.
@@ -332,7 +347,11 @@ Partial Public Class frmNom_ConsultarAcumulados
                         strNconE = dr1.Item("aDcon") '* Nombre del Concepto.
                         decCanE = dr1.Item("aCan") '* Cantidad.
                         strUnidE = dr1.Item("aUni") '* Clave de la Unidad en la que está medido el Concepto.
-                        decUniE = dr1.Item("aExt") '* Valor Unitario (Monto).
+                        If decCanE = 0 Then '* No hay cantidad en Deducciones.
+                            decUniE = dr1.Item("aExt") '* Valor Unitario (Monto).
+                        Else
+                            decUniE = dr1.Item("aExt") / decCanE '* Valor Unitario (Monto dividido entre la Cantidad).
+                        End If
                         decExtE = dr1.Item("aExt") '* Valor (Monto del Concepto).
                         ' The subsidy is kept only for the modCveIspt concept; every other
                         ' deduction carries 0.
@@ -503,11 +522,12 @@ Partial Public Class frmNom_ConsultarAcumulados
             If Not dasIngr Is Nothing Then
                 davIngr = New DataView
                 ' Callers take the count from davIngr and the rows from dasIngr.Tables("tabIngr"),
-                ' so both must come from the same Fill. If Fill throws, dasIngr is already the
-                ' new, empty DataSet while davIngr still holds the previous view.
+                ' so both must come from the same Fill. If Fill throws, davIngr becomes an empty
+                ' view, as the new DataSet is empty.
                 davIngr = dasIngr.Tables("tabIngr").DefaultView
             End If
         Catch ex As Exception
+            davIngr = New DataView(New DataTable("tabIngr"))
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' davIngr is still read by the caller after this Finally runs.
@@ -532,6 +552,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                 davIngr = dasIngr.Tables("tabIngr").DefaultView
             End If
         Catch ex As Exception
+            davIngr = New DataView(New DataTable("tabIngr"))
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapIngr.Dispose()
@@ -546,11 +567,11 @@ Partial Public Class frmNom_ConsultarAcumulados
     Private Sub Carga_davIngrTot()
         Try
             ' Only an exactly empty text selects the all-departments procedure. Any other text,
-            ' including spaces, is passed to sp_AcumDepto as its last value.
+            ' including spaces, is passed to sp_AcumDepto as its department key.
             If txtDep.Text = "" Then
                 dapIngr.SelectCommand = CrearComandoSp("sp_AcumTot2", cnnBDNomIngr, strFec1, strFec2, "0", "1")
             Else
-                dapIngr.SelectCommand = CrearComandoSp("sp_AcumDepto", cnnBDNomIngr, strFec1, strFec2, "0", "1", txtDep.Text)
+                dapIngr.SelectCommand = CrearComandoSp("sp_AcumDepto", cnnBDNomIngr, strFec1, strFec2, txtDep.Text, "0", "1")
             End If
             strIngr = dapIngr.SelectCommand.CommandText
             dasIngr = New DataSet
@@ -586,6 +607,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                 davEgre = dasEgre.Tables("tabEgre").DefaultView
             End If
         Catch ex As Exception
+            davEgre = New DataView(New DataTable("tabEgre"))
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEgre.Dispose()
@@ -611,6 +633,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                 davEgre = dasEgre.Tables("tabEgre").DefaultView
             End If
         Catch ex As Exception
+            davEgre = New DataView(New DataTable("tabEgre"))
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEgre.Dispose()
