@@ -206,18 +206,22 @@ Partial Public Class frmNom_ConsultarAcumulados
                         Leer_Pue()
                     Catch ex As Exception
                         strCvePue = ""
+                        strNomPue = ""
+                        decSueDia = 0
                     End Try
                     Try
                         strCveDep = darEmp.GetString(18).Trim
                         Leer_Dep()
                     Catch ex As Exception
                         strCveDep = ""
+                        strNomDep = ""
                     End Try
                     Try
                         strCveGpo = darEmp.GetString(19).Trim
                         Leer_Gpo()
                     Catch ex As Exception
-                        strGpo = ""
+                        strCveGpo = ""
+                        strNomGpo = ""
                     End Try
                     Try
                         strCmbBas = darEmp.GetString(33).Trim
@@ -260,7 +264,8 @@ Partial Public Class frmNom_ConsultarAcumulados
                         strCveCla = darEmp.GetString(43).Trim
                         Leer_ClaCon()
                     Catch ex As Exception
-                        strCla = ""
+                        strCveCla = ""
+                        strNomCla = ""
                     End Try
                     Try
                         decIsptFav = darEmp.GetDecimal(44)
@@ -471,10 +476,12 @@ Partial Public Class frmNom_ConsultarAcumulados
         End Try
     End Sub
     ''' <summary>
-    ''' Unlike the other lookups, strNomPue and decSueDia are not cleared first. A position that is
-    ''' not found leaves the values from the previous call.
+    ''' As in the other lookups, strNomPue and decSueDia are cleared first, so a position that is
+    ''' not found yields an empty name and a zero daily salary.
     ''' </summary>
     Private Sub Leer_Pue()
+        strNomPue = ""
+        decSueDia = 0
         bolExistePue = False
         Try
             strPue = "SELECT * FROM NomPue WHERE NomPue_Cve = @Cve"
