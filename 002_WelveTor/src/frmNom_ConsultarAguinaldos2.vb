@@ -237,6 +237,8 @@ Public Class frmNom_ConsultarAguinaldos2
                         strActividad = "Reporte: Onomásticos " & strMsg & "."
                     Case "2"
                         strActividad = "Reporte: Vacaciones " & strMsg & "."
+                    Case "3"
+                        strActividad = "Reporte: Aguinaldos " & strMsg & "."
                 End Select
                 Registra_seguridad()
 
@@ -453,11 +455,13 @@ Public Class frmNom_ConsultarAguinaldos2
         End If
     End Sub
     ''' <summary>
-    ''' Double-click returns the key through modClaveEmp but does not set modSta.
+    ''' Double-click returns the key through modClaveEmp and sets modSta, like Insertar.
     ''' </summary>
     Private Sub grdEmp_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdEmp.DoubleClick
         If grdEmp.CurrentRowIndex <> -1 Then
             Asigna_campos()
+            modDataView = davEmp
+            modSta = 1
             Me.Close()
         End If
     End Sub
@@ -559,16 +563,18 @@ Public Class frmNom_ConsultarAguinaldos2
                         End Try
 
                         Try
-                            ' Whole years are counted as elapsed days / 365, truncated. Leap days
-                            ' are ignored. Example: 1,000 days gives 2.
-                            intAntig = Fix(DateDiff(DateInterval.Day, datFecIng.Date, Now) / 365)
+                            ' Whole years are the anniversaries already reached, so a year counts
+                            ' only from the actual anniversary date.
+                            intAntig = DateDiff(DateInterval.Year, datFecIng.Date, Today.Date)
+                            If DateAdd(DateInterval.Year, intAntig, datFecIng.Date) > Today.Date Then intAntig = intAntig - 1
                         Catch exc As Exception
                             intAntig = 0
                         End Try
                         Try
-                            ' DateDiff by month counts calendar-month boundaries crossed, not full
-                            ' months. Example: Jan 31 to Feb 1 counts as 1.
+                            ' Months count only completed months, as years do, so the leftover
+                            ' months stay within 0..11.
                             intAntigMes = Convert.ToDecimal(DateDiff(DateInterval.Month, datFecIng.Date, Today.Date))
+                            If DateAdd(DateInterval.Month, intAntigMes, datFecIng.Date) > Today.Date Then intAntigMes = intAntigMes - 1
                         Catch exc As Exception
                             intAntigMes = 0
                         End Try
@@ -816,9 +822,10 @@ Public Class frmNom_ConsultarAguinaldos2
     End Sub
     Private Sub Leer_Vac()
         If davTabVac.Count > 0 Then
-            ' Vacation days are reset for each employee. If the table has rows but no key reaches
-            ' the seniority, they stay at 0.
+            ' Vacation and bonus days are reset for each employee. If the table has rows but no key
+            ' reaches the seniority, they stay at 0.
             decDiaVac = 0
+            decDiaAgu = 0
             For intJ = 0 To davTabVac.Count - 1
                 Try
                     dr2 = dasTabVac.Tables("TabVac").Rows(intJ)
@@ -1171,11 +1178,11 @@ Public Class frmNom_ConsultarAguinaldos2
     ''' combined with AND. The result is also published in modStrFiltro.
     ''' </summary>
     Private Sub Ejecuta_Proceso()
-        strFilNombre = "(aNomc LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
-        strFilCla = "(aClac LIKE " & PreparaStr(txtCla.Text & "*") & ")"
-        strFilDep = "(aDep LIKE " & PreparaStr(txtDep.Text & "*") & ")"
-        strFilPue = "(aPue LIKE " & PreparaStr(txtPue.Text & "*") & ")"
-        strFilGpo = "(aGpo LIKE " & PreparaStr(txtGpo.Text & "*") & ")"
+        strFilNombre = "(aNomc LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
+        strFilCla = "(aClac LIKE " & PreparaStr(EscapaLike(txtCla.Text) & "*") & ")"
+        strFilDep = "(aDep LIKE " & PreparaStr(EscapaLike(txtDep.Text) & "*") & ")"
+        strFilPue = "(aPue LIKE " & PreparaStr(EscapaLike(txtPue.Text) & "*") & ")"
+        strFilGpo = "(aGpo LIKE " & PreparaStr(EscapaLike(txtGpo.Text) & "*") & ")"
         ' aSta "0" marks active employees. The checkbox is meant to drop those who were let go.
         strFilAct = "(aSta = " & PreparaStr("0") & ")"
         strFiltro = ""
@@ -1286,9 +1293,9 @@ Public Class frmNom_ConsultarAguinaldos2
     Private Sub Cargar_Imagen()
         Try
             If File.Exists(modPathEmpleados & strNomImg) Then
-                fs = New FileStream(modPathEmpleados & strNomImg, FileMode.Open)
+                fs = New FileStream(modPathEmpleados & strNomImg, FileMode.Open, FileAccess.Read)
             Else
-                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open)
+                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open, FileAccess.Read)
             End If
             br = New BinaryReader(fs)
             Dim photo As Byte() = New Byte(fs.Length) {}
@@ -1308,6 +1315,7 @@ Public Class frmNom_ConsultarAguinaldos2
         txtGpo.Text = ""
         chkSolAct.Checked = False
     End Sub
+
     ''' <summary>
     ''' Blank input returns the bare keyword NULL. Otherwise, single quotes are doubled and the
     ''' value is trimmed and quoted. Example: O'Neil becomes 'O''Neil'.
