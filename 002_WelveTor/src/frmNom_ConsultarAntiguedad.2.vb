@@ -384,10 +384,9 @@ Partial Public Class frmNom_ConsultarAntiguedad
         ' ++++++++++++++++++++++++++++++++++++++++++++++++++++++++ Cálculo de antiguedad ++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
 
         Try
-            ' Whole years are days divided by 365, truncated with Fix: 729 days gives 1 year and
-            ' 730 gives 2. Leap days are not allowed for, so each one moves the next year count a
-            ' day before the actual anniversary.
-            decAntig = Fix(CDec(DateDiff(DateInterval.Day, mDatFecIng.Date, Now, vbSunday, vbFirstJan1) / 365))
+            ' Whole years are the anniversaries already reached, so a year counts only from the
+            ' actual anniversary date.
+            decAntig = Calcular_Periodos(DateInterval.Year)
         Catch ex As Exception
             decAntig = 0
         End Try
@@ -428,6 +427,12 @@ Partial Public Class frmNom_ConsultarAntiguedad
         decDiaVac = decDiaVac - decDiaPag
 
     End Sub
+
+    Private Function Calcular_Periodos(ByVal intervalo As DateInterval) As Decimal
+        Dim lngPer As Long = DateDiff(intervalo, mDatFecIng.Date, Today.Date)
+        If DateAdd(intervalo, lngPer, mDatFecIng.Date) > Today.Date Then lngPer = lngPer - 1
+        Return lngPer
+    End Function
 
     Private Sub Leer_Emp()
         ' +++++++++++++++++++++++++++++++++++++++++++++++++++ Se leen los datos del Empleado +++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
@@ -545,22 +550,20 @@ Partial Public Class frmNom_ConsultarAntiguedad
                     ' ++++++++++++++++++++++++++++++++++++++++++++++++++++++++ Cálculo de antiguedad +++++++++++++++++++++++++++++++++++++++++++++++++++++++
 
                     Try
-                        decAntig = Fix(CDec(DateDiff(DateInterval.Day, mDatFecIng.Date, Now, vbSunday, vbFirstJan1) / 365))
+                        decAntig = Calcular_Periodos(DateInterval.Year)
                     Catch ex As Exception
                         decAntig = 0
                     End Try
 
                     ' ======================================= Calcula meses de antigüedad
                     Try
-                        decAntigMes = DateDiff(DateInterval.Month, mDatFecIng.Date, Today.Date, vbSunday, vbFirstJan1)
+                        decAntigMes = Calcular_Periodos(DateInterval.Month)
                     Catch ex As Exception
                         decAntigMes = 0
                     End Try
 
-                    ' Years come from days/365 and months from month boundaries, so the remainder
-                    ' can fall outside 0..11. At 1460 days the year count is 4, but DateDiff may
-                    ' report only 47 month boundaries, which leaves -1. A start near a month end
-                    ' can leave 12.
+                    ' Years and months both count only completed periods, so the remainder
+                    ' stays within 0..11.
                     decAntigMes = decAntigMes - (decAntig * 12)
 
                     ' Both values are already whole numbers here, so the conversion does not round
