@@ -115,17 +115,18 @@ Partial Public Class frmNom_ConsultarAntiguedad
                         End Try
 
                         Try
-                            ' Each year counts as 365 days, and Fix drops the fraction. Example:
-                            ' 800 days / 365 = 2.19, which gives 2 years.
-                            decAntig = Fix(CDec(DateDiff(Microsoft.VisualBasic.DateInterval.Day, datFecIng.Date, Now()) / 365))
+                            ' Whole years are the anniversaries already reached, so a year counts
+                            ' only from the actual anniversary date.
+                            decAntig = DateDiff(Microsoft.VisualBasic.DateInterval.Year, datFecIng.Date, Today.Date)
+                            If DateAdd(Microsoft.VisualBasic.DateInterval.Year, decAntig, datFecIng.Date) > Today.Date Then decAntig = decAntig - 1
                         Catch ex As Exception
                             decAntig = 0
                         End Try
                         Try
-                            ' DateDiff by month counts the month boundaries crossed, not full
-                            ' months. For example, the 31st of one month to the 1st of the next
-                            ' counts as 1.
-                            decAntigMes = DateDiff(Microsoft.VisualBasic.DateInterval.Month, datFecIng.Date, Now())
+                            ' Months count only completed months, as years do, so the leftover
+                            ' months stay within 0..11.
+                            decAntigMes = DateDiff(Microsoft.VisualBasic.DateInterval.Month, datFecIng.Date, Today.Date)
+                            If DateAdd(Microsoft.VisualBasic.DateInterval.Month, decAntigMes, datFecIng.Date) > Today.Date Then decAntigMes = decAntigMes - 1
                         Catch ex As Exception
                             decAntigMes = 0
                         End Try
@@ -207,8 +208,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
                         dr1.Item("aNtipSan") = strTipSan.Trim
                         dr1.Item("aAntigMes") = decAntigMes
                         ' Months left over after whole years. Example: 27 months and 2 years give
-                        ' 3. Years come from days/365 and months from calendar boundaries, so the
-                        ' two do not always line up exactly.
+                        ' 3. Both count completed periods, so the result stays within 0..11.
                         dr1.Item("aAmeses") = decAntigMes - (decAntig * 12)
                         dr1.Item("aMesOno") = StrDup(2 - Len(datFecNac.Month.ToString.Trim), "0") & datFecNac.Month.ToString.Trim
                         dr1.Item("aDia") = StrDup(2 - Len(datFecNac.Day.ToString.Trim), "0") & datFecNac.Day.ToString.Trim
@@ -268,6 +268,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
     Private Sub Leer_Vac()
         If davTabVac.Count > 0 Then
             decDiaVac = 0
+            decDiaAgu = 0
             For intJ = 0 To davTabVac.Count - 1
                 Try
                     dr2 = dasTabVac.Tables("TabVac").Rows(intJ)
