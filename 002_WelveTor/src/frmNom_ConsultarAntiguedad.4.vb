@@ -167,11 +167,11 @@ Partial Public Class frmNom_ConsultarAntiguedad
 
         ' The "*" makes each LIKE a prefix match, so "A1" matches every key starting with A1.
         ' Because "*" is added first, these filters never come back as NULL.
-        strFilNombre = "(aNomc LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
-        strFilCla = "(aClac LIKE " & PreparaStr(txtCla.Text & "*") & ")"
-        strFilDep = "(aDep LIKE " & PreparaStr(txtDep.Text & "*") & ")"
-        strFilPue = "(aPue LIKE " & PreparaStr(txtPue.Text & "*") & ")"
-        strFilGpo = "(aGpo LIKE " & PreparaStr(txtGpo.Text & "*") & ")"
+        strFilNombre = "(aNomc LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
+        strFilCla = "(aClac LIKE " & PreparaStr(EscapaLike(txtCla.Text) & "*") & ")"
+        strFilDep = "(aDep LIKE " & PreparaStr(EscapaLike(txtDep.Text) & "*") & ")"
+        strFilPue = "(aPue LIKE " & PreparaStr(EscapaLike(txtPue.Text) & "*") & ")"
+        strFilGpo = "(aGpo LIKE " & PreparaStr(EscapaLike(txtGpo.Text) & "*") & ")"
 
         ' This clause is built on every call, even with chkSolMes unchecked, so modMesOpe must
         ' always convert with CInt. CInt also drops leading zeros: a month of "03" is compared as
@@ -346,9 +346,9 @@ Partial Public Class frmNom_ConsultarAntiguedad
         Try
             ' When the employee's file is missing, a fixed default picture is stored instead.
             If File.Exists(modPathEmpleados & strNomImg) Then
-                fs = New FileStream(modPathEmpleados & strNomImg, FileMode.Open)
+                fs = New FileStream(modPathEmpleados & strNomImg, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             Else
-                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open)
+                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             End If
 
             br = New BinaryReader(fs)
@@ -363,8 +363,8 @@ Partial Public Class frmNom_ConsultarAntiguedad
         Catch ex1 As Exception
 
         Finally
-            br.Close()
-            fs.Close()
+            If br IsNot Nothing Then br.Close()
+            If fs IsNot Nothing Then fs.Close()
         End Try
 
     End Sub
