@@ -159,6 +159,10 @@ Partial Public Class frmNom_ConsultarAntiguedad
                             '
                             'calcula antes de imprimir
                             '
+                            If grdEmp.CurrentRowIndex = -1 Then
+                                Cursor.Current = Cursors.Default
+                                Exit Sub
+                            End If
                             Carga_Reporte()
                             mTabla = ""
                             ' The names must match the period codes chosen in Carga_Tablas for the
@@ -197,6 +201,8 @@ Partial Public Class frmNom_ConsultarAntiguedad
                         strActividad = "Reporte: Onomásticos " & strMsg & "."
                     Case "2"
                         strActividad = "Reporte: Vacaciones " & strMsg & "."
+                    Case "3"
+                        strActividad = "Reporte: Aguinaldos " & strMsg & "."
                 End Select
                 Call Registra_seguridad()
                 Cursor.Current = Cursors.Default
@@ -718,9 +724,9 @@ Partial Public Class frmNom_ConsultarAntiguedad
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdIms.Dispose()
+            If cmdIms IsNot Nothing Then cmdIms.Dispose()
             Me.dapIms.Dispose()
-            darIms.Close()
+            If darIms IsNot Nothing Then darIms.Close()
             Me.cnnBDNomIms.Close()
             Me.cnnBDNomIms.Dispose()
         End Try
