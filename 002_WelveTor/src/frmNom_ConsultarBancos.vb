@@ -61,6 +61,7 @@ Public Class frmNom_ConsultarBancos
                     Asigna_campos()
                     Me.Close()
                 Catch exc As Exception
+                    MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 'Imprimir
             Case 6
@@ -78,6 +79,7 @@ Public Class frmNom_ConsultarBancos
                     ' Logged only after the report dialog returns without an exception.
                     Registra_seguridad()
                 Catch exc As Exception
+                    MessageBox.Show("Error al imprimir reporte: " & exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -116,7 +118,7 @@ Public Class frmNom_ConsultarBancos
     Private Sub Ejecuta_Proceso()
         ' Typing "Ban" gives (aNom LIKE 'Ban*'), a prefix match on the bank name. An empty box
         ' leaves the filter empty, which shows every row.
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         strFiltro = ""
 
         If txtNombre.Text <> "" Then
