@@ -56,6 +56,7 @@ Public Class frmNom_ConsultarCatalogosSat2
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6
                 Cursor.Current = Cursors.WaitCursor
@@ -82,9 +83,12 @@ Public Class frmNom_ConsultarCatalogosSat2
                             strActividad = "Reporte: Catálogo Sat Estados."
                         Case 3
                             strActividad = "Reporte: Catálogo Sat Régimen Fiscal."
+                        Case 4
+                            strActividad = "Reporte: Catálogo Sat Tipo de Contrato."
                     End Select
                     Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -120,7 +124,7 @@ Public Class frmNom_ConsultarCatalogosSat2
     Private Sub Ejecuta_Proceso()
         ' The "*" makes this a prefix match, and PreparaStr doubles apostrophes, e.g. "ab" gives
         ' (aDes LIKE 'ab*').
-        strFilNombre = "(aDes LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        strFilNombre = "(aDes LIKE " + PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
 
         strFiltro = ""
         ' An empty box clears the filter and shows every row.
