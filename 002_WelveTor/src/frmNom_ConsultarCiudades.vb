@@ -68,7 +68,7 @@ Public Class frmNom_ConsultarCiudades
             ' Indexes follow the button order in tbaPrincipal, where 0 and 2 are separators: 1 is
             ' Insertar, 3 is Imprimir. Reordering the buttons breaks this and Inactivar_campos.
             Case 1
-                ' Asigna_campos has no -1 check here. If it throws, the exception is swallowed and
+                ' Asigna_campos has no -1 check here. If it throws, a message is shown and
                 ' the form stays open.
                 Try
                     'Asigna variables publicas a objetos.
@@ -79,6 +79,8 @@ Public Class frmNom_ConsultarCiudades
 
                 Catch ex As Exception
                     'Maneja la exepción.
+                    intMensaje = 1
+                    Exhibe_mensaje()
                 End Try
 
             Case 3
