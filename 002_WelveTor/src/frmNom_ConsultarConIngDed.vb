@@ -98,6 +98,7 @@ Public Class frmNom_ConsultarConIngDed
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6  ' Imprime 
                 Cursor.Current = Cursors.WaitCursor
@@ -124,6 +125,7 @@ Public Class frmNom_ConsultarConIngDed
                     strActividad = "Reporte: Conceptos " & strMsg & "  "
                     Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -182,7 +184,7 @@ Public Class frmNom_ConsultarConIngDed
         ' This uses DataView RowFilter syntax, where * is the wildcard, so typing "Agui" gives
         ' (aDes LIKE 'Agui*'), a prefix match. The filter is built on every call but only applied
         ' when the box is not empty.
-        strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         ' Index 0 (Percepciones) and 1 (Deducciones) line up with aCve codes "0" and "1".
         strFilCon = "(aCve = " & PreparaStr(cmbTab.SelectedIndex) & ")"
 
@@ -379,6 +381,7 @@ Public Class frmNom_ConsultarConIngDed
     Private Sub Inicializar_filtros()
         txtNombre.Text = ""
     End Sub
+
     ''' <summary>
     ''' Blank or whitespace-only input returns the unquoted word NULL. Anything else has each single
     ''' quote doubled and is wrapped in quotes after trimming, so "O'Hara " becomes 'O''Hara'.
