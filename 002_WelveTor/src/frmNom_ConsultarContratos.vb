@@ -98,6 +98,7 @@ Partial Public Class frmNom_ConsultarContratos
 					Asigna_campos()
 					Me.Close()
 				Catch excError As Exception
+					MessageBox.Show(excError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 				End Try
 
 			Case 6 'Imprime directamente todos los contratos
@@ -136,6 +137,7 @@ Partial Public Class frmNom_ConsultarContratos
 				Cursor.Current = Cursors.Default
 
 			Case 8 'Imprimir contrato seleccionado
+				If grdGpo.CurrentRowIndex = -1 Then Exit Select
 				strRpt = davGpo.Item(grdGpo.CurrentRowIndex).Item("aCve").ToString.Trim
 				modEtiNom = strRpt
 				strDesc = davGpo.Item(grdGpo.CurrentRowIndex).Item("aDes").ToString.Trim
@@ -173,6 +175,7 @@ Partial Public Class frmNom_ConsultarContratos
 					strActividad = "Reporte: Contrato " & strRpt & " " & strDesc.Trim
 					Registra_seguridad()
 				Catch excError As Exception
+					MessageBox.Show(excError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 				End Try
 
 				Cursor.Current = Cursors.Default
@@ -194,7 +197,7 @@ Partial Public Class frmNom_ConsultarContratos
 	End Sub
 
 	Private Sub grdGpo_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGpo.DoubleClick
-		If grdGpo.CurrentRowIndex <> -1 Then
+		If grdGpo.CurrentRowIndex <> -1 AndAlso tbaPrincipal.Buttons(4).Enabled Then
 			Asigna_campos()
 			Me.Close()
 		End If
@@ -289,7 +292,7 @@ Partial Public Class frmNom_ConsultarContratos
 	Private Sub Ejecuta_Proceso()
 		' The key typed is a prefix match with quotes doubled, e.g. "O'B" gives "(aDes LIKE
 		' 'O''B*')".
-		strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")" '16Nov2005
+		strFilNombre = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")" '16Nov2005
 
 		strFiltro = ""
 
