@@ -65,11 +65,12 @@ Public Class frmNom_ConsultarDeptos
                 Cursor.Current = Cursors.Default
             Case 4
                 Try
-                    ' With no current row the lookup throws; the catch swallows it and the form
+                    ' With no current row the lookup throws; the catch shows it and the form
                     ' stays open.
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6
                 Cursor.Current = Cursors.WaitCursor
@@ -95,6 +96,8 @@ Public Class frmNom_ConsultarDeptos
                         strActividad = "Reporte: Empleados por Departamento."
                         Registra_seguridad()
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message.ToString, "Error", _
+                         MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 Else
                     Try
@@ -130,6 +133,7 @@ Public Class frmNom_ConsultarDeptos
     End Sub
     Private Sub Cargar_Vista()
         '
+        Dim blnOmitido As Boolean = False
         Cargar_Emps()
         intMax = davEmp.Count
         Parametros_ProgressBar()
@@ -143,7 +147,7 @@ Public Class frmNom_ConsultarDeptos
                     strEmp = dr1("aCve")
                     strTur = dr1("aTur")
                     strSex = dr1("aSex")
-                    strDep = dr1("aDep")
+                    strDep = dr1("aDep").ToString.Trim
                     intMatM = 0
                     intMatH = 0
                     intVesM = 0
@@ -182,6 +186,9 @@ Public Class frmNom_ConsultarDeptos
                             grdGpo.CurrentRowIndex = intJ + 1
                         End If
                     Next
+                    If intJ = davGpo.Count Then
+                        Throw New Exception("Departamento no encontrado: " + strDep)
+                    End If
                     ' A shift code outside "0" to "2" adds to no shift column but still reaches
                     ' the totals below. A sex code other than "0" or "1" is counted nowhere.
                     ' Example: shift "2", sex "1" adds one to aTnm and aTtm and adds decTotal to
@@ -228,6 +235,7 @@ Public Class frmNom_ConsultarDeptos
                             davGpo.Item(grdGpo.CurrentRowIndex)("aImpM") = decImpM
                     End Select
                 Catch ex As Exception
+                    blnOmitido = True
                 End Try
             Next
             ' The grid's current row was moved while tallying, so it is set back to the first row.
@@ -236,6 +244,10 @@ Public Class frmNom_ConsultarDeptos
                 grdGpo.Select(0)
             End If
             PBar1.Visible = False
+            If blnOmitido Then
+                MessageBox.Show("Algunos empleados no se incluyeron en el reporte.", "Aviso", _
+                 MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            End If
         End If
         '
     End Sub
@@ -384,7 +396,7 @@ Public Class frmNom_ConsultarDeptos
         ' The trailing * makes a prefix match in DataView filter syntax, e.g. "Ven" gives (aDes
         ' LIKE 'Ven*'). An empty box clears the filter.
         strFilNombre = "(aDes LIKE " + _
-                        PreparaStr(txtNombre.Text + "*") + ")"
+                        PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
         strFiltro = ""
         If txtNombre.Text <> "" Then
             strFiltro = strFilNombre
