@@ -703,7 +703,7 @@ Partial Class frmNom_ConsultarEmps
         Me.CiuEdoN.MappingName = "aCiuEdo"
         Me.CiuEdoN.NullText = ""
         Me.CiuEdoN.ReadOnly = True
-        Me.CiuEdoN.Width = 20
+        Me.CiuEdoN.Width = 200
         '
         'CpN
         '
