@@ -1079,11 +1079,10 @@ Public Class frmNom_ConsultarEmps
         End Try
 
         Try
-            ' Days divided by 365, truncated: 1,095 days give 3 and 1,094 give 2. Leap days are
-            ' not allowed for, so 4 calendar years (1,461 days) already give 4 one day early, at
-            ' 1,460. A future hire date gives a negative count that Fix truncates toward zero,
-            ' e.g. -100/365 becomes 0.
-            intAntig = CInt(Fix(DateDiff(DateInterval.Day, datFecIng.Date, Now()) / 365))
+            ' Whole years are the anniversaries already reached, so a year counts only from the
+            ' actual anniversary date. A future hire date gives a negative count.
+            intAntig = DateDiff(DateInterval.Year, datFecIng.Date, Today.Date)
+            If DateAdd(DateInterval.Year, intAntig, datFecIng.Date) > Today.Date Then intAntig = intAntig - 1
         Catch ex As Exception
             intAntig = 0
         End Try
@@ -1104,12 +1103,12 @@ Public Class frmNom_ConsultarEmps
         ' Each filter is a prefix match, and blank boxes are left out. Example: name "JU", Cla
         ' "001" and Tipo "Activos" give "(aNomc LIKE 'JU*') AND (aClac LIKE '001*') AND (aSta =
         ' '0')".
-        strFilNombre = "(aNomc LIKE " + PreparaStr(Me.txtNombre.Text + "*") + ")"
-        strFilCla = "(aClac LIKE " + PreparaStr(Me.txtCla.Text + "*") + ")"
-        strFilDep = "(aDep LIKE " + PreparaStr(Me.txtDep.Text + "*") + ")"
-        strFilPue = "(aPue LIKE " + PreparaStr(Me.txtPue.Text + "*") + ")"
-        strFilGpo = "(aGpo LIKE " + PreparaStr(Me.txtGpo.Text + "*") + ")"
-        strFilEmp = "(aCve LIKE " + PreparaStr(Me.txtEmp.Text + "*") + ")"
+        strFilNombre = "(aNomc LIKE " + PreparaStr(EscapaLike(Me.txtNombre.Text) + "*") + ")"
+        strFilCla = "(aClac LIKE " + PreparaStr(EscapaLike(Me.txtCla.Text) + "*") + ")"
+        strFilDep = "(aDep LIKE " + PreparaStr(EscapaLike(Me.txtDep.Text) + "*") + ")"
+        strFilPue = "(aPue LIKE " + PreparaStr(EscapaLike(Me.txtPue.Text) + "*") + ")"
+        strFilGpo = "(aGpo LIKE " + PreparaStr(EscapaLike(Me.txtGpo.Text) + "*") + ")"
+        strFilEmp = "(aCve LIKE " + PreparaStr(EscapaLike(Me.txtEmp.Text) + "*") + ")"
         strFilTip = "(aSta = " & PreparaStr(Me.cmbTip.SelectedIndex.ToString) & ")"
 
         strFiltro = ""
@@ -1237,9 +1236,9 @@ Public Class frmNom_ConsultarEmps
             ' A missing photo file is replaced by a fixed default image. If that file is missing
             ' too, the exception is swallowed and aJpg is left as it was.
             If System.IO.File.Exists(modPathEmpleados & strNomImg) = True Then
-                fs = New FileStream(modPathEmpleados & strNomImg, FileMode.Open)
+                fs = New FileStream(modPathEmpleados & strNomImg, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             Else
-                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open)
+                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             End If
 
             br = New BinaryReader(fs)
