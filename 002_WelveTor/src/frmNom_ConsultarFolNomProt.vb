@@ -241,7 +241,7 @@ Public Class frmNom_ConsultarFolNomProt
     Private Sub Ejecuta_Proceso()
         ''Obteniendo los filtros
         'Campo de descripción
-        strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         strFiltro = ""
         If txtNombre.Text <> "" Then strFiltro = strFilNombre
 
@@ -341,6 +341,7 @@ Public Class frmNom_ConsultarFolNomProt
             'Muestra mensaje de error y termina ejecución.
         Catch ept As Exception
             MessageBox.Show(ept.Message.ToString)
+            Throw
 
         Finally
             dapCdx.Dispose()
@@ -368,7 +369,7 @@ Public Class frmNom_ConsultarFolNomProt
 
                         'Empresa**********************************************************************************************
                         Leer_Emp2()
-                        dr1("aNemp") = strNomEmp.Trim
+                        If bolExisteEmp Then dr1("aNemp") = strNomEmp.Trim
                     Catch ex As Exception
 
                     End Try
