@@ -132,7 +132,7 @@ Public Class frmNom_ConsultarFolios
                     ' printing throws, the catch skips the log.
                     Registra_seguridad()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
 
@@ -159,7 +159,7 @@ Public Class frmNom_ConsultarFolios
                     strActividad = "Reporte: Todas las Nóminas Prototipo " + strMsg
                     Registra_seguridad()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
 
@@ -208,7 +208,7 @@ Public Class frmNom_ConsultarFolios
             modSta = 1
             Me.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -287,7 +287,7 @@ Public Class frmNom_ConsultarFolios
         ' The typed text plus "*" gives a DataView prefix match, and PreparaStr doubles single
         ' quotes, e.g. "O'Ha" gives "(aDes LIKE 'O''Ha*')". The filter is applied only when the
         ' box is not empty.
-        strFilNombre = "(aDes LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        strFilNombre = "(aDes LIKE " + PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
 
         strFiltro = ""
 
@@ -409,7 +409,9 @@ Public Class frmNom_ConsultarFolios
                     Try
                         strClave = dr1.Item("aEmp")
                         Leer_Emp2()
-                        dr1.Item("aNemp") = strNomEmp.Trim()
+                        If bolExisteEmp Then
+                            dr1.Item("aNemp") = strNomEmp.Trim()
+                        End If
 
                     Catch ex As Exception
 
