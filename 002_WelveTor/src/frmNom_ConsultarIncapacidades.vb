@@ -64,11 +64,12 @@ Public Class frmNom_ConsultarIncapacidades
                 Cursor.Current = Cursors.Default
             Case 4
                 Try
-                    ' With no current row the lookup throws, the empty Catch swallows it and the
+                    ' With no current row the lookup throws, the Catch shows the error and the
                     ' form stays open.
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
+                    System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
                 End Try
             Case 6
                 Cursor.Current = Cursors.WaitCursor
@@ -82,6 +83,7 @@ Public Class frmNom_ConsultarIncapacidades
                     strActividad = "Reporte: Incapacidades."
                     Registra_seguridad()
                 Catch GenEx As Exception
+                    System.Windows.Forms.MessageBox.Show(GenEx.Message.ToString, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -134,7 +136,7 @@ Public Class frmNom_ConsultarIncapacidades
 
 
         ' The trailing "*" makes this a prefix match, e.g. "GAR" gives (aNomc LIKE 'GAR*').
-        strFilNombre = "(aNomc LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNomc LIKE " & PreparaStr(EscapaLike(Me.txtNombre.Text) & "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         strFilFecha = "(aFei >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & " AND aFei <= " & PreparaStr(dtpFechaFin.Value.ToShortDateString) & ")"
@@ -246,6 +248,9 @@ Public Class frmNom_ConsultarIncapacidades
 
     Private Sub Leer_Emp()
         strNomCom = ""
+        strNom = ""
+        strPat = ""
+        strMat = ""
         Try
             strEmp = "SELECT * FROM NomEmp WHERE NomEmp_Cve = @Cve"
             cmdEmp = New SqlClient.SqlCommand(strEmp, cnnBDNomEmp)
