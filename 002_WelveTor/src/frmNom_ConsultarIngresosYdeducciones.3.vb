@@ -89,12 +89,13 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 Procesa_grid()
                 System.Windows.Forms.Cursor.Current = Cursors.Default
             Case 4
-                ' If Asigna_campos throws, the exception is swallowed and Close is skipped, so the
+                ' If Asigna_campos throws, the exception is shown and Close is skipped, so the
                 ' window stays open.
                 Try
                     Asigna_campos()
                     Me.Close()
                 Catch excepcion As Exception
+                    MessageBox.Show(excepcion.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6
                 Proceso_Imprimir()
@@ -113,8 +114,9 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
         ' paths keep this short-date form.
         strFilFecha = "(NomNom_Fec >= " & PreparaStr((dtpFechaIni.Value).ToShortDateString) & " AND NomNom_Fec <= " & PreparaStr((dtpFechaFin.Value).ToShortDateString) & ")"
 
-        ' These append to whatever modFiltros already holds. An empty modFiltros with
+        ' modFiltros is cleared first and these append to it. An empty modFiltros with
         ' classification 001 becomes ",  CLA 001". Only the first 200 characters go to modMsg.
+        modFiltros = ""
         If txtCla.Text <> "" Then
             modFiltros = modFiltros & ",  " & "CLA" & " " & txtCla.Text
         End If
