@@ -104,7 +104,8 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                     decSueDiaVar = 0
                 End If
                 decSueIntBim = decSueDia + decSueDiaVar
-                intAnosAnt = Fix(DateDiff(DateInterval.Day, datFecIng, datFec2) / 365)
+                intAnosAnt = DateDiff(DateInterval.Year, datFecIng, datFec2)
+                If DateAdd(DateInterval.Year, intAnosAnt, datFecIng) > datFec2 Then intAnosAnt = intAnosAnt - 1
                 strAnos = StrDup(2 - Len(intAnosAnt.ToString.Trim), "0") + intAnosAnt.ToString.Trim
                 If strAnos = "00" Then
                     strAnos = "01"
@@ -117,8 +118,8 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 ' 3000) / 365 = 9.86 added per day.
                 decTem = Math.Round((decVacBim + decAguBim) / 365, 2)
                 decSueIntBim = decSueIntBim + decTem
-                ' The ceiling is tested against the base daily wage, not the integrated total.
-                If decSueDia >= (mdecToEm * mdecUma) Then
+                ' The ceiling is tested against the integrated total.
+                If decSueIntBim >= (mdecToEm * mdecUma) Then
                     decSueIntBim = (mdecToEm * mdecUma)
                 End If
                 ' Example: 29 months is 2 years and 5 months.
@@ -260,15 +261,15 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
         Select Case strUniBasX
             Case "0"
                 DecDiasPunt = 15
-                ' Values outside the listed ranges keep the default of 15, including fractions
-                ' such as 6.5 that fall between them. Any unit other than "0" or "1" leaves
+                ' Values outside the listed ranges keep the default of 15, and fractions such
+                ' as 6.5 fall in the next range. Any unit other than "0" or "1" leaves
                 ' DecDiasPunt at its previous value.
                 Select Case decCanBasX
                     Case 0 To 6
                         DecDiasPunt = 7
-                    Case 7 To 10
+                    Case 6 To 10
                         DecDiasPunt = 10
-                    Case 11 To 30
+                    Case 10 To 30
                         DecDiasPunt = 15
                 End Select
             Case "1"
@@ -276,9 +277,9 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 Select Case decCanBasX
                     Case 0 To 48
                         DecDiasPunt = 7
-                    Case 49 To 80
+                    Case 48 To 80
                         DecDiasPunt = 10
-                    Case 81 To 240
+                    Case 80 To 240
                         DecDiasPunt = 15
                 End Select
         End Select
@@ -310,7 +311,10 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                     Try
                         ' Fields are read by ordinal from SELECT *, so these positions depend on
                         ' the NomEmp column order. If column 17 cannot be read, Leer_Pue2 is
-                        ' skipped and the previous employee's position values remain.
+                        ' skipped and the position values stay at their defaults.
+                        decHrsDia = 0
+                        strBasSuePue = "0"
+                        decCanBasPue = 0
                         strCvePue = darEmp.GetString(17).Trim
                         Leer_Pue2()
                     Catch ex2 As Exception
@@ -383,7 +387,8 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
 
     Private Sub Calcular_DiasDespensa()
         decDiasDesp = 0
-        ' strPosX is overwritten here and not restored, so it holds "14" when this returns.
+        ' strPosX is overwritten here and restored before this returns.
+        Dim strPosAnt As String = strPosX
         strPosX = "01"
         Calcular_DecDiascdx()
         ' Hour units are turned into days, so 16 hours at 8 hours a day is 2 days. decHrsDia must
@@ -403,6 +408,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
         strPosX = "14"
         Calcular_DecDiascdx()
         decDiasDesp = decDiasDesp + decDiasCdx
+        strPosX = strPosAnt
     End Sub
 
     Private Sub Calcular_DecDiascdx()
