@@ -381,7 +381,8 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                         strCveCla = darEmp.GetString(43).Trim
                         Call Leer_ClaCon()
                     Catch ex As System.Exception
-                        strCla = ""
+                        strCveCla = ""
+                        strNomCla = ""
                     End Try
                     Try
                         decIsptFav = darEmp.GetDecimal(44)
