@@ -160,12 +160,12 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
 
         Ejecuta_Proceso()
         If modTipRep = "1" Then
-            strFilCla = "(aCla LIKE " & PreparaStr(txtCla.Text & "*") & ")"
-            davEmp.RowFilter = "(aStaBaj = " & PreparaStr(0) & ")"
+            strFilCla = "(aCla LIKE " & PreparaStr(EscapaLike(txtCla.Text) & "*") & ")"
+            strFiltro = IIf(strFiltro = "", "", strFiltro & " AND ") & "(aStaBaj = " & PreparaStr(0) & ")"
         End If
         If chkImpEdo.Checked Then
             strFilReg = "(aTipReg = " & PreparaStr("02") & ")"
-            davEmp.RowFilter = strFilReg
+            strFiltro = IIf(strFiltro = "", "", strFiltro & " AND ") & strFilReg
         End If
 
         davEmp.RowFilter = strFiltro
@@ -181,11 +181,11 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
 
     Private Sub Ejecuta_Proceso()
 
-        strFilNombre = "(aNomc LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
-        strFilCla = "(aCla LIKE " & PreparaStr(txtCla.Text & "*") & ")"
-        strFilDep = "(aDep LIKE " & PreparaStr(txtDep.Text & "*") & ")"
-        strFilPue = "(aPue LIKE " & PreparaStr(txtPue.Text & "*") & ")"
-        strFilGpo = "(aGpo LIKE " & PreparaStr(txtGpo.Text & "*") & ")"
+        strFilNombre = "(aNomc LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
+        strFilCla = "(aCla LIKE " & PreparaStr(EscapaLike(txtCla.Text) & "*") & ")"
+        strFilDep = "(aDep LIKE " & PreparaStr(EscapaLike(txtDep.Text) & "*") & ")"
+        strFilPue = "(aPue LIKE " & PreparaStr(EscapaLike(txtPue.Text) & "*") & ")"
+        strFilGpo = "(aGpo LIKE " & PreparaStr(EscapaLike(txtGpo.Text) & "*") & ")"
         strFilSolo = "(aIngNetBim > " & PreparaStr(0) & ")"
 
         strFiltro = ""
@@ -344,7 +344,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
         cnnBDNom.Open()
         For intI = 0 To davEmp.Count - 1
             Try
-                dr1 = dasEmp.Tables("tabEmp").Rows(intI)
+                dr1 = davEmp.Item(intI).Row
                 strNomImg = dr1("aImg")
                 Cargar_Imagen()
 
@@ -361,9 +361,9 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
 
         Try
             If File.Exists(modPathEmpleados & strNomImg) Then
-                fs = New FileStream(modPathEmpleados & strNomImg, FileMode.Open)
+                fs = New FileStream(modPathEmpleados & strNomImg, FileMode.Open, FileAccess.Read)
             Else
-                fs = New FileStream("C:\CumbreDocs\Imag\cumbre1x.png", FileMode.Open)
+                fs = New FileStream("C:\CumbreDocs\Imag\cumbre1x.png", FileMode.Open, FileAccess.Read)
             End If
             br = New BinaryReader(fs)
             Dim arrbyImg(fs.Length) As Byte
@@ -602,7 +602,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
 
         Try
 
-            dasEmp.Clear()
+            If Not dasCon2 Is Nothing Then dasCon2.Clear()
 
             cnnBDNomCon2.ConnectionString = modstrcnnBDNom
             cnnBDNomCon2.Open()
