@@ -106,7 +106,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                     If Mid(modVecNom, 1, 1) = "1" Then
                         strNomCom = strPat & " " & strMat & " " & strNomEmp
                     Else
-                        strNomCom = strNom & " " & strPat & " " & strMat
+                        strNomCom = strNomEmp & " " & strPat & " " & strMat
                     End If
                 Catch ex As Exception
                     strNomCom = ""
