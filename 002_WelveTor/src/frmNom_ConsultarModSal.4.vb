@@ -116,12 +116,12 @@ Partial Public Class frmNom_ConsultarModSal
             Case 4
                 ' Exit
                 Try
-                    ' If Asigna_campos throws, the error is ignored and Close is skipped, so the
+                    ' If Asigna_campos throws, the error is shown and Close is skipped, so the
                     ' form stays open.
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 6
