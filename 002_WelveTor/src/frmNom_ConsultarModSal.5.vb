@@ -294,14 +294,14 @@ Partial Public Class frmNom_ConsultarModSal
     Private Sub Ejecuta_Proceso()
         ' These filters use DataView RowFilter syntax, and the trailing "*" makes each text box a
         ' prefix match.
-        strFilNombre = "(aNomc LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        strFilNombre = "(aNomc LIKE " + PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
         ' Both ends are inclusive and compare against dates at midnight. If aFecMod carries a time
         ' of day, rows after midnight on the end date fall outside.
         strFilFecha = "(aFecMod >= " + PreparaStr(dtpFechaIni.Value.ToShortDateString) + " AND aFecMod <= " + PreparaStr(dtpFechaFin.Value.ToShortDateString) + ")"
-        strFilCla = "(aCla LIKE " + PreparaStr(txtCla.Text + "*") + ")"
-        strFilDep = "(aDep LIKE " + PreparaStr(txtDep.Text + "*") + ")"
-        strFilPue = "(aPue LIKE " + PreparaStr(txtPue.Text + "*") + ")"
-        strFilGpo = "(aGpo LIKE " + PreparaStr(txtGpo.Text + "*") + ")"
+        strFilCla = "(aCla LIKE " + PreparaStr(EscapaLike(txtCla.Text) + "*") + ")"
+        strFilDep = "(aDep LIKE " + PreparaStr(EscapaLike(txtDep.Text) + "*") + ")"
+        strFilPue = "(aPue LIKE " + PreparaStr(EscapaLike(txtPue.Text) + "*") + ")"
+        strFilGpo = "(aGpo LIKE " + PreparaStr(EscapaLike(txtGpo.Text) + "*") + ")"
 
         strFilSolo = "(aSueInt > " + PreparaStr(0) + ")"
         strFilSta = "(aSta = " + PreparaStr(mStaOpc) + ")"
@@ -401,8 +401,8 @@ Partial Public Class frmNom_ConsultarModSal
                 ' A failing row is skipped without stopping the loop.
                 Try
                     dr1 = dasInc.Tables("tabInc").Rows(intI)
-                    Try : strCveEmp = dr1("aEmp") : Catch ex As Exception : strFolio = "" : End Try
-                    Try : datFecInc = dr1("aFei") : Catch ex As Exception : strFecInc = "" : End Try
+                    Try : strCveEmp = dr1("aEmp") : Catch ex As Exception : strCveEmp = "" : End Try
+                    Try : datFecInc = dr1("aFei") : Catch ex As Exception : datFecInc = Nothing : strFecInc = "" : End Try
                     ' Pads the day count to two digits, so 5 gives "05". Three or more digits make
                     ' StrDup throw, which leaves two spaces.
                     Try : strDiaInc = StrDup(2 - Len(dr1("aDia").ToString.Trim), "0") + dr1("aDia").ToString.Trim : Catch ex As Exception : strDiaInc = "  " : End Try
