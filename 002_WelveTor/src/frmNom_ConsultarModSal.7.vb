@@ -21,6 +21,7 @@ Partial Public Class frmNom_ConsultarModSal
         ' File number 1 is fixed; Alta_Registro and Alta_RegistroFinal write to it by that number.
         FileOpen(1, strArch, OpenMode.Output)
 
+        Try
         If mStaOpc = 3 Then
             Try
                 Kill(strArch2)
@@ -110,6 +111,7 @@ Partial Public Class frmNom_ConsultarModSal
                 End If
                 strNomCom = strNomCom.ToUpper
 
+                decSueInt = 0
                 Try
                     decSueInt = davEmp(grdEmp.CurrentRowIndex)("aSueInt")
                     strSueInt = Format(decSueInt, "##0.00").ToString
@@ -215,6 +217,8 @@ Partial Public Class frmNom_ConsultarModSal
                 strCauBaj = "0"
                 Select Case strTipMov
                     Case "02"
+                        strCveInc = StrDup(8, " ")
+                        strDiaInc = StrDup(2, " ")
                         strSueInt = StrDup(7, "0")
                         Try
                             strCauBaj = davEmp(grdEmp.CurrentRowIndex)("aCauBaj").ToString
@@ -232,7 +236,12 @@ Partial Public Class frmNom_ConsultarModSal
                         Catch ex As Exception
                             strCveInc = StrDup(8, " ")
                         End Try
-                        strDiaInc = davEmp(grdEmp.CurrentRowIndex)("aDiaInc")
+                        Try
+                            strDiaInc = davEmp(grdEmp.CurrentRowIndex)("aDiaInc").ToString.Trim
+                            strDiaInc = StrDup(2 - Len(strDiaInc), "0") & strDiaInc
+                        Catch ex As Exception
+                            strDiaInc = StrDup(2, " ")
+                        End Try
                         strSueInt = StrDup(7, "0")
                     Case Else
                         strCveInc = StrDup(8, " ")
@@ -272,6 +281,12 @@ Partial Public Class frmNom_ConsultarModSal
             End If
 
         End If
+        Finally
+            FileClose(1)
+            If mStaOpc = 3 Then
+                FileClose(2)
+            End If
+        End Try
 
     End Sub
     ''' <summary>
@@ -311,7 +326,7 @@ Partial Public Class frmNom_ConsultarModSal
                     strLinea = strLinea & strPat & StrDup(27 - Len(strPat), " ")
                     strLinea = strLinea & strMat & StrDup(27 - Len(strMat), " ")
                     ' Each name part has 27 columns. A longer part makes StrDup throw, and the
-                    ' outer Catch then drops this employee's whole line without any message.
+                    ' outer Catch then drops this employee's whole line and shows the error.
                     strLinea = strLinea & strNom & StrDup(27 - Len(strNom), " ")
                     strLinea = strLinea & strSueInt                                               'SalarioBaseCotizaipon
                     strLinea = strLinea & StrDup(6, " ")
@@ -340,6 +355,7 @@ Partial Public Class frmNom_ConsultarModSal
                     ' It still runs when Print failed, so an empty line can be written.
                     PrintLine(1)
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
 
             Case 1  'Baja
@@ -375,6 +391,7 @@ Partial Public Class frmNom_ConsultarModSal
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
 
             Case 2  'Modificacion Salario
@@ -411,6 +428,7 @@ Partial Public Class frmNom_ConsultarModSal
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
 
             Case "3"
