@@ -118,11 +118,12 @@ Partial Public Class frmNom_ConsultarModSal2
             Case 4
                 'Salir
                 Try
-                    ' Any failure while assigning the fields or closing is ignored, and the screen
+                    ' Any failure while assigning the fields or closing is shown, and the screen
                     ' stays open.
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 6
