@@ -27,6 +27,7 @@ Partial Public Class frmNom_ConsultarModSal2
         ' one step per row.
         Parametros_ProgressBar()
 
+        Try
         cnnBDNom.ConnectionString = modstrcnnBDNom
         cnnBDNom.Open()
         cnnBDNomEmp.ConnectionString = modstrcnnBDNom
@@ -50,6 +51,7 @@ Partial Public Class frmNom_ConsultarModSal2
             davEmp(grdEmp.CurrentRowIndex).Item("aImpDsc") = decInfDsc
         Next
 
+        Finally
         cnnBDNom.Close()
         cnnBDNom.Dispose()
         cnnBDNomEmp.Close()
@@ -57,6 +59,7 @@ Partial Public Class frmNom_ConsultarModSal2
         cnnBDNomAbm.Close()
         cnnBDNomAbm.Dispose()
         PBar1.Visible = False
+        End Try
     End Sub
 
     ''' <summary>
@@ -66,8 +69,10 @@ Partial Public Class frmNom_ConsultarModSal2
         Try
             dasCdx2.Clear()
 
-            cnnBDNom.ConnectionString = modstrcnnBDNom
-            cnnBDNom.Open()
+            If cnnBDNom.State <> System.Data.ConnectionState.Open Then
+                cnnBDNom.ConnectionString = modstrcnnBDNom
+                cnnBDNom.Open()
+            End If
 
             strCdx2 = "SELECT * FROM vwCdx "
 
@@ -143,15 +148,16 @@ Partial Public Class frmNom_ConsultarModSal2
         ' decSueInt is reset to 0 here and is not read from the result.
         decSueInt = 0
         Try
+            Dim strFilFecAbm As String = Replace(strFilFecha, "aFecMod", "NomAbm_FecMov")
             Select Case mStaOpc
                 Case 0
-                    strAbm = "SELECT * FROM NomAbm WHERE NomAbm_Emp = " + PreparaStr(strCveEmp) + " AND NomAbm_Sta = " + PreparaStr("0") + " AND " + strFilFecha + " ORDER BY NomAbm_FecMov DESC"
+                    strAbm = "SELECT * FROM NomAbm WHERE NomAbm_Emp = " + PreparaStr(strCveEmp) + " AND NomAbm_Sta = " + PreparaStr("0") + " AND " + strFilFecAbm + " ORDER BY NomAbm_FecMov DESC"
                 Case 1
-                    strAbm = "SELECT * FROM NomAbm WHERE NomAbm_Emp = " + PreparaStr(strCveEmp) + " AND NomAbm_Sta = " + PreparaStr("1") + " AND " + strFilFecha + " ORDER BY NomAbm_FecMov DESC"
+                    strAbm = "SELECT * FROM NomAbm WHERE NomAbm_Emp = " + PreparaStr(strCveEmp) + " AND NomAbm_Sta = " + PreparaStr("1") + " AND " + strFilFecAbm + " ORDER BY NomAbm_FecMov DESC"
                 Case 2
-                    strAbm = "SELECT * FROM NomAbm WHERE NomAbm_Emp = " + PreparaStr(strCveEmp) + " AND NomAbm_Sta = " + PreparaStr("2") + " AND " + strFilFecha + " ORDER BY NomAbm_FecMov DESC"
+                    strAbm = "SELECT * FROM NomAbm WHERE NomAbm_Emp = " + PreparaStr(strCveEmp) + " AND NomAbm_Sta = " + PreparaStr("2") + " AND " + strFilFecAbm + " ORDER BY NomAbm_FecMov DESC"
                 Case 3
-                    strAbm = "SELECT * FROM NomAbm WHERE NomAbm_Emp = " + PreparaStr(strCveEmp) + " AND " + strFilFecha + " ORDER BY NomAbm_FecMov DESC"
+                    strAbm = "SELECT * FROM NomAbm WHERE NomAbm_Emp = " + PreparaStr(strCveEmp) + " AND " + strFilFecAbm + " ORDER BY NomAbm_FecMov DESC"
             End Select
 
             ' This uses cnnBDNomAbm as it is and does not open it, so it must already be open.
@@ -366,15 +372,15 @@ Partial Public Class frmNom_ConsultarModSal2
     Private Sub Ejecuta_Proceso()
         ' These fragments use DataView.RowFilter syntax, not SQL. The trailing * makes each LIKE a
         ' prefix match, so "GAR" matches "GARCIA". A blank box gives LIKE '*' and never NULL.
-        strFilNombre = "(aNomc LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        strFilNombre = "(aNomc LIKE " + PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
 
         ' The dates are sent as short-date strings in the current culture. The end bound compares
         ' against midnight of the chosen end day.
         strFilFecha = "(aFecMod >= " + PreparaStr(dtpFechaIni.Value.ToShortDateString) + " AND " + "aFecMod <= " + PreparaStr(dtpFechaFin.Value.ToShortDateString) + ")"
-        strFilCla = "(aCla LIKE " + PreparaStr(txtCla.Text + "*") + ")"
-        strFilDep = "(aDep LIKE " + PreparaStr(txtDep.Text + "*") + ")"
-        strFilPue = "(aPue LIKE " + PreparaStr(txtPue.Text + "*") + ")"
-        strFilGpo = "(aGpo LIKE " + PreparaStr(txtGpo.Text + "*") + ")"
+        strFilCla = "(aCla LIKE " + PreparaStr(EscapaLike(txtCla.Text) + "*") + ")"
+        strFilDep = "(aDep LIKE " + PreparaStr(EscapaLike(txtDep.Text) + "*") + ")"
+        strFilPue = "(aPue LIKE " + PreparaStr(EscapaLike(txtPue.Text) + "*") + ")"
+        strFilGpo = "(aGpo LIKE " + PreparaStr(EscapaLike(txtGpo.Text) + "*") + ")"
         strFilSolo = "(aSueInt > " + PreparaStr(0) + ")"
         strFiltro = ""
         ' The date range always starts the filter. Each box below adds its condition only when it
@@ -458,7 +464,8 @@ Partial Public Class frmNom_ConsultarModSal2
             cnnBDNom.Open()
 
             ' The columns given as '-' or 0 are placeholders. aNum is filled in by
-            ' Cargar_Consecutivo. Only movements whose status equals mStaOpc are loaded.
+            ' Cargar_Consecutivo. Only movements whose status equals mStaOpc are loaded, or every
+            ' status when mStaOpc is 3.
             strEmp = "SELECT 0 AS aNum, '-' AS aIms1, '-' AS aIms2, " +
                      "NomEmp.NomEmp_Curp AS aCur, '-' AS aNomc, " +
                      "NomAbm.NomAbm_SueInt AS aSueInt, " +
@@ -476,7 +483,7 @@ Partial Public Class frmNom_ConsultarModSal2
                      "NomEmp_Gpo AS aGpo, " +
                      "NomEmp_ClaCon AS aCla " +
                      "FROM  NomAbm INNER JOIN NomEmp ON NomAbm.NomAbm_Emp = NomEmp.NomEmp_Cve " +
-                     "WHERE NomAbm.NomAbm_Sta = " + PreparaStr(mStaOpc)
+                     If(mStaOpc = 3, "", "WHERE NomAbm.NomAbm_Sta = " + PreparaStr(mStaOpc))
 
             dapEmp.SelectCommand = New SqlClient.SqlCommand(strEmp, cnnBDNom)
             dasEmp = New DataSet
