@@ -28,7 +28,12 @@ Partial Public Class frmNom_ConsultarModSal2
                 Kill(strArch2)
             Catch ex As Exception
             End Try
-            FileOpen(2, strArch2, OpenMode.Output)
+            Try
+                FileOpen(2, strArch2, OpenMode.Output)
+            Catch ex As Exception
+                FileClose(1)
+                Throw
+            End Try
         End If
 
         ' With no rows both files are still left created and empty, with no trailer, no message
@@ -296,6 +301,7 @@ Partial Public Class frmNom_ConsultarModSal2
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
             Case 1
                 Try
@@ -323,6 +329,7 @@ Partial Public Class frmNom_ConsultarModSal2
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
             Case 2
                 Try
@@ -352,6 +359,7 @@ Partial Public Class frmNom_ConsultarModSal2
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
             Case 3
                 Try
@@ -376,6 +384,7 @@ Partial Public Class frmNom_ConsultarModSal2
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
         End Select
     End Sub
@@ -400,6 +409,7 @@ Partial Public Class frmNom_ConsultarModSal2
             PrintLine(1)
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         End Try
     End Sub
 
