@@ -1020,7 +1020,10 @@ Partial Public Class frmNom_ConsultarNomCdx
         Me.grdDep.Name = "grdDep"
         Me.grdDep.Size = New System.Drawing.Size(16, 16)
         Me.grdDep.TabIndex = 131
-        Me.grdDep.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle2})
+        Dim DataGridTableStyleDep As New System.Windows.Forms.DataGridTableStyle
+        DataGridTableStyleDep.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        DataGridTableStyleDep.MappingName = "tabDep"
+        Me.grdDep.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {DataGridTableStyleDep})
         Me.grdDep.Visible = False
         '
         'GroupBox7
