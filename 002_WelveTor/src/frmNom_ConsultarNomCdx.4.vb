@@ -155,7 +155,8 @@ Partial Public Class frmNom_ConsultarNomCdx
 
         Try
             strNom = "UPDATE NomNom" & _
-                    " SET NomNom_Sta = " & PreparaStr("1")
+                    " SET NomNom_Sta = " & PreparaStr("1") & _
+                    " WHERE NomNom_FolNom = " & PreparaStr(txtCve.Text.Trim)
 
             dapNom.UpdateCommand = New SqlCommand(strNom, cnnBDNom)
             strDatos = strNom
@@ -433,6 +434,7 @@ Partial Public Class frmNom_ConsultarNomCdx
     End Sub
     Private Sub Asignar_Sel()
         intNum = 1
+        intK = 0
         For intJ = 0 To (davEmp.Count - 1)
             Me.grdEmp.CurrentRowIndex = intJ
             ' The counter restarts at 1 once it passes nupEmp.Value, and the sheet number then
