@@ -130,6 +130,7 @@ Partial Public Class frmNom_ConsultarNomCdx
         ' rows with a100 of 3 and 2 leave mod100 at 5.
         mod1000 = 0 : mod500 = 0 : mod200 = 0 : mod100 = 0 : mod50 = 0 : mod20 = 0 : mod10 = 0 : mod5 = 0 : mod2 = 0 : mod1 = 0
         modp50 = 0 : modp20 = 0 : modp10 = 0 : modp5 = 0 : modp1 = 0
+        If davEmp.Count > 0 Then grdEmp.CurrentRowIndex = 0                'Al primer registro
         For intI = 0 To davEmp.Count - 1                                    'Recorre los registros para actualizarlos
             PBar1.PerformStep()
             'Actualizar el campo correspondiente (1,000).
@@ -364,7 +365,7 @@ Partial Public Class frmNom_ConsultarNomCdx
                             dr1 = dasIngr.Tables("tabIngr").Rows(intIngr)
                             ' If any field fails to convert, for example a null in a column, the
                             ' inner catch skips Registrar_EnGrid and this pair never reaches the
-                            ' grid. No message is shown.
+                            ' grid. The error is shown in a message box.
                             Try
                                 strConI = dr1("aPos")
                                 strNconI = dr1("aNcon")
@@ -410,7 +411,7 @@ Partial Public Class frmNom_ConsultarNomCdx
 
                                 Registrar_EnGrid()
                             Catch ex As Exception
-
+                                System.Windows.Forms.MessageBox.Show(ex.Message.ToString)
                             End Try
                         Catch XcpExcp As System.Exception
                             System.Windows.Forms.MessageBox.Show(XcpExcp.Message.ToString)
@@ -465,7 +466,7 @@ Partial Public Class frmNom_ConsultarNomCdx
 
                                 Registrar_EnGrid()
                             Catch ex As Exception
-
+                                System.Windows.Forms.MessageBox.Show(ex.Message.ToString)
                             End Try
                         Catch XcpExcp As System.Exception
                             System.Windows.Forms.MessageBox.Show(XcpExcp.Message.ToString)
@@ -567,7 +568,7 @@ Partial Public Class frmNom_ConsultarNomCdx
 
                         Registrar_EnGrid()
                     Catch ex As Exception
-
+                        System.Windows.Forms.MessageBox.Show(ex.Message.ToString)
                     End Try
                 Catch XcpExcp As System.Exception
                     System.Windows.Forms.MessageBox.Show(XcpExcp.Message.ToString)
@@ -617,7 +618,7 @@ Partial Public Class frmNom_ConsultarNomCdx
 
                         Registrar_EnGrid()
                     Catch ex As Exception
-
+                        System.Windows.Forms.MessageBox.Show(ex.Message.ToString)
                     End Try
                 Catch XcpExcp As System.Exception
                     System.Windows.Forms.MessageBox.Show(XcpExcp.Message.ToString)
