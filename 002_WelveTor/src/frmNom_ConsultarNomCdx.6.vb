@@ -236,25 +236,25 @@ Partial Public Class frmNom_ConsultarNomCdx
                     davEmp(grdEmp.CurrentRowIndex).Item("a1") = intSub
                     decSub = decSub - (intSub * 1)
 
-                    intSub = CType(Fix(decSub / 0.5), Integer)
+                    intSub = CType(Fix(decSub / 0.5D), Integer)
                     davEmp(grdEmp.CurrentRowIndex).Item("ap50") = intSub
-                    decSub = decSub - (intSub * 0.5)
+                    decSub = decSub - (intSub * 0.5D)
 
-                    intSub = CType(Fix(decSub / 0.2), Integer)
+                    intSub = CType(Fix(decSub / 0.2D), Integer)
                     davEmp(grdEmp.CurrentRowIndex).Item("ap20") = intSub
-                    decSub = decSub - (intSub * 0.2)
+                    decSub = decSub - (intSub * 0.2D)
 
-                    intSub = CType(Fix(decSub / 0.1), Integer)
+                    intSub = CType(Fix(decSub / 0.1D), Integer)
                     davEmp(grdEmp.CurrentRowIndex).Item("ap10") = intSub
-                    decSub = decSub - (intSub * 0.1)
+                    decSub = decSub - (intSub * 0.1D)
 
-                    intSub = CType(Fix(decSub / 0.05), Integer)
+                    intSub = CType(Fix(decSub / 0.05D), Integer)
                     davEmp(grdEmp.CurrentRowIndex).Item("ap5") = intSub
-                    decSub = decSub - (intSub * 0.05)
+                    decSub = decSub - (intSub * 0.05D)
 
-                    intSub = CType(Fix(decSub / 0.01), Integer)
+                    intSub = CType(Fix(decSub / 0.01D), Integer)
                     davEmp(grdEmp.CurrentRowIndex).Item("ap1") = intSub
-                    decSub = decSub - (intSub * 0.01)
+                    decSub = decSub - (intSub * 0.01D)
 
                 End If
 
