@@ -192,7 +192,9 @@ Partial Public Class frmNom_ConsultarNomCdx
                             ' A first character of "1" in modVecNom orders the name as strPat,
                             ' strMat, strNom. Any other value, including an empty modVecNom,
                             ' orders it as strNom, strPat, strMat.
-                            If Mid(modVecNom, 1, 1) = "1" Then
+                            If Not bolExisteEmp Then
+                                strNomCom = ""
+                            ElseIf Mid(modVecNom, 1, 1) = "1" Then
                                 strNomCom = strPat.Trim & " " & strMat.Trim & " " & strNom.Trim
                             Else
                                 strNomCom = strNom.Trim & " " & strPat.Trim & " " & strMat.Trim
