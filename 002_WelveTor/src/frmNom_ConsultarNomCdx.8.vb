@@ -28,7 +28,7 @@ Partial Public Class frmNom_ConsultarNomCdx
                     Catch ex As Exception
                         lblDescNom.Text = ""
                     End Try
-                    modFec = (lblDescNom.Text = lblDescNom.Text.Trim)
+                    modFec = lblDescNom.Text.Trim
                     bolExisteFolNom = True
                 End If
             End If
@@ -37,9 +37,9 @@ Partial Public Class frmNom_ConsultarNomCdx
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdNom.Dispose()
+            If Not cmdNom Is Nothing Then cmdNom.Dispose()
             dapNom.Dispose()
-            darNom.Close()
+            If Not darNom Is Nothing Then darNom.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
@@ -102,12 +102,12 @@ Partial Public Class frmNom_ConsultarNomCdx
     Private Sub Ejecuta_Proceso()
         ' Each box is a prefix match because "*" is appended. Example: "O'Ha" gives (aNomc LIKE
         ' 'O''Ha*').
-        strFilNombre = "(" & "aNomc" & " LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
-        strFilCla = "(" & "aCla" & " LIKE " & PreparaStr(Me.txtCla.Text & "*") & ")"
-        strFilDep = "(" & "aDep" & " LIKE " & PreparaStr(Me.txtDep.Text & "*") & ")"
-        strFilPue = "(" & "aPue" & " LIKE " & PreparaStr(Me.txtPue.Text & "*") & ")"
-        strFilGpo = "(" & "aGpo" & " LIKE " & PreparaStr(Me.txtGpo.Text & "*") & ")"
-        strFilEmp = "(" & "aCve" & " LIKE " & PreparaStr(Me.txtEmp.Text & "*") & ")"
+        strFilNombre = "(" & "aNomc" & " LIKE " & PreparaStr(EscapaLike(Me.txtNombre.Text) & "*") & ")"
+        strFilCla = "(" & "aCla" & " LIKE " & PreparaStr(EscapaLike(Me.txtCla.Text) & "*") & ")"
+        strFilDep = "(" & "aDep" & " LIKE " & PreparaStr(EscapaLike(Me.txtDep.Text) & "*") & ")"
+        strFilPue = "(" & "aPue" & " LIKE " & PreparaStr(EscapaLike(Me.txtPue.Text) & "*") & ")"
+        strFilGpo = "(" & "aGpo" & " LIKE " & PreparaStr(EscapaLike(Me.txtGpo.Text) & "*") & ")"
+        strFilEmp = "(" & "aCve" & " LIKE " & PreparaStr(EscapaLike(Me.txtEmp.Text) & "*") & ")"
 
         strFiltro = ""
 
@@ -221,6 +221,7 @@ Partial Public Class frmNom_ConsultarNomCdx
     End Sub
 
     Private Sub Asigna_ClaDepPue()
+        Try
         cnnBDNomEmp.ConnectionString = modstrcnnBDNom
         cnnBDNomEmp.Open()
         cnnBDNomPue.ConnectionString = modstrcnnBDNom
@@ -249,6 +250,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             davEmp.Item(intI).Item("aNpu") = strNomPue
         Next intI
 
+        Finally
         cnnBDNomEmp.Close()
         cnnBDNomEmp.Dispose()
         cnnBDNomPue.Close()
@@ -257,6 +259,7 @@ Partial Public Class frmNom_ConsultarNomCdx
         cnnBDNomDep.Dispose()
         cnnBDNomCla.Close()
         cnnBDNomCla.Dispose()
+        End Try
     End Sub
 
 
@@ -304,9 +307,9 @@ Partial Public Class frmNom_ConsultarNomCdx
             ' When the photo file is missing, a default image is loaded in its place. dr1 must
             ' already point to the target row.
             If System.IO.File.Exists(modPathEmpleados & strNomImg) Then
-                fs = New System.IO.FileStream(modPathEmpleados & strNomImg, System.IO.FileMode.Open)
+                fs = New System.IO.FileStream(modPathEmpleados & strNomImg, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
             Else
-                fs = New System.IO.FileStream("C:\SierraDocs\Imag\sierra1x.png", System.IO.FileMode.Open)
+                fs = New System.IO.FileStream("C:\SierraDocs\Imag\sierra1x.png", System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
             End If
             br = New System.IO.BinaryReader(fs)
 
