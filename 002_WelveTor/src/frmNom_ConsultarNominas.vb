@@ -186,6 +186,7 @@ Public Class frmNom_ConsultarNominas
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 4 'Imprime
@@ -279,6 +280,7 @@ Public Class frmNom_ConsultarNominas
                 End Select
                 If Respuesta = MsgBoxResult.Yes Then
                     Cursor.Current = Cursors.WaitCursor
+                    Dim bolFallo As Boolean = False
                     Leer_Prenomina()
                     Try
                         'Transforma nomina en prenomina
@@ -324,7 +326,8 @@ Public Class frmNom_ConsultarNominas
                         End Try
                         strMsgTim = ""
                         intKont = 0
-                        If strStaNom = "1" Then
+                        bolError = False
+                        If strStaTim = "1" Then
                             CertificadoPac = mUsuPac.Trim
                             ClaveCertPac = mPswPac.Trim
                             Cargar_NomTim()
@@ -342,13 +345,19 @@ Public Class frmNom_ConsultarNominas
                                 mUuid = strUuid
                                 If mUuid <> "" Then
                                     CancelarSf()
-                                    intKont = intKont + 1
+                                    If bolTimbrar Then
+                                        intKont = intKont + 1
+                                    Else
+                                        bolError = True
+                                    End If
                                 End If
                             Next
-                            strNom = "DELETE NomTim WHERE NomTim_Fol = " & PreparaStr(Me.txtFolNom.Text)
-                            dapNom.DeleteCommand = New SqlCommand(strNom, cnnBDNom)
-                            strDatos = strNom
-                            Actualiza_datos()
+                            If Not bolError Then
+                                strNom = "DELETE NomTim WHERE NomTim_Fol = " & PreparaStr(Me.txtFolNom.Text)
+                                dapNom.DeleteCommand = New SqlCommand(strNom, cnnBDNom)
+                                strDatos = strNom
+                                Actualiza_datos()
+                            End If
                             strMsg = "Nómina timbrada"
                         End If
                         strTipo = "M"
@@ -356,6 +365,8 @@ Public Class frmNom_ConsultarNominas
                         Registra_seguridad()
                         Beep()
                     Catch ex As Exception
+                        bolFallo = True
+                        MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                     Exhibe_Nominas()
                     Cargar_Vista()
@@ -365,15 +376,17 @@ Public Class frmNom_ConsultarNominas
                     ErrorProv.SetError(Me.txtFolNom, "")
                     Cursor.Current = Cursors.Default
                     Beep()
-                    Select Case strStaNom
-                        Case "0"
-                            MessageBox.Show("Nómina cancelada..." _
-                                    , "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        Case "1"
-                            MessageBox.Show("Nómina timbrada cancelada..." & Chr(13) _
-                                            & "Fueron cancelados en el SAT " & intKont.ToString & " timbres..." _
-                                            , "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    End Select
+                    If Not bolFallo Then
+                        Select Case strStaTim
+                            Case "0"
+                                MessageBox.Show("Nómina cancelada..." _
+                                        , "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            Case "1"
+                                MessageBox.Show("Nómina timbrada cancelada..." & Chr(13) _
+                                                & "Fueron cancelados en el SAT " & intKont.ToString & " timbres..." _
+                                                , "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        End Select
+                    End If
                 End If
 
         End Select
@@ -780,7 +793,7 @@ Public Class frmNom_ConsultarNominas
                     Try
                         datFec1 = darFol.GetDateTime(1)
                     Catch ex As Exception
-                        datFec2 = Today
+                        datFec1 = Today
                     End Try
                     Try
                         datFec2 = darFol.GetDateTime(2)
@@ -1098,6 +1111,7 @@ Public Class frmNom_ConsultarNominas
             Case False
                 Exhibe_Nominas()
                 Cargar_Vista()
+                Procesa_grid()
         End Select
     End Sub
 End Class
