@@ -822,7 +822,7 @@ Public Class frmNom_ConsultarPorcImss
             cmdDatos.ExecuteNonQuery() 'actualiza la base
 
         Catch exc As Exception
-            MyMsg = MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
