@@ -404,7 +404,7 @@ Partial Class frmNom_ConsultarPrest
         'Haber
         '
         Me.Haber.Alignment = System.Windows.Forms.HorizontalAlignment.Right
-        Me.Haber.Format = "#,##0.000000"
+        Me.Haber.Format = "#,##0.00"
         Me.Haber.FormatInfo = Nothing
         Me.Haber.HeaderText = "Pago  ."
         Me.Haber.MappingName = "aPag"
