@@ -188,7 +188,8 @@ Public Class frmNom_ConsultarPrest
                 Try
                     Asigna_campos()
                     Me.Close()
-                Catch
+                Catch Ex As Exception
+                    MessageBox.Show(Ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 6 ' Imprimir
@@ -281,10 +282,12 @@ Public Class frmNom_ConsultarPrest
             cnnBDNomCla.ConnectionString = modstrcnnBDNom
             cnnBDNomCla.Open()
 
-            Leer_Cla()
-
-            cnnBDNomCla.Close()
-            cnnBDNomCla.Dispose()
+            Try
+                Leer_Cla()
+            Finally
+                cnnBDNomCla.Close()
+                cnnBDNomCla.Dispose()
+            End Try
 
             If bolExisteCla = False Then
                 Beep()
@@ -637,7 +640,7 @@ Public Class frmNom_ConsultarPrest
 
         If modClavePue = "" Then
 
-            txtCla.Focus()
+            txtPue.Focus()
 
         Else
 
@@ -1116,11 +1119,11 @@ Public Class frmNom_ConsultarPrest
 
         ' LIKE with a trailing * is a prefix match. For example, "O'Ha" becomes "(aNemp LIKE
         ' 'O''Ha*')" after PreparaStr doubles the quote.
-        strFilNombre = "(aNemp LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
-        strFilCla = "(aCla LIKE " & PreparaStr(txtCla.Text & "*") & ")"
-        strFilDep = "(aDep LIKE " & PreparaStr(txtDep.Text & "*") & ")"
-        strFilPue = "(aPue LIKE " & PreparaStr(txtPue.Text & "*") & ")"
-        strFilGpo = "(aGpo LIKE " & PreparaStr(txtGpo.Text & "*") & ")"
+        strFilNombre = "(aNemp LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
+        strFilCla = "(aCla LIKE " & PreparaStr(EscapaLike(txtCla.Text) & "*") & ")"
+        strFilDep = "(aDep LIKE " & PreparaStr(EscapaLike(txtDep.Text) & "*") & ")"
+        strFilPue = "(aPue LIKE " & PreparaStr(EscapaLike(txtPue.Text) & "*") & ")"
+        strFilGpo = "(aGpo LIKE " & PreparaStr(EscapaLike(txtGpo.Text) & "*") & ")"
 
         strFiltro = ""
 
