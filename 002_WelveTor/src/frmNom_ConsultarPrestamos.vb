@@ -293,9 +293,12 @@ Public Class frmNom_ConsultarPrestamos
             ' set again before each Open.
             cnnBDNomCla.ConnectionString = modstrcnnBDNom
             cnnBDNomCla.Open()
-            Leer_Cla()
-            cnnBDNomCla.Close()
-            cnnBDNomCla.Dispose()
+            Try
+                Leer_Cla()
+            Finally
+                cnnBDNomCla.Close()
+                cnnBDNomCla.Dispose()
+            End Try
 
             ' On an unknown code, Exit Sub skips Procesa_grid, so the grid keeps its previous
             ' filter.
@@ -540,6 +543,8 @@ Public Class frmNom_ConsultarPrestamos
         ' Concept codes are two digits (MaxLength 2).
         If Len(txtCve.Text) = txtCve.MaxLength Then
             'Valida existencia del Tip
+            strCveTip = "1"
+            strCvePos = txtCve.Text
             cnnBDNomCon.ConnectionString = modstrcnnBDNom
             cnnBDNomCon.Open()
             Leer_Con()
@@ -1080,13 +1085,13 @@ Public Class frmNom_ConsultarPrestamos
         strFiltro = ""
         ' Each filter is a DataView prefix match, e.g. txtCla "01" gives "(aCla LIKE '01*')".
         ' Appending "*" means PreparaStr never sees a blank here.
-        strFilNombre = "(aNemp LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
-        strFilCla = "(aCla LIKE " + PreparaStr(txtCla.Text + "*") + ")"
-        strFilDep = "(aDep LIKE " + PreparaStr(txtDep.Text + "*") + ")"
-        strFilPue = "(aPue LIKE " + PreparaStr(txtPue.Text + "*") + ")"
-        strFilGpo = "(aGpo LIKE " + PreparaStr(txtGpo.Text + "*") + ")"
-        strFilTip = "(aPos LIKE " + PreparaStr(txtCve.Text + "*") + ")"
-        strFilEmp = "(aEmp LIKE " + PreparaStr(txtEmp.Text + "*") + ")"
+        strFilNombre = "(aNemp LIKE " + PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
+        strFilCla = "(aCla LIKE " + PreparaStr(EscapaLike(txtCla.Text) + "*") + ")"
+        strFilDep = "(aDep LIKE " + PreparaStr(EscapaLike(txtDep.Text) + "*") + ")"
+        strFilPue = "(aPue LIKE " + PreparaStr(EscapaLike(txtPue.Text) + "*") + ")"
+        strFilGpo = "(aGpo LIKE " + PreparaStr(EscapaLike(txtGpo.Text) + "*") + ")"
+        strFilTip = "(aPos LIKE " + PreparaStr(EscapaLike(txtCve.Text) + "*") + ")"
+        strFilEmp = "(aEmp LIKE " + PreparaStr(EscapaLike(txtEmp.Text) + "*") + ")"
         ' The range text comes from ToShortDateString, so it follows the current culture.
         strFilFecha = "(aFec >= " + PreparaStr(dtpFechaIni.Value.ToShortDateString) + " AND " & _
                                   "aFec <= " + PreparaStr(dtpFechaFin.Value.ToShortDateString) + ")"
