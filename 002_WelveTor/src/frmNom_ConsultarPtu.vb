@@ -746,7 +746,7 @@ Partial Public Class frmNom_ConsultarPtu
         decPtuIng = modDecPtuImp * modDecPorcImp / 100
 
         ' Every share below divides by these totals, so they must be loaded before the loop. They
-        ' are summed over all of NomEmp without a WHERE clause. Narrowing the grid with the
+        ' are summed over all of NomEmp, not over the grid rows. Narrowing the grid with the
         ' filters therefore does not change how large each share is.
         Calcular_Totales()
         ' Leer_Ispt reads dasTab and davTab, so the monthly table must be loaded before the first
@@ -769,9 +769,19 @@ Partial Public Class frmNom_ConsultarPtu
                 ' conversion, and that row keeps its previous PTU columns.
                 decDiasEmp = davEmp(grdEmp.CurrentRowIndex)("aDiaTra")
                 decIngrEmp = davEmp(grdEmp.CurrentRowIndex)("aIngAnu")
+                ' Aplica el tope de ingreso
+                If decTope > 0 AndAlso decIngrEmp > decTope Then
+                    decIngrEmp = decTope
+                End If
                 decSueDia = davEmp(grdEmp.CurrentRowIndex)("aSueDia")
                 ' Calcula PTU por compensación
                 decComEmp = modDecDiasCPtu * decSueDia
+                ' Below the minimum days worked the employee takes no PTU share or compensation.
+                If decDiasEmp < modDecDiasPptu Then
+                    decDiasEmp = 0
+                    decIngrEmp = 0
+                    decComEmp = 0
+                End If
                 ' Calcula Ptu por días
                 If decTotDias = 0 Then
                     ' A zero total would divide by zero, so every employee's share becomes 0.
@@ -928,16 +938,19 @@ Sig:        grdEmp.UnSelect(grdEmp.CurrentRowIndex())
         cnnBDNom.ConnectionString = modstrcnnBDNom
         cnnBDNom.Open()
 
-        strSum = "SELECT SUM(NomEmp_DiasTrab) FROM NomEmp "
+        strSum = "SELECT SUM(NomEmp_DiasTrab) FROM NomEmp WHERE NomEmp_DiasTrab >= @Min "
         cmdSum = New SqlCommand(strSum, cnnBDNom)
+        cmdSum.Parameters.AddWithValue("@Min", modDecDiasPptu)
         Try
             decTotDias = cmdSum.ExecuteScalar
         Catch ex As Exception
             decTotDias = 0
         End Try
 
-        strSum = "SELECT SUM(NomEmp_IngAnual) FROM NomEmp "
+        strSum = "SELECT SUM(CASE WHEN @Tope > 0 AND NomEmp_IngAnual > @Tope THEN @Tope ELSE NomEmp_IngAnual END) FROM NomEmp WHERE NomEmp_DiasTrab >= @Min "
         cmdSum = New SqlCommand(strSum, cnnBDNom)
+        cmdSum.Parameters.AddWithValue("@Tope", decTope)
+        cmdSum.Parameters.AddWithValue("@Min", modDecDiasPptu)
         Try
             decTotIngr = cmdSum.ExecuteScalar
         Catch ex As Exception
@@ -1636,11 +1649,11 @@ SigCon:     ' Continua
     ''' LIKE '012*').
     ''' </summary>
     Private Sub Ejecuta_Proceso()
-        strFilNombre = "(aNomc LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
-        strFilCla = "(aCla LIKE " & PreparaStr(txtCla.Text & "*") & ")"
-        strFilDep = "(aDep LIKE " & PreparaStr(txtDep.Text & "*") & ")"
-        strFilPue = "(aPue LIKE " & PreparaStr(txtPue.Text & "*") & ")"
-        strFilGpo = "(aGpo LIKE " & PreparaStr(txtGpo.Text & "*") & ")"
+        strFilNombre = "(aNomc LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
+        strFilCla = "(aCla LIKE " & PreparaStr(EscapaLike(txtCla.Text) & "*") & ")"
+        strFilDep = "(aDep LIKE " & PreparaStr(EscapaLike(txtDep.Text) & "*") & ")"
+        strFilPue = "(aPue LIKE " & PreparaStr(EscapaLike(txtPue.Text) & "*") & ")"
+        strFilGpo = "(aGpo LIKE " & PreparaStr(EscapaLike(txtGpo.Text) & "*") & ")"
 
         strFiltro = ""
         If txtNombre.Text <> "" Then
@@ -1793,9 +1806,9 @@ Sig:        ' Continua
     Private Sub Cargar_Imagen()
         Try
             If System.IO.File.Exists(modPathEmpleados & strNomImg) Then
-                fs = New System.IO.FileStream(modPathEmpleados & strNomImg, IO.FileMode.Open)
+                fs = New System.IO.FileStream(modPathEmpleados & strNomImg, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
             Else
-                fs = New System.IO.FileStream("C:\SybeDex\Imag\gartemex.png", IO.FileMode.Open)
+                fs = New System.IO.FileStream("C:\SybeDex\Imag\gartemex.png", IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
             End If
             br = New System.IO.BinaryReader(fs)
             Dim picLogotipo(fs.Length) As Byte
