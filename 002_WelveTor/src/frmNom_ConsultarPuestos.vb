@@ -69,7 +69,7 @@ Public Class frmNom_ConsultarPuestos
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 6 'Botón de impresión de reportes
@@ -87,7 +87,7 @@ Public Class frmNom_ConsultarPuestos
                     ' exception.
                     Registra_seguridad()
                 Catch ex As Exception
-
+                    System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -135,6 +135,7 @@ Public Class frmNom_ConsultarPuestos
             Try
                 dr1 = dasGpo.Tables("grdGpo").Rows(intI)
                 strCve = CStr(dr1("aCve"))
+                strBas = dr1("aBas").ToString
                 Leer_Puesto()
                 Define_StrPer()
                 ' Replaces the basis code with "Dias" or "Horas" for display. If a row's lookup
@@ -194,7 +195,7 @@ Public Class frmNom_ConsultarPuestos
     Private Sub Ejecuta_Proceso()
         ' A "*" is always appended, so this is a prefix match and PreparaStr never sees a blank
         ' value here. For example, Ana's becomes (aDes LIKE 'Ana''s*').
-        strFilNombre = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         strFiltro = ""
         If txtNombre.Text <> "" Then
             strFiltro = strFilNombre
