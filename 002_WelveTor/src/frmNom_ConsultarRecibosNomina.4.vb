@@ -129,13 +129,13 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                 Exhibe_grid()
                 Cursor.Current = Cursors.Default
             Case 4
-                ' If Asigna_campos throws, Me.Close is skipped and the form stays open without any
-                ' message.
+                ' If Asigna_campos throws, Me.Close is skipped and the form stays open showing the
+                ' error message.
                 Try
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
             Case 6
                 Cursor.Current = Cursors.WaitCursor
@@ -221,6 +221,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
         intKont = 0
         ' The three connections are opened once for the whole batch and closed only after the loop
         ' ends.
+        Try
         cnnBDNom.ConnectionString = modstrcnnBDNom
         cnnBDNom.Open()
         cnnBDNomEmp.ConnectionString = modstrcnnBDNom
@@ -309,13 +310,15 @@ Partial Public Class frmNom_ConsultarRecibosNomina
             grdEmp.UnSelect(grdEmp.CurrentRowIndex)
             grdEmp.CurrentRowIndex = intI + 1
         Next
-        cnnBDNom.Close()
-        cnnBDNom.Dispose()
-        cnnBDNomEmp.Close()
-        cnnBDNomEmp.Dispose()
-        cnnBDNomIngr.Close()
-        cnnBDNomIngr.Dispose()
-        frmEnviando.Hide()
+        Finally
+            cnnBDNom.Close()
+            cnnBDNom.Dispose()
+            cnnBDNomEmp.Close()
+            cnnBDNomEmp.Dispose()
+            cnnBDNomIngr.Close()
+            cnnBDNomIngr.Dispose()
+            frmEnviando.Hide()
+        End Try
         PBar1.Visible = False
         Beep()
 
