@@ -204,7 +204,11 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                                     ' The aSub amount is carried only on the deduction whose
                                     ' position equals modCveIspt. Every other row gets 0.
                                     If modCveIspt = strConE Then
-                                        decSubE = dr2.Item("aSub")
+                                        Try
+                                            decSubE = dr2.Item("aSub")
+                                        Catch exc As Exception
+                                            decSubE = 0.0
+                                        End Try
                                     Else
                                         decSubE = 0.0
                                     End If
@@ -231,7 +235,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                                 ' writes decSaldo and may set it to 0.
                                 Registrar_EnGrid()
                             Catch exc As Exception
-
+                                MessageBox.Show(exc.Message.ToString)
                             End Try
 
                         Catch exc As Exception
@@ -375,7 +379,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                                 Registrar_EnGrid()
 
                             Catch exc As Exception
-
+                                MessageBox.Show(exc.Message.ToString)
                             End Try
 
                         Catch exc As Exception
@@ -609,9 +613,9 @@ Partial Public Class frmNom_ConsultarRecibosNomina
 
                 ' If the QR file is absent, a fixed image is stored in aJpg instead.
                 If File.Exists(strPathDocs + "\QrCodeNom.jpg") = True Then
-                    fs = New FileStream(strPathDocs + "\QrCodeNom.jpg", FileMode.Open)
+                    fs = New FileStream(strPathDocs + "\QrCodeNom.jpg", FileMode.Open, FileAccess.Read)
                 Else
-                    fs = New FileStream("C:\SierraDocs\Imag\sierra6-2.jpg", FileMode.Open)
+                    fs = New FileStream("C:\SierraDocs\Imag\sierra6-2.jpg", FileMode.Open, FileAccess.Read)
                 End If
 
                 br = New BinaryReader(fs)
