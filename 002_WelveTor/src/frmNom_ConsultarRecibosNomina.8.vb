@@ -125,7 +125,9 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                         Try
                             ' A "1" in the first character of modVecNom puts strPat and strMat
                             ' before strNom. Any other value puts strNom first.
-                            If Mid(modVecNom, 1, 1) = "1" Then
+                            If Not bolExisteEmp Then
+                                strNomCom = ""
+                            ElseIf Mid(modVecNom, 1, 1) = "1" Then
                                 strNomCom = strPat.Trim & " " & strMat.Trim & " " & strNom.Trim
                             Else
                                 strNomCom = strNom.Trim & " " & strPat.Trim & " " & strMat.Trim
@@ -263,16 +265,17 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                     Leer_Ciu()
 
                     ' Leer_Ciu clears strNomCiu first, so an unknown or empty city leaves
-                    ' strCiuEdo as it was.
+                    ' only the postal code in strCiuEdo.
+                    strCiuEdo = ""
                     If Len(strNomCiu.Trim) <> 0 Then
-                        strCiuEdo = strNomCiu.Trim & ", " & strNomEdo
+                        strCiuEdo = strNomCiu.Trim & ", " & strNomEdo & " "
                     End If
                     Try
                         strCp = darEmp.GetString(11).Trim
                     Catch ex As Exception
                         strCp = ""
                     End Try
-                    strCiuEdo = "Cp " & strCp
+                    strCiuEdo = strCiuEdo & "Cp " & strCp
 
                     Try
                         strTel = darEmp.GetString(13).Trim
