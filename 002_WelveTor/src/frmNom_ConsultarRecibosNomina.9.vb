@@ -466,9 +466,9 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
         Catch eErr As Exception
             MessageBox.Show(eErr.Message.ToString)
         Finally
-            cmdNom.Dispose()
+            If cmdNom IsNot Nothing Then cmdNom.Dispose()
             dapNom.Dispose()
-            darNom.Close()
+            If darNom IsNot Nothing Then darNom.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
@@ -496,12 +496,12 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
 
         ' These are DataView RowFilter expressions. The trailing * makes each box a prefix match,
         ' so "AD" in txtDep keeps rows whose aDep starts with AD.
-        strFilNombre = "(aNomc LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
-        strFilCla = "(aCla LIKE " & PreparaStr(txtCla.Text & "*") & ")"
-        strFilDep = "(aDep LIKE " & PreparaStr(txtDep.Text & "*") & ")"
-        strFilPue = "(aPue LIKE " & PreparaStr(txtPue.Text & "*") & ")"
-        strFilGpo = "(aGpo LIKE " & PreparaStr(txtGpo.Text & "*") & ")"
-        strFilEmp = "(aCve LIKE " & PreparaStr(txtEmp.Text & "*") & ")"
+        strFilNombre = "(aNomc LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
+        strFilCla = "(aCla LIKE " & PreparaStr(EscapaLike(txtCla.Text) & "*") & ")"
+        strFilDep = "(aDep LIKE " & PreparaStr(EscapaLike(txtDep.Text) & "*") & ")"
+        strFilPue = "(aPue LIKE " & PreparaStr(EscapaLike(txtPue.Text) & "*") & ")"
+        strFilGpo = "(aGpo LIKE " & PreparaStr(EscapaLike(txtGpo.Text) & "*") & ")"
+        strFilEmp = "(aCve LIKE " & PreparaStr(EscapaLike(txtEmp.Text) & "*") & ")"
 
         strFiltro = ""
 
@@ -737,11 +737,13 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
             ' strQrCode must be Base64 of an image format GDI+ can read. Whatever that format is,
             ' the file is written as JPEG.
             Dim Imagen_Bytes As Byte() = Convert.FromBase64String(strQrCode)
-            Dim ms As New MemoryStream(Imagen_Bytes, 0, Imagen_Bytes.Length)
-            Dim Imagen_Imagen As Drawing.Image = Image.FromStream(ms)
+            Using ms As New MemoryStream(Imagen_Bytes, 0, Imagen_Bytes.Length)
+                Using Imagen_Imagen As Drawing.Image = Image.FromStream(ms)
 
-            Dim strRutaImg As String = strPathDocs & "\QrCodeNom.jpg"
-            Imagen_Imagen.Save(strRutaImg, System.Drawing.Imaging.ImageFormat.Jpeg)
+                    Dim strRutaImg As String = strPathDocs & "\QrCodeNom.jpg"
+                    Imagen_Imagen.Save(strRutaImg, System.Drawing.Imaging.ImageFormat.Jpeg)
+                End Using
+            End Using
         End If
 
         'FIN Genera imagen de QR
