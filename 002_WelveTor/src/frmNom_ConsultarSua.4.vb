@@ -90,12 +90,12 @@ Partial Public Class frmNom_ConsultarSua
                 Procesa_grid()
                 Cursor.Current = Cursors.Default
             Case 4 'Salir
-                ' If Asigna_campos throws, Close is skipped and no message is shown.
+                ' If Asigna_campos throws, Close is skipped and the error message is shown.
                 Try
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                 End Try
             Case 6 'Impresión
                 Proceso_Imprimir()
