@@ -21,6 +21,7 @@ Partial Public Class frmNom_ConsultarSua
             ' The range is built once before the loop and is reused by Leer_Abm and
             ' Leer_Incapacidad. Both bounds are inclusive and written as yyyyMMdd text.
             strFilFecha = "(NomAbm_FecMov >= " & PreparaStr(strFec1) & " AND NomAbm_FecMov <= " & PreparaStr(strFec2) & ")"
+            Try
             For intI = 0 To davEmp.Count - 1
                 PBar1.PerformStep()
                 ' Moving the grid cursor makes davEmp.Item(grdEmp.CurrentRowIndex) address row
@@ -119,6 +120,7 @@ Partial Public Class frmNom_ConsultarSua
                 ' and aFecMod are read from the movement query.
                 Leer_Incapacidad()
             Next
+            Finally
             cnnBDNom.Close()
             cnnBDNom.Dispose()
             cnnBDNomEmp.Close()
@@ -126,6 +128,7 @@ Partial Public Class frmNom_ConsultarSua
             cnnBDNomAbm.Close()
             cnnBDNomAbm.Dispose()
             PBar1.Visible = False
+            End Try
         End If
     End Sub
 
