@@ -58,7 +58,7 @@ Partial Public Class frmNom_ConsultarSua
                     PrintLine(1)
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
             Case 1
                 Try
@@ -201,7 +201,7 @@ Partial Public Class frmNom_ConsultarSua
             PrintLine(1)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString)
         End Try
 
     End Sub
