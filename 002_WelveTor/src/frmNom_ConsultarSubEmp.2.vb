@@ -507,6 +507,8 @@ Partial Public Class frmNom_ConsultarSubEmp
 
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Registro_Subsidio(False)
+            Exit Sub
 
         Finally
 
@@ -567,7 +569,7 @@ Partial Public Class frmNom_ConsultarSubEmp
         Dim frmNom_consultarPuestos As New frmNom_ConsultarPuestos
         frmNom_consultarPuestos.ShowDialog()
         If modClavePue = "" Then
-            txtCla.Focus()
+            txtPue.Focus()
         Else
             txtPue.Text = modClavePue
         End If
