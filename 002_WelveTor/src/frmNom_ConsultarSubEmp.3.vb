@@ -30,8 +30,9 @@ Partial Public Class frmNom_ConsultarSubEmp
         modp1 = 0
 
         ' The loop counter is not used to read rows: every read goes through
-        ' grdEmp.CurrentRowIndex, which the loop moves forward at the end of each pass, so the sum
-        ' starts from wherever the grid cursor is.
+        ' grdEmp.CurrentRowIndex, which the loop moves forward at the end of each pass, so the
+        ' cursor is set to row 0 first.
+        Me.grdEmp.CurrentRowIndex = 0
         For intI = 0 To davEmp.Count() - 1
             PBar1.PerformStep()
 
@@ -227,8 +228,8 @@ Partial Public Class frmNom_ConsultarSubEmp
                             ' same rows in the same order.
                             Me.dr1 = Me.dasIngr.Tables("tabIngr").Rows(intIngr)
                             ' A failure while reading the pair, such as a DBNull that cannot
-                            ' convert to String or Decimal, drops this listing row with no
-                            ' message. Only a failure fetching the row reaches the outer handler.
+                            ' convert to String or Decimal, shows its message and drops this
+                            ' listing row. Only a failure fetching the row reaches the outer handler.
                             Try
 
                                 'Asignación de variables para todos los empleados
@@ -279,6 +280,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                                 Registrar_EnGrid()
 
                             Catch ex As Exception
+                                MessageBox.Show(ex.Message.ToString)
                             End Try
                         Catch Exc As Exception
                             MessageBox.Show(Exc.Message.ToString)
@@ -337,6 +339,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                                 Registrar_EnGrid()
 
                             Catch ex As Exception
+                                MessageBox.Show(ex.Message.ToString)
                             End Try
                         Catch Exc As Exception
                             MessageBox.Show(Exc.Message.ToString)
