@@ -52,6 +52,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                                     Call Registrar_Ahorro()
                             End Select
                         Catch exProvision As Exception
+                            MessageBox.Show(exProvision.Message.ToString)
                         End Try
                     Catch exEgresos As Exception
                         MessageBox.Show(exEgresos.Message.ToString)
@@ -321,6 +322,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                         dr1("aNomc") = strNomCom.Trim
 
                     Catch exTab As Exception
+                        MessageBox.Show(exTab.Message.ToString)
                     End Try
 
                 Catch exGrid As Exception
@@ -352,6 +354,9 @@ Partial Public Class frmNom_ConsultarSubEmp
 
         Try
             bolExisteEmp = False
+            strNom = ""
+            strPat = ""
+            strMat = ""
 
             strEmp = "SELECT * FROM NomEmp WHERE NomEmp_Cve = " & PreparaStr(strClave)
             cmdEmp = New SqlCommand(strEmp, cnnBDNomEmp)
@@ -441,7 +446,9 @@ Partial Public Class frmNom_ConsultarSubEmp
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If Not darEmp Is Nothing Then
+                darEmp.Close()
+            End If
         End Try
 
     End Sub
@@ -487,6 +494,7 @@ Partial Public Class frmNom_ConsultarSubEmp
     End Sub
     Private Sub Leer_Con()
         bolExisteCon = False
+        strPreAho = ""
         Try
             strCon = "SELECT * FROM NomCon WHERE NomCon_Cve = " & PreparaStr(strCveCon) & _
                     " AND NomCon_Pos = " & PreparaStr(strConX)
