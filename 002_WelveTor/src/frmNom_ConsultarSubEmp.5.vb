@@ -111,7 +111,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                     Catch ex As Exception
                         lblDescNom.Text = ""
                     End Try
-                    modFec = (lblDescNom.Text = lblDescNom.Text.Trim)
+                    modFec = lblDescNom.Text.Trim
                     bolExisteFolNom = True
                 End If
             End If
@@ -147,12 +147,12 @@ Partial Public Class frmNom_ConsultarSubEmp
     ''' every loaded row shows.
     ''' </summary>
     Private Sub Ejecuta_Proceso()
-        strFilNombre = "(aNomc LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
-        strFilCla = "(aCla LIKE " & PreparaStr(txtCla.Text & "*") & ")"
-        strFilDep = "(aDep LIKE " & PreparaStr(txtDep.Text & "*") & ")"
-        strFilPue = "(aPue LIKE " & PreparaStr(txtPue.Text & "*") & ")"
-        strFilGpo = "(aGpo LIKE " & PreparaStr(txtGpo.Text & "*") & ")"
-        strFilEmp = "(aCve LIKE " & PreparaStr(txtEmp.Text & "*") & ")"
+        strFilNombre = "(aNomc LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
+        strFilCla = "(aCla LIKE " & PreparaStr(EscapaLike(txtCla.Text) & "*") & ")"
+        strFilDep = "(aDep LIKE " & PreparaStr(EscapaLike(txtDep.Text) & "*") & ")"
+        strFilPue = "(aPue LIKE " & PreparaStr(EscapaLike(txtPue.Text) & "*") & ")"
+        strFilGpo = "(aGpo LIKE " & PreparaStr(EscapaLike(txtGpo.Text) & "*") & ")"
+        strFilEmp = "(aCve LIKE " & PreparaStr(EscapaLike(txtEmp.Text) & "*") & ")"
         strFiltro = ""
 
         If txtNombre.Text <> "" Then
@@ -279,6 +279,7 @@ Partial Public Class frmNom_ConsultarSubEmp
     ''' the end.
     ''' </summary>
     Private Sub Asigna_ClaDepPue()
+        Try
         cnnBDNomEmp.ConnectionString = modstrcnnBDNom
         cnnBDNomEmp.Open()
 
@@ -313,6 +314,7 @@ Partial Public Class frmNom_ConsultarSubEmp
             davEmp.Item(intI)("aNpu") = strNomPue
         Next
 
+        Finally
         cnnBDNomEmp.Close()
         cnnBDNomEmp.Dispose()
 
@@ -327,6 +329,7 @@ Partial Public Class frmNom_ConsultarSubEmp
 
         cnnBDNomCiu.Close()
         cnnBDNomCiu.Dispose()
+        End Try
 
     End Sub
 
@@ -340,8 +343,7 @@ Partial Public Class frmNom_ConsultarSubEmp
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            ' The message is built from the Err object, not from ex.
-            MessageBox.Show("Error al actualizar datos:" & Err.Number.ToString & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -377,9 +379,9 @@ Partial Public Class frmNom_ConsultarSubEmp
     Private Sub Cargar_Imagen()
         Try
             If File.Exists(modPathEmpleados & strNomImg) Then
-                fs = New System.IO.FileStream(modPathEmpleados & strNomImg, FileMode.Open)
+                fs = New System.IO.FileStream(modPathEmpleados & strNomImg, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             Else
-                fs = New System.IO.FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open)
+                fs = New System.IO.FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             End If
             br = New System.IO.BinaryReader(fs)
             Dim bytBLOB() As Byte
