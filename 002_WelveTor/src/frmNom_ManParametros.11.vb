@@ -84,6 +84,7 @@ Partial Public Class frmNom_ManParametros
         ' File number 1 is also used by Proceso_ActualizarCatalogosSat, so it has to be closed
         ' before another reader opens it.
         FileOpen(1, strArch, OpenMode.Input)
+        Try
 
         Select Case intSel
             Case 1, 2, 4, 5, 6, 7
@@ -200,10 +201,12 @@ Partial Public Class frmNom_ManParametros
 
             End If
         Loop
-        cnnBDNom.Close()
-        cnnBDNom.Dispose()
+        Finally
+            cnnBDNom.Close()
+            cnnBDNom.Dispose()
 
-        FileClose(1)
+            FileClose(1)
+        End Try
     End Sub
 
     Private Sub Asignar_strArch()
