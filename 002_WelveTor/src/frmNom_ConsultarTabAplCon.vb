@@ -2196,6 +2196,7 @@ Public Class frmNom_ConsultarTabAplCon
     ''' </summary>
     Private Sub Leer_NomCta()
         '-----------------------------------------------------------------
+        strCtaM123 = Nothing
 
         Try
 
