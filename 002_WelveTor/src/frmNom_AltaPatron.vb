@@ -414,7 +414,7 @@ Public Class frmNom_AltaPatron
 
     ''' <summary>
     ''' Runs strDatos with the parameters in lstParametros, so both must come from the same build.
-    ''' Errors are shown here and not rethrown, so the caller's Catch does not see them.
+    ''' Errors are rethrown, and the caller's Catch shows them.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -426,7 +426,7 @@ Public Class frmNom_AltaPatron
             cmdDatos.Parameters.AddRange(lstParametros.ToArray())
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
