@@ -673,8 +673,8 @@ Public Class frmNom_AltaAhorros
             End Try
         End If
         ' Every path that passes validation and the folio checks ends by clearing the form. This
-        ' happens whether or not the database calls succeeded, since Actualiza_datos shows its own
-        ' errors and does not rethrow.
+        ' happens whether or not the database calls succeeded, since the Catch around each call to
+        ' Actualiza_datos shows its error.
         Proceso_cancelar()
     End Sub
 
@@ -1210,7 +1210,7 @@ Public Class frmNom_AltaAhorros
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
