@@ -292,7 +292,7 @@ Public Class frmNom_AltaPatron
         Finally
             cmdPat.Dispose()
             dapPat.Dispose()
-            darPat.Close()
+            If darPat IsNot Nothing Then darPat.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
