@@ -407,6 +407,29 @@ Public Class RecibosDocumentosTests
         Assert.Equal({"CLAUSULA UNO", "", "CLAUSULA TRES", ""}, {par("L01").CurrentValue, par("L02").CurrentValue, par("L03").CurrentValue, par("L04").CurrentValue})
     End Sub
 
+    ''' <summary>
+    ''' A clause registered in the grid and not saved yet: picking its number again for a new clause is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub Contrato_NumeroDeClausulaRepetidoSinGrabar_SeMarca()
+        Dim m As frmNom_MenuPrincipal = SesionDocumentos()
+        Ejecutar(BDNom, "DELETE FROM NomCt2 WHERE NomCt2_Cve = '144'")
+        Ejecutar(BDNom, "DELETE FROM NomCto WHERE NomCto_Cve = '144'")
+        Insertar(BDNom, "NomCto", "NomCto_Cve", "144", "NomCto_Des", "CONTRATO 14 REPETIDO")
+        Abrir(Of frmNom_AltaConcCont2)(Sub() m.mnuAltCont.PerformClick(),
+            Sub(f)
+                f.txtCve.Text = "144"
+                For Each c As String() In {({"0", "PRIMERA", "CLAUSULA UNO"}), ({"1", "SEGUNDA", "CLAUSULA DOS"})}
+                    f.cmbNum.SelectedIndex = CInt(c(0))
+                    f.txtNom.Text = c(1)
+                    f.txtDes.Text = c(2)
+                    GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.txtDes, {New KeyEventArgs(Keys.Enter)})
+                Next
+                f.cmbNum.SelectedIndex = 0
+                Assert.Equal("Ya existe el registro", f.ErrorProv.GetError(f.cmbNum))
+            End Sub)
+    End Sub
+
     ''' <summary>The vacation request: the days the table gives for the years worked, less the vacation days paid.</summary>
     <Fact>
     Public Sub SolicitudVacaciones_DiasDeLaTablaMenosLosPagados()
