@@ -225,6 +225,19 @@ Public Class TablasConceptosTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub PorcentajesImss_GrabarTomaLaCajaQueSeEstaEditando()
+        Dim m As frmNom_MenuPrincipal = Inicio()
+        ' The toolbar takes no focus, so the box being edited has not lost it when Grabar is clicked.
+        Ventana(Of frmNom_AltaPorImss)(Sub() m.mnuAltPorImss.PerformClick(),
+            Sub(f)
+                f.txtRtPa.Focus()
+                f.txtRtPa.Text = "0.6125"
+                Pulsar(f.tbaPrincipal, 2)
+            End Sub)
+        Assert.Equal(0.6125D, CDec(Consulta(BDNom, "SELECT * FROM NomIms WHERE NomIms_Cve = '0001'").Rows(0)("NomIms_RtPa")))
+    End Sub
+
     ' --- Vacaciones y aguinaldo ---
     <Fact>
     Public Sub VacacionesAguinaldo_CreaLaTablaSolaGrabaEImprime()
