@@ -276,8 +276,12 @@ Public Class ImssAnualesTests
     <Fact>
     Public Sub IsptAFavor_CalculoYSaldoModificado()
         Dim m As frmNom_MenuPrincipal = Sesion15()
-        Empleado("15070")
-        Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = '15070'")
+        ' 15071 has the same year as 15070 but has left: nothing stays in its favour.
+        For Each e As String In {"15070", "15071"}
+            Empleado(e)
+            Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = @p0", e)
+        Next
+        Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_StaBaj = '1' WHERE NomEmp_Cve = '15071'")
         Ejecutar(BDNom, "DELETE FROM NomTab WHERE NomTab_Cve LIKE '12%'")
         ' The same concepts as CicloNominaTests (shared database): sueldo 0-01 and ISPT 1-01, whose vector marks every perception taxable.
         For Each c As Object() In {New Object() {"0", "SUELDO", "0", "001"}, New Object() {"1", "ISPT", "2", "002"}}
@@ -287,13 +291,16 @@ Public Class ImssAnualesTests
             End If
         Next
         Insertar(BDNom, "NomTab", "NomTab_Cve", "1201", "NomTab_Pos", "01", "NomTab_Inf", 0.01D, "NomTab_Sup", 9999999D, "NomTab_Fij", 0D, "NomTab_Por", 10D)
-        Nomina("15070", "00015004", New Date(2026, 5, 15), "0", "01", 10000D)
-        Nomina("15070", "00015004", New Date(2026, 5, 15), "1", "01", 1500D)
+        For Each e As String In {"15070", "15071"}
+            Nomina(e, "00015004", New Date(2026, 5, 15), "0", "01", 10000D)
+            Nomina(e, "00015004", New Date(2026, 5, 15), "1", "01", 1500D)
+        Next
         Respuestas.Enqueue("Yes")
         Dim r As ReportDocument = Imprimir(Of frmNom_CalcularIspt)(m.mnuAltCalIsptFav, 4, Sub(f) Pulsar(f.tbaPrincipal, 2))
         Assert.Equal("cyrCalcIspt", r.ReportName())
-        Dim t As DataTable = Consulta(BDNom, "SELECT NomEmp_IsptFavor, NomEmp_IsptSaldo FROM NomEmp WHERE NomEmp_Cve = '15070'")
+        Dim t As DataTable = Consulta(BDNom, "SELECT NomEmp_IsptFavor, NomEmp_IsptSaldo FROM NomEmp WHERE NomEmp_Cve IN ('15070', '15071') ORDER BY NomEmp_Cve")
         Assert.Equal(500D, CDec(t.Rows(0)(0)))
+        Assert.Equal({0D, 0D}, {CDec(t.Rows(1)(0)), CDec(t.Rows(1)(1))})
         r = Imprimir(Of frmNom_ModificarIsptFavor)(m.mnuRepSalIsptFav, 6,
                                                    Sub(f)
                                                        Elegir(f.grdEmp, "aCve", "15070")
