@@ -60,8 +60,8 @@ Public Class PtuAbmTests
         Assert.Equal(80D, CDec(t.Rows(0)("NomNom_Can")))
     End Sub
 
-    <Fact>
-    Public Sub CalcularPtu_DiasEIngresosDelAnoAnterior()
+    ''' <summary>Last year's database with these employees (key, days, income) in its December payroll, and PTU settings of 12,000 shared 50/50 over a 60-day minimum.</summary>
+    Private Shared Function PtuDelAnoAnterior(ParamArray empleados As Object()()) As frmNom_MenuPrincipal
         Dim m As frmNom_MenuPrincipal = ImssAnualesTests.Sesion15()
         Dim bdAnt As String = "BDNom_" & Licencia & "_" & (CInt(Ano) - 1).ToString
         CrearBase(bdAnt, "BDNom.sql")
@@ -69,7 +69,7 @@ Public Class PtuAbmTests
         ImssAnualesTests.Catalogos(bdAnt)
         Insertar(bdAnt, "NomCon", "NomCon_Cve", "0", "NomCon_Pos", "01", "NomCon_Des", "SUELDO", "NomCon_Uni", "0", "NomCon_Ptu", "3", "NomCon_Vec", New String("0"c, 100))
         Insertar(bdAnt, "NomPno", "NomPno_Fol", "00045010", "NomPno_Sta", "1", "NomPno_Mes", "12")
-        For Each e As Object() In {New Object() {"45020", 200D, 60000D}, New Object() {"45021", 100D, 20000D}}
+        For Each e As Object() In empleados
             ImssAnualesTests.Empleado(CStr(e(0)))
             Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_NoPtu = '0' WHERE NomEmp_Cve = @p0", e(0))
             Insertar(bdAnt, "NomEmp", "NomEmp_Cve", e(0), "NomEmp_Nom", "PTU " & CStr(e(0)), "NomEmp_Pue", "150", "NomEmp_StaBaj", "0", "NomEmp_NoPtu", "0")
@@ -77,6 +77,12 @@ Public Class PtuAbmTests
         Next
         modDecPtuImp = 12000D : modDecPorcDia = 50D : modDecPorcImp = 50D : modDecDiasPptu = 60D : modDecPtuTop = 0D : modDecPtuPorTop = 0D
         Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
+        Return m
+    End Function
+
+    <Fact>
+    Public Sub CalcularPtu_DiasEIngresosDelAnoAnterior()
+        Dim m As frmNom_MenuPrincipal = PtuDelAnoAnterior(New Object() {"45020", 200D, 60000D}, New Object() {"45021", 100D, 20000D})
         Dim r As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
         CicloNominaTests.AbrirCargada(Of frmNom_CalcularPtu)(Sub() m.mnuAltCalcPtu.PerformClick(),
                                                             Sub(f)
@@ -88,6 +94,16 @@ Public Class PtuAbmTests
         ' Days pool 6,000 split 200:100, income pool 6,000 split 60,000:20,000.
         Assert.Equal({200D, 60000D, 4000D, 4500D, 8500D}, Enumerable.Range(1, 5).Select(Function(i) CDec(t.Rows(0)(i))).ToArray())
         Assert.Equal({100D, 20000D, 2000D, 1500D, 3500D}, Enumerable.Range(1, 5).Select(Function(i) CDec(t.Rows(1)(i))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub CalcularPtu_ConservaLaParteDeDiasDeQuienNoTuvoIngresos()
+        ' 45022 worked 100 days (over the 60-day minimum) with no counted income.
+        Dim m As frmNom_MenuPrincipal = PtuDelAnoAnterior(New Object() {"45020", 200D, 60000D}, New Object() {"45022", 100D, 0D})
+        CicloNominaTests.AbrirCargada(Of frmNom_CalcularPtu)(Sub() m.mnuAltCalcPtu.PerformClick(), Sub(f) Pulsar(f.tbaPrincipal, 2))
+        Dim t As DataTable = Consulta(BDNom, "SELECT NomEmp_DiasTrab, NomEmp_IngAnual, NomEmp_ImpPtuDia, NomEmp_ImpPtuPer, NomEmp_ImpPtuTot FROM NomEmp WHERE NomEmp_Cve = '45022'")
+        ' Days pool 6,000 split 200:100; the income pool goes all to 45020.
+        Assert.Equal({100D, 0D, 2000D, 0D, 2000D}, Enumerable.Range(0, 5).Select(Function(i) CDec(t.Rows(0)(i))).ToArray())
     End Sub
 
     <Fact>
