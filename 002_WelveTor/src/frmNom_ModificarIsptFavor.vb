@@ -966,9 +966,9 @@ Public Class frmNom_ModificarIsptFavor
     Private Sub Cargar_Imagen()
         Try
             If File.Exists(modPathEmpleados & strNomImg) Then
-                fs = New FileStream(modPathEmpleados & strNomImg, FileMode.Open)
+                fs = New FileStream(modPathEmpleados & strNomImg, FileMode.Open, FileAccess.Read)
             Else
-                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open)
+                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open, FileAccess.Read)
             End If
             br = New BinaryReader(fs)
             Dim bytData(fs.Length) As Byte
