@@ -608,9 +608,9 @@ Partial Public Class frmNom_GenerarNomina
             ' The path is built by plain concatenation, so modPathEmpleados has to end with a
             ' directory separator.
             If File.Exists(modPathEmpleados + strNomImg) Then 'Si existe el archivo
-                fs = New FileStream(modPathEmpleados + strNomImg, FileMode.Open)
+                fs = New FileStream(modPathEmpleados + strNomImg, FileMode.Open, FileAccess.Read)
             Else
-                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open)
+                fs = New FileStream("C:\SierraDocs\Imag\sierra1x.png", FileMode.Open, FileAccess.Read)
             End If
             br = New BinaryReader(fs)
             ' A file of 2 GB or more overflows CInt and ends up in the empty Catch.
