@@ -16,12 +16,12 @@ Partial Public Class frmNom_ConsultarAcumulados
     Private Sub Ejecuta_Proceso()
         ' The * is appended before PreparaStr, so the argument is never blank and these clauses
         ' never hold NULL. A name of Ana gives (aNomc LIKE 'Ana*'), a prefix match.
-        strFilNombre = "(aNomc LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
-        strFilCla = "(aCla LIKE " & PreparaStr(txtCla.Text & "*") & ")"
-        strFilDep = "(aDep LIKE " & PreparaStr(txtDep.Text & "*") & ")"
-        strFilPue = "(aPue LIKE " & PreparaStr(txtPue.Text & "*") & ")"
-        strFilGpo = "(aGpo LIKE " & PreparaStr(txtGpo.Text & "*") & ")"
-        strFilEmp = "(aCve LIKE " & PreparaStr(txtEmp.Text & "*") & ")"
+        strFilNombre = "(aNomc LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
+        strFilCla = "(aCla LIKE " & PreparaStr(EscapaLike(txtCla.Text) & "*") & ")"
+        strFilDep = "(aDep LIKE " & PreparaStr(EscapaLike(txtDep.Text) & "*") & ")"
+        strFilPue = "(aPue LIKE " & PreparaStr(EscapaLike(txtPue.Text) & "*") & ")"
+        strFilGpo = "(aGpo LIKE " & PreparaStr(EscapaLike(txtGpo.Text) & "*") & ")"
+        strFilEmp = "(aCve LIKE " & PreparaStr(EscapaLike(txtEmp.Text) & "*") & ")"
 
         ' The combo index is compared as quoted text, so index 1 gives (aStaBaj = '1').
         strFilTipo = "(aStaBaj = " & PreparaStr(cmbTipo.SelectedIndex.ToString) & ")"
