@@ -209,6 +209,15 @@ Public Class ImssAnualesTests
         Next
     End Sub
 
+    ''' <summary>Seniority counts whole years from the anniversary: four years less a day, over a leap day, is 3 years and 11 months.</summary>
+    <Fact>
+    Public Sub Antiguedad_UnDiaAntesDelAniversarioNoCuentaElAno()
+        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Empleado("15046", Date.Today.AddYears(-4).AddDays(1))
+        Dim fila As DataRow = Filas(Imprimir(Of frmNom_ConsultarAntiguedad)(m.mnuRepAntig, 6), "aCve", "15046").Single()
+        Assert.Equal({3D, 11D}, {CDec(fila("aAnt")), CDec(fila("aAmeses"))})
+    End Sub
+
     Private Shared Sub Nomina(emp As String, fol As String, fec As Date, tip As String, pos As String, ext As Decimal)
         If Escalar(BDNom, "SELECT COUNT(*) FROM NomPno WHERE NomPno_Fol = @p0", fol) = 0 Then
             Insertar(BDNom, "NomPno", "NomPno_Fol", fol, "NomPno_Fe1", fec.AddDays(-14), "NomPno_Fe2", fec, "NomPno_Sta", "1", "NomPno_Des", "NOMINA " & fol, "NomPno_Fec", fec, "NomPno_Mes", fec.ToString("MM"))
