@@ -248,6 +248,18 @@ Public Class ImssAnualesTests
         End If
     End Sub
 
+    ''' <summary>The unit value of a deduction is its amount over its quantity, as for incomes: 900 over 15 is 60.</summary>
+    <Fact>
+    Public Sub Acumulados_ValorUnitarioDeLaDeduccion()
+        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Empleado("15052")
+        Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = '15052'")
+        Nomina("15052", "00015009", New Date(2026, 2, 15), "0", "01", 7500D)
+        Nomina("15052", "00015009", New Date(2026, 2, 15), "1", "01", 900D)
+        Dim fila As DataRow = Filas(Imprimir(Of frmNom_ConsultarAcumulados)(m.mnuRepAcum, 6), "aCve", "15052").Single()
+        Assert.Equal({500D, 60D}, {CDec(fila("aIngUnit")), CDec(fila("aEgrUnit"))})
+    End Sub
+
     <Fact>
     Public Sub PercepcionesYDeducciones_Reporte()
         Dim m As frmNom_MenuPrincipal = Sesion15()
