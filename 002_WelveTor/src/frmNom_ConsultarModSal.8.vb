@@ -47,6 +47,7 @@ Partial Public Class frmNom_ConsultarModSal
             PrintLine(1)
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
 
         End Try
 
@@ -77,6 +78,7 @@ Partial Public Class frmNom_ConsultarModSal
             PrintLine(1)
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
 
         End Try
 
