@@ -73,12 +73,13 @@ Public Class frmNom_ConsultarCartas
                 Procesa_grid()
                 Cursor.Current = Cursors.Default
             Case 4 'Agregar
-                ' When no row is current, Asigna_campos throws. The exception is swallowed and the
+                ' When no row is current, Asigna_campos throws. The exception is shown and the
                 ' window stays open.
                 Try
                     Asigna_campos()
                     Me.Close()
                 Catch expAsi As Exception
+                    MessageBox.Show(expAsi.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6 'Imprimir
                 Cursor.Current = Cursors.WaitCursor
