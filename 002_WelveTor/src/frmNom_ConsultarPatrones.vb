@@ -45,6 +45,7 @@ Public Class frmNom_ConsultarPatrones
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6 'Imprimir
                 Cursor.Current = Cursors.WaitCursor
