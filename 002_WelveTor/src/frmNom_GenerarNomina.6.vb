@@ -185,11 +185,12 @@ Partial Public Class frmNom_GenerarNomina
 
             Case 4  '4=Salir
                 Try
-                    ' Any exception from Asigna_campos or Close is discarded, so a failure there
-                    ' leaves the form open with no message.
+                    ' Any exception from Asigna_campos or Close is shown, so a failure there
+                    ' leaves the form open with that message.
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 End Try
 
