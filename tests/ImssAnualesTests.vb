@@ -363,4 +363,26 @@ Public Class ImssAnualesTests
         Assert.Single(Filas(r, "aCve", "15090"))
     End Sub
 
+    ''' <summary>A daily wage of 2,490 under the ceiling of 25 UMA of 100 (2,500) whose integrated wage, with 15 days of bonus, passes it: the integrated wage is capped at 2,500.</summary>
+    <Fact>
+    Public Sub SalarioIntegrado_TopadoAlTecho()
+        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Empleado("15091", New Date(2020, 1, 15), 2490D)
+        Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_CmbBasSue = '1' WHERE NomEmp_Cve = '15091'")
+        Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = '15091'")
+        Nomina("15091", "00015007", New Date(2026, 3, 15), "0", "01", 37350D)
+        Ejecutar(BDNom, "DELETE FROM NomVac WHERE NomVac_Cve = '06'")
+        Insertar(BDNom, "NomVac", "NomVac_Cve", "06", "NomVac_Vac", 10D, "NomVac_Agu", 15D)
+        Ejecutar(BDNom, "UPDATE NomIms SET NomIms_ToEm = 25 WHERE NomIms_Cve = '0001'")
+        Dim uma As Decimal = mdecUma
+        mdecUma = 100D
+        Try
+            Dim r As ReportDocument = Imprimir(Of frmNom_ConsultarIngresosYdeducciones)(m.mnuRepSalInt, 6)
+            Assert.Equal(2500D, CDec(Filas(r, "aCve", "15091").Single()("aSueIntBim")))
+        Finally
+            mdecUma = uma
+            Ejecutar(BDNom, "UPDATE NomIms SET NomIms_ToEm = 0 WHERE NomIms_Cve = '0001'")
+        End Try
+    End Sub
+
 End Class
