@@ -158,6 +158,21 @@ Public Class ImssAnualesTests
         Assert.Equal(1, Contiene(r, "INC15020"))
     End Sub
 
+    ''' <summary>An incapacity whose employee is no longer in the catalogue, listed after one whose employee is: its name stays empty, not the previous one's.</summary>
+    <Fact>
+    Public Sub Incapacidades_SinEmpleadoNoTomaElNombreAnterior()
+        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Empleado("15021")
+        Ejecutar(BDNom, "DELETE FROM NomEmp WHERE NomEmp_Cve = '15022'")
+        Ejecutar(BDNom, "DELETE FROM NomInc WHERE NomInc_Cve IN ('INC15021', 'INC15022')")
+        For Each c As String In {"15021", "15022"}
+            Insertar(BDNom, "NomInc", "NomInc_Cve", "INC" & c, "NomInc_Emp", c, "NomInc_Fei", New Date(2026, 3, 10), "NomInc_Fef", New Date(2026, 3, 12), "NomInc_Dia", 3, "NomInc_Tip", "1", "NomInc_SalInt", 522.6D)
+        Next
+        Dim r As ReportDocument = Imprimir(Of frmNom_ConsultarIncapacidades)(m.mnuRepIncap, 6)
+        Assert.Equal("EMPLEADO 15021 PRUEBA IMSS", CStr(Filas(r, "aCve", "INC15021").Single()("aNomc")).Trim)
+        Assert.Equal("", CStr(Filas(r, "aCve", "INC15022").Single()("aNomc")).Trim)
+    End Sub
+
     <Fact>
     Public Sub Abm_Reporte()
         Dim m As frmNom_MenuPrincipal = Sesion15()
