@@ -301,9 +301,12 @@ Public Class frmNom_ConsultarAhorros
             ' lookup. Leer_Cla expects it already open.
             cnnBDNomCla.ConnectionString = modstrcnnBDNom
             cnnBDNomCla.Open()
-            Leer_Cla()
-            cnnBDNomCla.Close()
-            cnnBDNomCla.Dispose()
+            Try
+                Leer_Cla()
+            Finally
+                cnnBDNomCla.Close()
+                cnnBDNomCla.Dispose()
+            End Try
 
             If bolExisteCla = False Then
                 Beep()
