@@ -527,7 +527,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                     Catch ex As Exception
                         lblDescNom.Text = ""
                     End Try
-                    modFec = lblDescNom.Text = lblDescNom.Text.Trim
+                    modFec = lblDescNom.Text.Trim
                     bolExisteFolNom = True
                 End If
             End If
