@@ -274,7 +274,7 @@ Partial Public Class frmNom_GenerarNomina
         Dim frmPuestos As New frmNom_ConsultarPuestos
         frmPuestos.ShowDialog()
         If modClavePue = "" Then
-            txtCla.Focus()
+            txtPue.Focus()
         Else
             txtPue.Text = modClavePue
         End If
