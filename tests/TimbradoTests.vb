@@ -59,7 +59,7 @@ Public Class TimbradoTests
                                                                       Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
                                                                       Pulsar(f.tbaPrincipal, 6)
                                                                   End Sub)
-        Assert.True(Ultimo("Fueron cancelados en el SAT 0 timbres"))
+        Assert.True(Ultimo("Nómina cancelada..."))
         Assert.Equal("0", Escalar(BDNom, "SELECT NomPno_Sta FROM NomPno WHERE NomPno_Fol = '00042002'").ToString)
         Assert.Equal(0, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomNom WHERE NomNom_FolNom = '00042002' AND NomNom_Sta <> '0'")))
     End Sub
