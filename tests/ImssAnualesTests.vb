@@ -368,6 +368,22 @@ Public Class ImssAnualesTests
     End Sub
 
     <Fact>
+    Public Sub Ptu_ElTopeDeIngresoIgualaLaParteDeIngresos()
+        Dim m As frmNom_MenuPrincipal = Sesion15()
+        For Each e As Object() In {New Object() {"15081", 60000D}, New Object() {"15082", 10000D}}
+            Empleado(CStr(e(0)))
+            Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = @p0", e(0))
+            Nomina(CStr(e(0)), "00015007", New Date(2026, 6, 15), "0", "01", 3000D)
+            Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_DiasTrab = 300, NomEmp_IngAnual = @p0, NomEmp_NoPtu = '0' WHERE NomEmp_Cve = @p1", e(1), e(0))
+        Next
+        modDecPtuImp = 10000D : modDecPorcDia = 50D : modDecPorcImp = 50D : modDecDiasPptu = 60D : modDecPtuTop = 10000D : modDecPtuPorTop = 0D
+        Dim r As ReportDocument = Imprimir(Of frmNom_ConsultarPtu)(m.mnuRepAnuPtu, 6)
+        Dim alto As Decimal = CDec(Filas(r, "aCve", "15081").Single()("aPtuIng"))
+        Assert.True(alto > 0)
+        Assert.Equal(CDec(Filas(r, "aCve", "15082").Single()("aPtuIng")), alto)
+    End Sub
+
+    <Fact>
     Public Sub SalarioIntegrado_ReporteBimestral()
         Dim m As frmNom_MenuPrincipal = Sesion15()
         Empleado("15090")
