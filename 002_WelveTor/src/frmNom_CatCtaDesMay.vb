@@ -65,7 +65,7 @@ Public Class frmNom_CatCtaDesMay
         ' El "*" hace la búsqueda por prefijo sobre los renglones ya cargados.
         strFiltro = ""
         If txtNombre.Text <> "" Then
-            strFiltro = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & " OR aCve LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+            strFiltro = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & " OR aCve LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         End If
         davGpo.RowFilter = strFiltro
         modStrFiltro = strFiltro
