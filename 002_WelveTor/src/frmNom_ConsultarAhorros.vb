@@ -997,15 +997,15 @@ Public Class frmNom_ConsultarAhorros
         ' Every filter is a prefix match, using the DataView LIKE with a trailing "*". Blank boxes
         ' are skipped below, so an empty box means no restriction. Example: txtCla "00" and txtEmp
         ' "42" give "(aCla LIKE '00*') AND (aEmp LIKE '42*')".
-        strFilNombre = "(aNemp LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
-        strFilCla = "(aCla LIKE " & PreparaStr(txtCla.Text & "*") & ")"
-        strFilDep = "(aDep LIKE " & PreparaStr(txtDep.Text & "*") & ")"
-        strFilPue = "(aPue LIKE " & PreparaStr(txtPue.Text & "*") & ")"
-        strFilGpo = "(aGpo LIKE " & PreparaStr(txtGpo.Text & "*") & ")"
+        strFilNombre = "(aNemp LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
+        strFilCla = "(aCla LIKE " & PreparaStr(EscapaLike(txtCla.Text) & "*") & ")"
+        strFilDep = "(aDep LIKE " & PreparaStr(EscapaLike(txtDep.Text) & "*") & ")"
+        strFilPue = "(aPue LIKE " & PreparaStr(EscapaLike(txtPue.Text) & "*") & ")"
+        strFilGpo = "(aGpo LIKE " & PreparaStr(EscapaLike(txtGpo.Text) & "*") & ")"
         ' The concept filter puts "1" in front of the typed code, so "05" becomes aPos LIKE
         ' '105*'. This matches the "1" passed as strCveTip when the code is validated.
-        strFilTip = "(aPos LIKE " & PreparaStr("1" & txtCve.Text & "*") & ")"
-        strFilEmp = "(aEmp LIKE " & PreparaStr(txtEmp.Text & "*") & ")"
+        strFilTip = "(aPos LIKE " & PreparaStr(EscapaLike("1" & txtCve.Text) & "*") & ")"
+        strFilEmp = "(aEmp LIKE " & PreparaStr(EscapaLike(txtEmp.Text) & "*") & ")"
         strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & " AND aFec <= " & PreparaStr(dtpFechaFin.Value.ToShortDateString) & ")"
 
         strFiltro = ""
