@@ -171,7 +171,7 @@ Public Class frmNom_ConsultarCartas
 
     Private Sub Ejecuta_Proceso()
         ' The trailing "*" makes this a prefix match. Typing "Ren" gives (aDes LIKE 'Ren*').
-        strFilNombre = "(aDes LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        strFilNombre = "(aDes LIKE " + PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
 
         strFiltro = ""
 
