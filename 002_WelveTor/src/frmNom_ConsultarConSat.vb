@@ -80,7 +80,7 @@ Public Class frmNom_ConsultarConSat
         ' El "*" hace la búsqueda por prefijo sobre los renglones ya cargados.
         strFiltro = ""
         If txtNombre.Text <> "" Then
-            strFiltro = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+            strFiltro = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         End If
         davGpo.RowFilter = strFiltro
         modStrFiltro = strFiltro
