@@ -82,7 +82,7 @@ Public Class frmNom_ConsultarPatrones
         ' El "*" hace la búsqueda por prefijo sobre los renglones ya cargados.
         strFiltro = ""
         If txtNombre.Text <> "" Then
-            strFiltro = "(aSuc LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+            strFiltro = "(aSuc LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         End If
         davGpo.RowFilter = strFiltro
         modStrFiltro = strFiltro
