@@ -72,7 +72,7 @@ Partial Public Class frmNom_ConsultarSeguridad
         If cmbTip.SelectedIndex > 0 Then strFiltro = "aTip = '" & strTipos(cmbTip.SelectedIndex) & "'"
         If txtNombre.Text.Trim <> "" Then
             If strFiltro <> "" Then strFiltro = strFiltro & " AND "
-            strFiltro = strFiltro & "aNom LIKE '" & Replace(txtNombre.Text.Trim, "'", "''") & "*'"
+            strFiltro = strFiltro & "aNom LIKE '" & Replace(EscapaLike(txtNombre.Text.Trim), "'", "''") & "*'"
         End If
         davSeg.RowFilter = strFiltro
         lblReg.Text = davSeg.Count.ToString
