@@ -27,14 +27,14 @@ Partial Public Class frmNom_ConsultarSua
 
         ' The asterisk is the DataView LIKE wildcard, so "GAR" matches every name starting
         ' with GAR. This clause is only used when the box is not empty.
-        strFilNombre = "(aNomc LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNomc LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         ' The dates are compared as short-date text in the current culture, and both ends of
         ' the range are inclusive.
         strFilFecha = "(aFecMod >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & " AND aFecMod <= " & PreparaStr(dtpFechaFin.Value.ToShortDateString) & ")"
-        strFilCla = "(aCla LIKE " & PreparaStr(txtCla.Text & "*") & ")"
-        strFilDep = "(aDep LIKE " & PreparaStr(txtDep.Text & "*") & ")"
-        strFilPue = "(aPue LIKE " & PreparaStr(txtPue.Text & "*") & ")"
-        strFilGpo = "(aGpo LIKE " & PreparaStr(txtGpo.Text & "*") & ")"
+        strFilCla = "(aCla LIKE " & PreparaStr(EscapaLike(txtCla.Text) & "*") & ")"
+        strFilDep = "(aDep LIKE " & PreparaStr(EscapaLike(txtDep.Text) & "*") & ")"
+        strFilPue = "(aPue LIKE " & PreparaStr(EscapaLike(txtPue.Text) & "*") & ")"
+        strFilGpo = "(aGpo LIKE " & PreparaStr(EscapaLike(txtGpo.Text) & "*") & ")"
         ' PreparaStr turns the number 0 into the text '0'. Rows whose integrated salary is not
         ' above zero never reach the grid or the files.
         strFilSolo = "(aSueInt > " & PreparaStr(0) & ")"
