@@ -64,7 +64,7 @@ Public Class frmNom_ConsultarTipPol
         ' El "*" hace la búsqueda por prefijo sobre los renglones ya cargados.
         strFiltro = ""
         If txtNombre.Text <> "" Then
-            strFiltro = "(aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+            strFiltro = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         End If
         davGpo.RowFilter = strFiltro
         modStrFiltro = strFiltro
