@@ -371,11 +371,11 @@ Partial Public Class frmNom_GenerarNomina
         ' The appended "*" is the DataView RowFilter wildcard, so each box does a prefix
         ' match. The "*" also keeps the argument non-blank, so PreparaStr never returns NULL
         ' here.
-        strFilNombre = "(aNomc LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
-        strFilCla = "(aCla LIKE " & PreparaStr(txtCla.Text & "*") & ")"
-        strFilDep = "(aDep LIKE " & PreparaStr(txtDep.Text & "*") & ")"
-        strFilPue = "(aPue LIKE " & PreparaStr(txtPue.Text & "*") & ")"
-        strFilGpo = "(aGpo LIKE " & PreparaStr(txtGpo.Text & "*") & ")"
+        strFilNombre = "(aNomc LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
+        strFilCla = "(aCla LIKE " & PreparaStr(EscapaLike(txtCla.Text) & "*") & ")"
+        strFilDep = "(aDep LIKE " & PreparaStr(EscapaLike(txtDep.Text) & "*") & ")"
+        strFilPue = "(aPue LIKE " & PreparaStr(EscapaLike(txtPue.Text) & "*") & ")"
+        strFilGpo = "(aGpo LIKE " & PreparaStr(EscapaLike(txtGpo.Text) & "*") & ")"
 
         ' Only non-empty boxes add a condition, joined with AND. With txtCla "A" and txtDep
         ' "3" the filter is (aCla LIKE 'A*') AND (aDep LIKE '3*'). With every box empty the
