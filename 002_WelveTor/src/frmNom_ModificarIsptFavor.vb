@@ -875,8 +875,8 @@ Public Class frmNom_ModificarIsptFavor
         ' Both patterns get "*" appended before quoting, so PreparaStr never sees blank input here
         ' and the filter never contains NULL. The trailing "*" makes LIKE a prefix match in the
         ' DataView expression.
-        strFilNombre = "(aNomc LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
-        strFilEmp = "(aCve LIKE " & PreparaStr(txtEmp.Text & "*") & ")"
+        strFilNombre = "(aNomc LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
+        strFilEmp = "(aCve LIKE " & PreparaStr(EscapaLike(txtEmp.Text) & "*") & ")"
 
         strFiltro = ""
         If Not txtNombre.Text = "" Then
