@@ -314,7 +314,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             If System.IO.File.Exists(modPathEmpleados & strNomImg) = True Then
                 fs = New System.IO.FileStream(modPathEmpleados & strNomImg, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
             Else
-                fs = New System.IO.FileStream("C:\SierraDocs\Imag\sierra1x.png", System.IO.FileMode.Open)
+                fs = New System.IO.FileStream("C:\SierraDocs\Imag\sierra1x.png", System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
             End If
             br = New System.IO.BinaryReader(fs)
 
