@@ -6,7 +6,7 @@ Partial Public Class frmNom_GenerarNomina
 #Region "Declaraciones - Dimensiones - Instancias"
     ''' <summary>
     ''' Appends one grid row that pairs one earning line and one deduction line with the current
-    ''' employee's data. Each extended amount is quantity times unit price: 2 × 150.50 gives 301.00.
+    ''' employee's data. Each extended amount is the stored aExt, even with a zero quantity.
     ''' </summary>
     Private Sub Registrar_EnGrid()
         Try
@@ -20,13 +20,13 @@ Partial Public Class frmNom_GenerarNomina
             drwNom.Item("aIngCan") = decCanI
             drwNom.Item("aIngUnid") = strUnidI
             drwNom.Item("aIngUnit") = decUniI
-            drwNom.Item("aIngExt") = decCanI * decUniI
+            drwNom.Item("aIngExt") = decExtI
             drwNom.Item("aEgrCve") = strConE.Trim
             drwNom.Item("aEgrNom") = strNconE.Trim
             drwNom.Item("aEgrCan") = decCanE
             drwNom.Item("aEgrUnid") = strUnidE
             drwNom.Item("aEgrUnit") = decUniE
-            drwNom.Item("aEgrExt") = decCanE * decUniE
+            drwNom.Item("aEgrExt") = decExtE
             drwNom.Item("aRfc") = strRfc
             drwNom.Item("aCurp") = strCur
             drwNom.Item("aIms") = strIms
