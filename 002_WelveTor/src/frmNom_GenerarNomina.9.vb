@@ -340,7 +340,7 @@ Partial Public Class frmNom_GenerarNomina
                                     decCanE = dr2("aCan")
                                     strUnidE = dr2("aUni")
                                     decUniE = dr2("aUnit")
-                                    decExtE = dr2("aUnit")
+                                    decExtE = dr2("aExt")
                                 End If
                                 Registrar_EnGrid()
                             Catch ex As Exception
@@ -360,7 +360,7 @@ Partial Public Class frmNom_GenerarNomina
                                 decCanE = dr1("aCan")
                                 strUnidE = dr1("aUni")
                                 decUniE = dr1("aUnit")
-                                decExtE = dr1("aUnit")
+                                decExtE = dr1("aExt")
                                 If intEgre > davIngr.Count - 1 Then
                                     strConI = ""
                                     strNconI = ""
