@@ -623,10 +623,11 @@ Partial Public Class frmNom_AltaEmpleados
 	Private Sub dtpFecIng_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpFecIng.ValueChanged
 		
 		Try
-			' Seniority is taken as whole days divided by 365 and truncated. Leap days make it
-			' round up a day early: 1460 days across one leap year gives 4 the day before the
-			' fourth anniversary.
-			lblAnt.Text = CStr(Fix(DateDiff(Microsoft.VisualBasic.DateInterval.Day, dtpFecIng.Value.Date, Now) / 365))
+			' Seniority is the anniversaries already reached, so a year counts only from the
+			' actual anniversary date.
+			Dim lngAnt As Long = DateDiff(Microsoft.VisualBasic.DateInterval.Year, dtpFecIng.Value.Date, Today.Date)
+			If DateAdd(Microsoft.VisualBasic.DateInterval.Year, lngAnt, dtpFecIng.Value.Date) > Today.Date Then lngAnt = lngAnt - 1
+			lblAnt.Text = CStr(lngAnt)
 		Catch excepcion As Exception
 			lblAnt.Text = ""
 		End Try
