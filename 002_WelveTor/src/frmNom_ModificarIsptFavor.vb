@@ -844,9 +844,10 @@ Public Class frmNom_ModificarIsptFavor
             intEdad = 0
         End Try
         Try
-            ' Seniority is the number of days since hire divided by 365 and truncated; for
-            ' example, 1,000 days gives 2.
-            intAntig = Fix(DateDiff(DateInterval.Day, (datFecIng.Date), Now(), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 365)
+            ' Seniority is the anniversaries already reached, so a year counts only from the
+            ' actual anniversary date.
+            intAntig = DateDiff(DateInterval.Year, datFecIng.Date, Today.Date)
+            If DateAdd(DateInterval.Year, intAntig, datFecIng.Date) > Today.Date Then intAntig = intAntig - 1
         Catch ex4 As Exception
             intAntig = 0
         End Try
