@@ -426,7 +426,7 @@ Public Class frmNom_ConsultarTabAplCon
                     Case Else
 
                         Beep()
-                        ErrorProv.SetError(txtDep, "No existe el tipo. 0=Percepciones  1=Deducciones")
+                        ErrorProv.SetError(txtTip, "No existe el tipo. 0=Percepciones  1=Deducciones")
                         strDesTip = ""
                         txtTip.Focus()
                         Exit Sub
@@ -443,7 +443,7 @@ Public Class frmNom_ConsultarTabAplCon
 
         If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down Then
 
-            If Len(txtDep.Text) <> 0 Then
+            If Len(txtTip.Text) <> 0 Then
                 Me.txtTip.Text = StrDup(1 - Len(Me.txtTip.Text), "0") & txtTip.Text
             Else
                 txtTip.Focus()
@@ -505,6 +505,9 @@ Public Class frmNom_ConsultarTabAplCon
             Case "0", "1"
 
                 ErrorProv.SetError(txtTip, "")
+
+                strCveTip = txtTip.Text
+                strCveCon = txtCon.Text
 
                 cnnBDNomCon.ConnectionString = modstrcnnBDNom
                 cnnBDNomCon.Open()
@@ -822,6 +825,7 @@ Public Class frmNom_ConsultarTabAplCon
                         If Len(strCtaContab) <> 0 Then
 
                             Call Proceso_Registrar()
+                            strCtaContab = ""
 
                             ErrorProv.SetError(txtCla, "")
                             ErrorProv.SetError(txtDep, "")
@@ -851,7 +855,7 @@ Public Class frmNom_ConsultarTabAplCon
 
                     Beep()
                     ErrorProv.SetError(txtTip, "Debe asignar un tipo de Ingreso/Egreso")
-                    txtCon.Focus()
+                    txtTip.Focus()
                     Exit Sub
 
                 End If
@@ -860,7 +864,7 @@ Public Class frmNom_ConsultarTabAplCon
 
                 Beep()
                 ErrorProv.SetError(txtDep, "Debe asignar un Departamento")
-                txtCon.Focus()
+                txtDep.Focus()
                 Exit Sub
 
             End If
@@ -869,7 +873,7 @@ Public Class frmNom_ConsultarTabAplCon
 
             Beep()
             ErrorProv.SetError(txtCla, "Debe asignar una Clasificación contable")
-            txtCon.Focus()
+            txtCla.Focus()
             Exit Sub
 
         End If
@@ -925,6 +929,7 @@ Public Class frmNom_ConsultarTabAplCon
         Try
 
             bolExisteCla = False
+            strDesCla = ""
 
             strCla = "SELECT * FROM NomCla " & _
                       "WHERE NomCla_Cve = @Cve"
@@ -982,6 +987,7 @@ Public Class frmNom_ConsultarTabAplCon
         Try
 
             bolExisteDep = False
+            strDesDep = ""
 
 
             strDep = "SELECT * FROM NomDep " & _
@@ -1038,6 +1044,7 @@ Public Class frmNom_ConsultarTabAplCon
         Try
 
             bolExisteCon = False
+            strDesCon = ""
 
 
             strCon = "SELECT * FROM NomCon " & _
