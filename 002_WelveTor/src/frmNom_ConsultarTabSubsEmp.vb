@@ -217,7 +217,7 @@ Partial Public Class frmNom_ConsultarTabSubsEmp
 
         ' Rows are read through the view at the grid's current index. CDec requires aInf, aSup and
         ' aFij to be non-null.
-        If davCdx.Count > 0 Then
+        If davCdx.Count > 0 AndAlso grdCdx.CurrentRowIndex < davCdx.Count Then
 
             bolNuevoCdx = False
             strClaveTab = davCdx(grdCdx.CurrentRowIndex)("aCve").ToString.Trim
