@@ -128,6 +128,7 @@ Partial Public Class frmNom_GenerarNomina
       
       Try
          bolExisteCon = False
+         bolExisteFol = False
          cnnBDNomFol.ConnectionString = modstrcnnBDNom
          cnnBDNomFol.Open()
          strFol = "SELECT * FROM NomFol WHERE NomFol_Cve = " + PreparaStr("0001")
@@ -153,7 +154,7 @@ Partial Public Class frmNom_GenerarNomina
       Finally
          cmdFol.Dispose()
          dapFol.Dispose()
-         darFol.Close()
+         If Not darFol Is Nothing Then darFol.Close()
          cnnBDNomFol.Close()
          cnnBDNomFol.Dispose()
       End Try
