@@ -182,6 +182,7 @@ Partial Public Class frmNom_GenerarNomina
                         End Try
                         dr1.Item("aNomc") = strNomCom.Trim
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message.ToString)
                     End Try
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
@@ -210,6 +211,9 @@ Partial Public Class frmNom_GenerarNomina
             Dim IntEdad As Integer
             mNombreReceptor = Space(80)
             bolExisteEmp = False
+            strNom = ""
+            strPat = ""
+            strMat = ""
             strEmp = "SELECT * FROM NomEmp WHERE NomEmp_Cve = @Cve"
             cmdEmp = New SqlClient.SqlCommand(strEmp, cnnBDNomEmp)
             cmdEmp.Parameters.AddWithValue("@Cve", strCveEmp)
@@ -537,8 +541,8 @@ Partial Public Class frmNom_GenerarNomina
             cmdCatSat = New SqlClient.SqlCommand(strCatSat, cnnBDNomCatSat)
             dapCatSat.SelectCommand = New SqlClient.SqlCommand(strCatSat, cnnBDNomCatSat)
             darCatSat = cmdCatSat.ExecuteReader
-            ' strDesSat is not cleared. A key with no catalog row leaves the previous description
-            ' in strDesSat.
+            ' strDesSat is cleared first, so a key with no catalog row leaves it empty.
+            strDesSat = ""
             If darCatSat.HasRows Then
                 If darCatSat.Read Then
                     Try
