@@ -224,12 +224,13 @@ Partial Public Class frmNom_GenerarNomina
                     End Try
                     strConsec = StrDup(2 - Len(strConsec.Trim), "0") & strConsec.Trim
 
-                    ' Set only after every field is read. Any other error reaches the empty outer
-                    ' Catch and leaves this False with the fields partly filled.
+                    ' Set only after every field is read. Any other error reaches the outer Catch,
+                    ' which reports it and leaves this False with the fields partly filled.
                     bolExisteBan = True
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
@@ -276,6 +277,7 @@ Partial Public Class frmNom_GenerarNomina
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdTipo.Dispose()
             dapTipo.Dispose()
@@ -293,6 +295,10 @@ Partial Public Class frmNom_GenerarNomina
             bolErrorPol = False
             Selecciona_strIncFolio()
             Genera_folioCnt()
+            If bolErrorPol = True Then
+                strClavePol = ""
+                Exit Sub
+            End If
 
             ' Pads the folio to six digits, for example 42 becomes "000042".
             strFolio = StrDup(6 - Len(intFolio.ToString.Trim), "0") & intFolio.ToString.Trim
@@ -376,11 +382,16 @@ Partial Public Class frmNom_GenerarNomina
             cnnBDCntfolio.Open()
 
             cmdFolio = New SqlClient.SqlCommand(strIncFolio, cnnBDCntfolio)
-            ' The first column of the first row returned becomes the folio. If the call throws,
-            ' intFolio keeps its value from the previous call.
-            intFolio = cmdFolio.ExecuteScalar
+            ' The first column of the first row returned becomes the folio. If the call throws or
+            ' returns no value, bolErrorPol is set and Grabar_poliza saves no policy.
+            Dim objFolio As Object = cmdFolio.ExecuteScalar
+            If objFolio Is Nothing OrElse IsDBNull(objFolio) Then
+                Throw New Exception("El procedimiento de folio no regresó valor.")
+            End If
+            intFolio = objFolio
 
         Catch ex As Exception
+            bolErrorPol = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdFolio.Dispose()
