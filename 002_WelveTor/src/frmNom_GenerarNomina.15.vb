@@ -73,7 +73,12 @@ Partial Public Class frmNom_GenerarNomina
 
             ' The connection stays open only for the three sums and is closed right after.
             cnnBDNom.ConnectionString = modstrcnnBDNom
-            cnnBDNom.Open()
+            Try
+                cnnBDNom.Open()
+            Catch
+                FileClose(1)
+                Throw
+            End Try
             strSum = "SELECT SUM(aTot) FROM vwImpTot WHERE aFolNom = @FolNom AND aTip = @Tip"
             cmdSum = New SqlCommand(strSum, cnnBDNom)
             cmdSum.Parameters.AddWithValue("@FolNom", txtCve.Text.Trim)
@@ -232,7 +237,7 @@ Partial Public Class frmNom_GenerarNomina
                     End Try
                     ' The employee key is zero-padded to at least 5 digits, then space-padded to
                     ' 16, e.g. "37" becomes "00037" plus 11 spaces.
-                    strNumEmp = StrDup(5 - Len(strNumEmp.Trim), "0") + strNumEmp.Trim
+                    strNumEmp = StrDup(Math.Max(0, 5 - Len(strNumEmp.Trim)), "0") + strNumEmp.Trim
                     Try
                         If Len(strNumEmp.Trim) > 16 Then strNumEmp = Mid(strNumEmp, 1, 16)
                     Catch ex As Exception
