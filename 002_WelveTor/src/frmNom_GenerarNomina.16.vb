@@ -19,8 +19,9 @@ Partial Public Class frmNom_GenerarNomina
                 Kill(strArch)
             Catch exc As Exception
             End Try
-            ' Both file routines use file number 1. An exception outside the per-row handlers
-            ' leaves it open, and the next FileOpen on number 1 then fails.
+            ' Both file routines use file number 1. A failed connection open closes it before
+            ' raising; another exception outside the per-row handlers leaves it open, and the next
+            ' FileOpen on number 1 then fails.
             FileOpen(1, strArch, OpenMode.Output)
             'Formatear el nombre de la empresa
             strEmp = modNombreEmpresa.Trim
@@ -46,7 +47,12 @@ Partial Public Class frmNom_GenerarNomina
 
             'Abrir la tabla que contiene el importe total
             cnnBDNom.ConnectionString = modstrcnnBDNom
-            cnnBDNom.Open()
+            Try
+                cnnBDNom.Open()
+            Catch excCnn As Exception
+                FileClose(1)
+                Throw
+            End Try
 
             ' /// Abrir la tabla que contiene la suma de percepciones - deducciones
             ' /// Obtener el importe total de deducciones
@@ -362,7 +368,12 @@ Partial Public Class frmNom_GenerarNomina
 
             'Abrir la tabla que contiene el importe total
             cnnBDNom.ConnectionString = modstrcnnBDNom
-            cnnBDNom.Open()
+            Try
+                cnnBDNom.Open()
+            Catch excCnn As Exception
+                FileClose(1)
+                Throw
+            End Try
 
             ' /// Abrir la tabla que contiene la suma de percepciones - deducciones
             ' /// Obtener el importe total de deducciones
@@ -419,7 +430,17 @@ Partial Public Class frmNom_GenerarNomina
             strImp = decTot.ToString.Trim
 
             'TOTAL DE DEPOSITOS DEL ARCHIVO; 04 CCCCC
-            Me.strTot = Me.davPag.Count.ToString
+            intTotEmp = Me.davPag.Count
+            If Mid(modVecNom, 17, 1) = "1" Then
+                For intI = 0 To Me.davPag.Count - 1
+                    Try
+                        If Len(Me.dasPag.Tables("tabPag").Rows.Item(intI).Item("aCta").Trim) = 0 Then intTotEmp = intTotEmp - 1
+                    Catch excCnt As Exception
+                        intTotEmp = intTotEmp - 1
+                    End Try
+                Next intI
+            End If
+            Me.strTot = intTotEmp.ToString
             'FORMATEAR A CINCO: ES DECIR AGREGAR CEROS A LA IZQUIERDA HASTA SER 5 POSICIONES
             strTot = StrDup(5 - Len(strTot.Trim), "0") & strTot.Trim
 
