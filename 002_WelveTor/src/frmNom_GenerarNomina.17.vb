@@ -23,6 +23,7 @@ Partial Public Class frmNom_GenerarNomina
         ' Both routines write through file number 1, which must be closed by FileClose(1) before
         ' either can open it again.
         FileOpen(1, strArch, OpenMode.Output)
+        Try
 
         strEmp = modNombreEmpresa.Trim
         ' Periods and commas become spaces before the name is cut and padded to 40.
@@ -250,7 +251,9 @@ Partial Public Class frmNom_GenerarNomina
         End Try
         PrintLine(1)
 
-        FileClose(1)
+        Finally
+            FileClose(1)
+        End Try
         PBar1.Visible = False
     End Sub
 
