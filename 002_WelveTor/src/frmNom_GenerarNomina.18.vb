@@ -417,7 +417,7 @@ Partial Public Class frmNom_GenerarNomina
         Finally
             cmdPrm.Dispose()
             dapPrm.Dispose()
-            darPrm.Close()
+            If darPrm IsNot Nothing Then darPrm.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
@@ -490,7 +490,7 @@ Partial Public Class frmNom_GenerarNomina
         Finally
             cmdPat.Dispose()
             dapPat.Dispose()
-            darPat.Close()
+            If darPat IsNot Nothing Then darPat.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
@@ -542,7 +542,7 @@ Partial Public Class frmNom_GenerarNomina
         Finally
             cmdCiudades.Dispose()
             dapCiudades.Dispose()
-            darCiudades.Close()
+            If darCiudades IsNot Nothing Then darCiudades.Close()
             cnnBDNomCiu.Close()
             cnnBDNomCiu.Dispose()
         End Try
