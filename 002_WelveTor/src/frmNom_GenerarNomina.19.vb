@@ -20,10 +20,10 @@ Partial Public Class frmNom_GenerarNomina
         cmdSum.Parameters.AddWithValue("@aEmp", If(strCveEmp, ""))
         cmdSum.Parameters.AddWithValue("@aTip", If(strTipD, ""))
         cmdSum.Parameters.AddWithValue("@aPos", If(strPosD, ""))
-        ' A DBNull result or any database error leaves decSub at 0 rather than raising.
+        ' A DBNull result leaves decSub at 0; database errors are raised to the caller.
         Try
             decSub = CDec(cmdSum.ExecuteScalar)
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSub = 0
         End Try
     End Sub
@@ -34,7 +34,7 @@ Partial Public Class frmNom_GenerarNomina
         cmdSum = New SqlCommand(strSum, cnnBDNomSum)
         Try
             decSum = CDec(cmdSum.ExecuteScalar)
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum = 0
         End Try
     End Sub
