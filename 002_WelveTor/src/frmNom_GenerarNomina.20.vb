@@ -25,12 +25,13 @@ Partial Public Class frmNom_GenerarNomina
     Public Sub CreaComplementoNom()
         'vamos a crear complemento de nomina
         Try
-            ' A failed load only shows the message, and the method carries on. Every lookup below
+            ' A failed load shows the message and leaves the method. Every lookup below
             ' takes element 0 of a nomina12 tag and sets attributes through Item, so the template
             ' must already contain those elements and attributes.
             NominaComplemento.Load(strComplementoBase)
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
+            Exit Sub
         End Try
 
         NominaComplemento.PreserveWhitespace = False
@@ -343,6 +344,8 @@ Partial Public Class frmNom_GenerarNomina
                                 Else
                                     decHrsExt = 0
                                 End If
+                                decCan = decCanD
+                                Call Calcular_intDiasHe()
                                 ' intNodoXml counts Percepcion elements across the whole document.
                                 ' It equals the index of the Percepcion appended just above only
                                 ' while two things hold: the template carries no Percepcion of its
@@ -367,7 +370,9 @@ Partial Public Class frmNom_GenerarNomina
                                 NodoXML.Attributes.Append(atrCuenta)
                                 '-------------
                                 atrCuenta = NominaComplemento.CreateAttribute("ImportePagado")
-                                atrCuenta.Value = Format(decImp + decExe, "##0.00").ToString
+                                ' The row amount is shared in the ratio 18 : 3 × triple hours of the formulas here.
+                                Dim decImpDob As Decimal = Math.Round(CDec((decImp + decExe) * 18 / (18 + 3 * decCanT)), 2)
+                                atrCuenta.Value = Format(decImpDob, "##0.00").ToString
                                 NodoXML.Attributes.Append(atrCuenta)
                                 '-------------
                                 'agrega dobles
@@ -409,7 +414,7 @@ Partial Public Class frmNom_GenerarNomina
                                 NodoXML.Attributes.Append(atrCuenta)
                                 '-------------
                                 atrCuenta = NominaComplemento.CreateAttribute("ImportePagado")
-                                atrCuenta.Value = Format(decImp + decExe, "##0.00").ToString
+                                atrCuenta.Value = Format(decImp + decExe - decImpDob, "##0.00").ToString
                                 NodoXML.Attributes.Append(atrCuenta)
                                 '-------------
                                 'AGREGA TRIPLES
