@@ -156,10 +156,10 @@ Partial Public Class frmNom_GenerarNomina
                 End If
                 ' Calcula horas Triples
                 If decHorPorDia > 0 Then
-                    ' This replaces the value from the line above. decHrsExt ends up holding only
-                    ' the triple-rate part: with decCan 12 and hourly wage 50, it is 3 × 3 × 50 =
+                    ' This adds the triple-rate part to the value from the line above: with
+                    ' decCan 12 and hourly wage 50, it adds 3 × 3 × 50 =
                     ' 450.
-                    decHrsExt = (3 * decCanT) * (decSueDia / decHorPorDia)
+                    decHrsExt = decHrsExt + (3 * decCanT) * (decSueDia / decHorPorDia)
                 Else
                     decHrsExt = 0
                 End If
@@ -168,12 +168,12 @@ Partial Public Class frmNom_GenerarNomina
                 Calcular_intDiasHe()
             Else
                 'RetroCalcula Sencillas
-                decHrsExt = (2 * decCan) * (decSueDia / decHorPorDia)
+                decHrsExt = If(decHorPorDia > 0, (2 * decCan) * (decSueDia / decHorPorDia), 0)
                 Calcular_intDiasHe()
             End If
         Else
             'RetroCalcula Sencillas
-            decHrsExt = (2 * decCan) * (decSueDia / decHorPorDia)
+            decHrsExt = If(decHorPorDia > 0, (2 * decCan) * (decSueDia / decHorPorDia), 0)
             Calcular_intDiasHe()
         End If
 
@@ -256,7 +256,7 @@ Partial Public Class frmNom_GenerarNomina
         ' Obtenemos los bytes para realizar el sellado
 
         'Generar el sello digital
-        Dim nominaSignatureProvider As System.Security.Cryptography.SHA1CryptoServiceProvider = New System.Security.Cryptography.SHA1CryptoServiceProvider()
+        Dim nominaSignatureProvider As System.Security.Cryptography.SHA256CryptoServiceProvider = New System.Security.Cryptography.SHA256CryptoServiceProvider()
 
         cadenaOriginalMemoryStream.Position = 0
 
@@ -264,7 +264,7 @@ Partial Public Class frmNom_GenerarNomina
         Dim dataOriginalToString As String = System.Text.Encoding.UTF8.GetString(cadenaOriginalMemoryStream.ToArray())
 
         ' The signed string must be the plain text, so entity references in the transform output
-        ' are turned back into characters. The signature is RSA over a SHA-1 digest of the UTF-8
+        ' are turned back into characters. The signature is RSA over a SHA-256 digest of the UTF-8
         ' bytes.
         dataOriginalToString = Replace(dataOriginalToString, "&amp;", "&")
         dataOriginalToString = Replace(dataOriginalToString, "&lt;", "<")
