@@ -88,7 +88,7 @@ Partial Public Class frmNom_GenerarNomina
 
         If Respuesta = MsgBoxResult.Yes Then
             strNom = "TRUNCATE TABLE NomTim "
-            strTabla = "DBCC CHECKIDENT(NomNom,RESEED,0)"
+            strTabla = "DBCC CHECKIDENT(NomTim,RESEED,0)"
 
             ' The TRUNCATE runs first, then the CHECKIDENT through Inicializar_consecutivo. Each
             ' one opens and closes its own connection.
@@ -272,13 +272,14 @@ Partial Public Class frmNom_GenerarNomina
             writer.WriteEndDocument()
             writer.Flush()
             writer.Close()
-            ' Any error in building or loading is swallowed by the empty Catch. The temp file is
-            ' then not written, and NominaCfdi keeps its earlier content.
+            ' Any error in building or loading is reported by the Catch. The temp file is
+            ' then not written.
             NominaCfdi.LoadXml(sw.ToString)
             NominaCfdi.PreserveWhitespace = False
             NominaCfdi.Save(strPathXmlTemp & "CFDINoTimbrado.xml")
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -321,6 +322,8 @@ Partial Public Class frmNom_GenerarNomina
                     Dim barReader As BarcodeReader = New BarcodeReader()
                     Dim bmp As Bitmap = New Bitmap(ms)
                     Dim result As Object = barReader.Decode(bmp)
+                    bmp.Dispose()
+                    ms.Dispose()
 
                     Dim bytes2() As Byte = Convert.FromBase64String(NominaTimbrada.GetElementsByTagName("QRCode")(0).InnerText)
                     Dim ms2 As MemoryStream = New MemoryStream(bytes2, 0, bytes2.Length)
@@ -330,6 +333,8 @@ Partial Public Class frmNom_GenerarNomina
                     'Aquí se carga la imagen del QR en un archivo jpg
                     Dim qrTextFile As String = strPathXmlTemp & "QRNomina.jpg"
                     img.Save(qrTextFile, System.Drawing.Imaging.ImageFormat.Jpeg)
+                    img.Dispose()
+                    ms2.Dispose()
 
                     mEmp = Replace(mEmp, ".", " ")
                     mEmp = Replace(mEmp, "-", " ")
@@ -524,7 +529,7 @@ Partial Public Class frmNom_GenerarNomina
         comprobanteComoString = Replace(comprobanteComoString, "&apos;", "'")
         streamOut = New MemoryStream(System.Text.Encoding.UTF8.GetBytes(comprobanteComoString))
 
-        ' An exception in this block is ignored and leaves Valida40 as already set.
+        ' An exception in this block makes Valida40 False.
         Try
             Dim privateKey As New X509Certificate2(Me.certificadoSello, Me.claveCertSello, X509KeyStorageFlags.Exportable)
             Dim rsaCryptoServiceProvider As RSACryptoServiceProvider = privateKey.PrivateKey
@@ -535,9 +540,10 @@ Partial Public Class frmNom_GenerarNomina
 
             Signer.ImportParameters(rsaCryptoServiceProvider.ExportParameters(True))
 
-            Signature = Signer.SignData([Original], "SHA256")
+            Signature = System.Convert.FromBase64String(atributos("Sello").Value)
             signedStr = System.Convert.ToBase64String(Signature)
-            Dim verificado As Boolean = Signer.VerifyData([Original], "SHA256", Signature)
+            Dim publica As RSACryptoServiceProvider = certificadoCSD.PublicKey.Key
+            Dim verificado As Boolean = publica.VerifyData([Original], "SHA256", Signature)
 
             ''Si verificado es igual a Verdadero valida el sellos
             If verificado = True Then
@@ -545,6 +551,7 @@ Partial Public Class frmNom_GenerarNomina
                 Valida40 = False
             End If
         Catch ex2 As Exception
+            Valida40 = False
         End Try
     End Function
     Sub remueveBlancos40()
