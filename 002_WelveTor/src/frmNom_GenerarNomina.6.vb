@@ -117,6 +117,7 @@ Partial Public Class frmNom_GenerarNomina
                             "Si hay conexión a la Base de Datos, " & Chr(13) & "pero no se permite registrar la nómina porque" & Chr(13) & _
                             "el mes contable está auditado.", "Movimiento no autorizado", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.Close()
+                Exit Sub
             End If
         End If
 
