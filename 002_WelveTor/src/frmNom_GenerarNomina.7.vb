@@ -46,16 +46,32 @@ Partial Public Class frmNom_GenerarNomina
         cnnBDNomEmp2.Open()
         'Asignamos la ruta del txt donde se van a almacenar los que no se timbraron
         strTxtNoTim = strPathDocs & "\" & strArchNoTim
-        ChDir(strPathDocs)
         Try
-            ' The previous file is deleted inside a Try so that a missing file does not stop the
-            ' run. The file is then recreated, so it holds only this run's failures.
-            Kill(strTxtNoTim)
-        Catch a As Exception
+            ChDir(strPathDocs)
+            Try
+                ' The previous file is deleted inside a Try so that a missing file does not stop the
+                ' run. The file is then recreated, so it holds only this run's failures.
+                Kill(strTxtNoTim)
+            Catch a As Exception
+            End Try
+            ' File number 1 stays open until FileClose(1) after the loop, so it cannot be reused
+            ' elsewhere in between.
+            FileOpen(1, strTxtNoTim, OpenMode.Output)
+        Catch exArch As Exception
+            cnnBDNomEmp.Close()
+            cnnBDNomPue.Close()
+            cnnBDNomDep.Close()
+            cnnBDNomCla.Close()
+            cnnBDNomSum.Close()
+            cnnBDNomCiu.Close()
+            cnnBDNomDia.Close()
+            cnnBDNomTim.Close()
+            cnnBDNomIngr.Close()
+            cnnBDNomEgre.Close()
+            cnnBDNomTipo.Close()
+            cnnBDNomEmp2.Close()
+            Throw
         End Try
-        ' File number 1 stays open until FileClose(1) after the loop, so it cannot be reused
-        ' elsewhere in between.
-        FileOpen(1, strTxtNoTim, OpenMode.Output)
         '--------------------------------------------------------------------------- 
         'Iniciamos los contadores de archivos timbrados.
         intTimbrados = 0
