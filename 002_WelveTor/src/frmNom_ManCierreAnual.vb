@@ -195,11 +195,18 @@ Public Class frmNom_ManCierreAnual
         pbar1.PerformStep()
         Copiar_BaseDatos()
         If bolCierreAnual = False Then
+            Adjuntar_BD()
             Exit Sub
         End If
         pbar1.PerformStep()
         Asignar_conexion()
         Adjuntar_BD()
+        If bolCierreAnual = False Then
+            modstrBDNom = strBDAnt : modstrcnnBDNom = strCnnBDant : modAno = Format(Val(strNuevoAno) - 1, "0000").ToString
+            strConecBD = strConecBDant
+            Adjuntar_BD()
+            Exit Sub
+        End If
         pbar1.PerformStep()
         ' Each system owns four characters of the year vector, starting at 4 * (modSistema - 1) +
         ' 1. For modSistema 3 the new year overwrites characters 9 to 12, and the other systems'
@@ -350,8 +357,8 @@ Public Class frmNom_ManCierreAnual
     End Sub
 
     ''' <summary>
-    ''' An attach error is shown but leaves bolCierreAnual as it was, so Proceso_CierreAnual
-    ''' continues after it.
+    ''' An attach error is shown and sets bolCierreAnual to False; a successful attach leaves it
+    ''' as it was.
     ''' </summary>
     Private Sub Adjuntar_BD()
         Dim strError As String
@@ -366,6 +373,7 @@ Public Class frmNom_ManCierreAnual
         Catch exc As Exception
             strError = exc.Message
             MessageBox.Show("Error al adjuntar la Base de Datos: " & Chr(13) & strError.ToString, strSistema, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolCierreAnual = False
         Finally
             cmdDatos.Dispose()
         End Try
@@ -482,14 +490,14 @@ Public Class frmNom_ManCierreAnual
         strNom = "TRUNCATE TABLE NomNom "
         ' Inicializar_consecutivo runs strTabla after the truncate to reset NomNom's identity.
         ' NomPno below is truncated without a reseed.
-        strTabla = "DBCC CHECKIDENT(NomNom,RESEED,0)"
+        strTabla = "DBCC CHECKIDENT(NomNom,RESEED,1)"
         Borrar_Tabla_Iniciar()
         pbar1.PerformStep()
         strNom = "TRUNCATE TABLE NomPno "
         Borrar_Tabla()
         pbar1.PerformStep()
         strNom = "TRUNCATE TABLE NomTim "
-        strTabla = "DBCC CHECKIDENT(NomTim,RESEED,0)"
+        strTabla = "DBCC CHECKIDENT(NomTim,RESEED,1)"
         Borrar_Tabla_Iniciar()
         ' The new year starts its operating month at "01".
         modMesOpe = "01"
@@ -539,11 +547,11 @@ Public Class frmNom_ManCierreAnual
         cnnBDNom.Open()
         pbar1.PerformStep()
         strNom = "TRUNCATE TABLE EysSeguridad "
-        strTabla = "DBCC CHECKIDENT(EysSeguridad,RESEED,0)"
+        strTabla = "DBCC CHECKIDENT(EysSeguridad,RESEED,1)"
         Borrar_Seguridad()
         pbar1.PerformStep()
         strNom = "TRUNCATE TABLE NomSeguridad "
-        strTabla = "DBCC CHECKIDENT(NomSeguridad,RESEED,0)"
+        strTabla = "DBCC CHECKIDENT(NomSeguridad,RESEED,1)"
         Borrar_Seguridad()
         pbar1.PerformStep()
         strTipo = "P"
@@ -761,15 +769,6 @@ Public Class frmNom_ManCierreAnual
                         Catch exc As Exception
                             decSubEmp = 0
                         End Try
-                        If strStaBaj = "1" Then
-                            decIsptFav = 0
-                            decIsptSal = 0
-                        Else
-                            If DateDiff(DateInterval.Year, datFecIng, Today) < 1 Then
-                                decIsptFav = 0
-                                decIsptSal = 0
-                            End If
-                        End If
                         ' Only NomEmp_IsptFavor and NomEmp_IsptSaldo are stored, by
                         ' Grabar_IsptFav; the row values stay in memory.
                         dr1.Item("aIngGra") = decIngGra
@@ -782,6 +781,15 @@ Public Class frmNom_ManCierreAnual
                         dr1.Item("aIsptFav") = decIsptFav
                         decIsptSal = decIsptFav
                         dr1.Item("aIsptSal") = decIsptSal
+                        If strStaBaj = "1" Then
+                            decIsptFav = 0
+                            decIsptSal = 0
+                        Else
+                            If DateDiff(DateInterval.Year, datFecIng, Today) < 1 Then
+                                decIsptFav = 0
+                                decIsptSal = 0
+                            End If
+                        End If
                         Grabar_IsptFav()
                     Catch exc As Exception
                         'nadita, no carga este concepto 
