@@ -506,6 +506,10 @@ Partial Public Class frmNom_ManCrearArchTransf
         ' The first two characters of the current directory give its drive, such as "C:" from
         ' "C:\Nomina". ChDir changes the process current directory, so the Dir lookup below
         ' resolves strRep against the NominaTef folder.
+        If Not Directory.Exists(Mid$(CurDir(), 1, 2) + strPathBan + "\NominaTef") Then
+            MessageBox.Show("No existe el reporte.." + txtArch.Text.Trim + ".txt", "Comunicación remota", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ChDir(Mid$(CurDir(), 1, 2) + strPathBan + "\NominaTef")
 
         strRep = txtArch.Text.Trim + ".txt"
