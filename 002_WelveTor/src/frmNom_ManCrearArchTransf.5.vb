@@ -7,6 +7,7 @@ Partial Public Class frmNom_ManCrearArchTransf
 
     Private Sub Asigna_ClaDepPue()
 
+        Try
         cnnBDNomEmp.ConnectionString = modstrcnnBDNom
         cnnBDNomEmp.Open()
 
@@ -42,6 +43,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             davEmp(intI).Item("aNpu") = strNomPue
         Next intI
 
+        Finally
         cnnBDNomEmp.Close()
         cnnBDNomEmp.Dispose()
 
@@ -56,6 +58,7 @@ Partial Public Class frmNom_ManCrearArchTransf
 
         cnnBDNomCiu.Close()
         cnnBDNomCiu.Dispose()
+        End Try
 
     End Sub
     ''' <summary>
@@ -201,7 +204,7 @@ Partial Public Class frmNom_ManCrearArchTransf
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -307,8 +310,9 @@ Partial Public Class frmNom_ManCrearArchTransf
     Private Sub Rango_Fecha()
         ' Opens the range to the whole year first, so the narrower month bounds below can be set
         ' without crossing the limits left from an earlier call.
-        dtpFec.MinDate = New Date(CInt(modAno), 1, 1)
+        dtpFec.MinDate = DateTimePicker.MinimumDateTime
         dtpFec.MaxDate = New Date(CInt(modAno), 12, 31)
+        dtpFec.MinDate = New Date(CInt(modAno), 1, 1)
 
         ' In the current year and month, the latest date allowed is today. In any other month, the
         ' range runs from day 1 to modDia, with day 1 shown. Val lets "03" match 3.
