@@ -36,6 +36,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             ' File number 1 is used by every Print and PrintLine below and is released only by
             ' FileClose at the end.
             FileOpen(1, strArch, OpenMode.Output)
+            Try
             ' Zero-pads the client number to 12 digits. StrDup throws on a negative count, so the
             ' trimmed value must be at most 12 characters.
             strNumCli = StrDup(12 - Len(strNumCli.Trim()), "0") & strNumCli.Trim
@@ -95,7 +96,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 ' SUM over no matching rows returns DBNull, and converting that to Decimal throws,
                 ' so the catch turns it into 0.
                 decDeb = cmdSum.ExecuteScalar
-            Catch ex5
+            Catch ex5 When TypeOf ex5 Is InvalidCastException
                 decDeb = 0
             End Try
             strSum = "SELECT SUM(aTot) FROM vwImpTot " &
@@ -104,7 +105,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             cmdSum.Parameters.AddWithValue("@aFolNom", txtCve.Text.Trim)
             Try
                 decHab = cmdSum.ExecuteScalar
-            Catch ex6
+            Catch ex6 When TypeOf ex6 Is InvalidCastException
                 decHab = 0
             End Try
             strSum = "SELECT SUM(aSub) FROM vwNom " &
@@ -113,7 +114,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             cmdSum.Parameters.AddWithValue("@aFolNom", txtCve.Text.Trim)
             Try
                 decSub = cmdSum.ExecuteScalar
-            Catch ex7
+            Catch ex7 When TypeOf ex7 Is InvalidCastException
                 decSub = 0
             End Try
             ' Example: 1000 + 200 - 150 gives 1050. The charge line and the trailer both use this
@@ -169,6 +170,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             PrintLine(1)
             ' The view's count only bounds the loop. Rows are read by position straight from table
             ' tabPag, so the view's sort and filter do not affect their order.
+            intTotEmp = davPag.Count
             For intI = 0 To davPag.Count - 1
                 PBar1.PerformStep()
                 Try
@@ -192,6 +194,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                     If Len(strCtaBan) = 0 Then
                         If Mid(modVecNom, 17, 1) = "1" Then
                             bolGrabar = False
+                            intTotEmp = intTotEmp - 1
                         End If
                     End If
                     Try
@@ -200,7 +203,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                         End If
                     Catch ex14
                     End Try
-                    ' An empty account is written as 20 zeros.
+                    ' An empty account that is not skipped is written as 20 zeros.
                     strCtaBan = StrDup(20 - Len(strCtaBan.Trim), "0") & strCtaBan.Trim
                     Try
                         strNom = Mid(CStr(dr1.Item("aNomc")), 1, 55)
@@ -228,6 +231,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                     strNumEmp = strNumEmp.Trim & StrDup(40 - Len(strNumEmp.Trim), " ")
                     ' Detail record "3" is 217 characters: 1+1+3+18+2+20+40+55+40+24+4+7+2.
                     strLinea = ""
+                    If bolGrabar Then
                     Try
                         strLinea &= "3"
                         strLinea &= "0"
@@ -250,13 +254,14 @@ Partial Public Class frmNom_ManCrearArchTransf
                         PrintLine(1)
                     Catch
                     End Try
+                    End If
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
                 End Try
             Next
-            ' The count covers every row in the view, including rows whose line failed to write,
-            ' zero-padded to 6 digits.
-            strTot = davPag.Count.ToString
+            ' The count covers every row in the view but those skipped for lacking an account,
+            ' including rows whose line failed to write, zero-padded to 6 digits.
+            strTot = intTotEmp.ToString
             strTot = StrDup(6 - Len(strTot.Trim), "0") & strTot.Trim
             strTotCar = Math.Round(decTot, 2).ToString.Trim
             strTotCar = Replace(strTotCar, ".", "").Trim
@@ -275,7 +280,10 @@ Partial Public Class frmNom_ManCrearArchTransf
                 MessageBox.Show(ex19.Message.ToString)
             End Try
             PrintLine(1)
-            FileClose(1)
+            Finally
+                FileClose(1)
+                cnnBDNom.Close()
+            End Try
             PBar1.Visible = False
             MessageBox.Show("Archivo creado en: " & Chr(13) & strArch, "Archivo de transferencia creado...", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
