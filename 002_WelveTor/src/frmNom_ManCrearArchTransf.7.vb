@@ -23,6 +23,7 @@ Partial Public Class frmNom_ManCrearArchTransf
 
             ' File number 1 is used by both writers and is released only by FileClose(1).
             FileOpen(1, strArch, OpenMode.Output)
+            Try
 
             'Crear Header (un solo registro con datos de la empresa y lote de nómina
             Try
@@ -93,7 +94,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 ' When no row matches, SUM returns NULL, the cast to Decimal throws and the catch
                 ' sets zero, so each part of the total defaults to 0.
                 decDeb = CType(cmdSum.ExecuteScalar, Decimal)
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decDeb = 0
             End Try
 
@@ -102,7 +103,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             cmdSum.Parameters.AddWithValue("@aFolNom", txtCve.Text.Trim)
             Try
                 decHab = CType(cmdSum.ExecuteScalar, Decimal)
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decHab = 0
             End Try
 
@@ -111,7 +112,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             cmdSum.Parameters.AddWithValue("@aFolNom", txtCve.Text.Trim)
             Try
                 decSub = CType(cmdSum.ExecuteScalar, Decimal)
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decSub = 0
             End Try
 
@@ -353,7 +354,10 @@ Partial Public Class frmNom_ManCrearArchTransf
             End Try
             PrintLine(1)
 
-            FileClose(1)
+            Finally
+                FileClose(1)
+                cnnBDNom.Close()
+            End Try
             PBar1.Visible = False
             MessageBox.Show("Archivo creado en: " + vbCr + strArch, "Archivo de transferencia creado...", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
