@@ -15,9 +15,10 @@ Partial Public Class frmNom_ManCrearArchTransf
             Catch ex As Exception
             End Try
             FileOpen(1, strArch, OpenMode.Output)
+            Try
             strEmp = modNombreEmpresa.Trim
-            strEmp = Replace(modNombreEmpresa, ".", " ")
-            strEmp = Replace(modNombreEmpresa, ",", " ")
+            strEmp = Replace(strEmp, ".", " ")
+            strEmp = Replace(strEmp, ",", " ")
             Try
                 If Len(strEmp.Trim) > 40 Then
                     strEmp = Mid(strEmp, 1, 40)
@@ -43,9 +44,9 @@ Partial Public Class frmNom_ManCrearArchTransf
             cmdSum.Parameters.AddWithValue("@aFolNom", txtCve.Text.Trim)
             Try
                 ' SUM returns NULL when the run has no rows, and converting that throws, so the
-                ' catch turns an empty run into 0. Any other query failure is also read as 0.
+                ' catch turns an empty run into 0. Any other query failure is raised.
                 decDeb = cmdSum.ExecuteScalar
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decDeb = 0
             End Try
 
@@ -88,7 +89,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             cmdSum.Parameters.AddWithValue("@aFolNom", txtCve.Text.Trim)
             Try
                 decHab = cmdSum.ExecuteScalar
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decHab = 0
             End Try
 
@@ -100,7 +101,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             cmdSum.Parameters.AddWithValue("@aFolNom", txtCve.Text.Trim)
             Try
                 decSub = cmdSum.ExecuteScalar
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decSub = 0
             End Try
             ' The amount to transfer is debits plus subsidies minus credits, e.g. 10000.00 +
@@ -215,6 +216,12 @@ Partial Public Class frmNom_ManCrearArchTransf
 
                 End Try
             Next
+            Catch
+                FileClose(1)
+                cnnBDNom.Close()
+                Kill(strArch)
+                Throw
+            End Try
             FileClose(1)
             PBar1.Visible = False
             MessageBox.Show("Archivo creado en: " & Chr(13) & _
@@ -234,7 +241,8 @@ Partial Public Class frmNom_ManCrearArchTransf
             Catch ex As Exception
             End Try
             FileOpen(1, strArch, OpenMode.Output)
-            ' strNumCli must already hold a value, because Trim on Nothing is not caught here.
+            Try
+            ' strNumCli must already hold a value, because Trim on Nothing raises an error.
             strNumCli = StrDup((8 - Len(strNumCli.Trim)), "0") & strNumCli.Trim
             Try
                 If Len(strCtaBanco.Trim) > 12 Then
@@ -257,7 +265,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             cmdSum.Parameters.AddWithValue("@aFolNom", txtCve.Text.Trim)
             Try
                 decDeb = cmdSum.ExecuteScalar
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decDeb = 0
             End Try
 
@@ -269,7 +277,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             cmdSum.Parameters.AddWithValue("@aFolNom", txtCve.Text.Trim)
             Try
                 decHab = cmdSum.ExecuteScalar
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decHab = 0
             End Try
 
@@ -281,7 +289,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             cmdSum.Parameters.AddWithValue("@aFolNom", txtCve.Text.Trim)
             Try
                 decSub = cmdSum.ExecuteScalar
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decSub = 0
             End Try
 
@@ -295,8 +303,8 @@ Partial Public Class frmNom_ManCrearArchTransf
             ' fixed-width file.
             strImp = decTot.ToString.Trim
 
-            ' The record count here includes every pay row, even those skipped below.
-            strTot = davPag.Count.ToString
+            ' The record count here leaves out the rows skipped below for lacking an account.
+            strTot = ContarRegConCta().ToString
             strTot = StrDup((5 - Len(strTot.Trim)), "0") & strTot.Trim
             strLinea = ""
             strLinea = strLinea & """" & "H" & """" & ","
@@ -381,6 +389,12 @@ Partial Public Class frmNom_ManCrearArchTransf
 
                 End Try
             Next
+            Catch
+                FileClose(1)
+                cnnBDNom.Close()
+                Kill(strArch)
+                Throw
+            End Try
             FileClose(1)
             PBar1.Visible = False
             MessageBox.Show("Archivo creado en: " & Chr(13) & _
@@ -388,5 +402,15 @@ Partial Public Class frmNom_ManCrearArchTransf
         End If
     End Sub
 
+    Private Function ContarRegConCta() As Integer
+        Dim intN As Integer = 0
+        For intX As Integer = 0 To (davPag.Count - 1)
+            Dim objCta As Object = dasPag.Tables("tabPag").Rows(intX)("aCta")
+            If Mid(modVecNom, 17, 1) <> "1" OrElse Convert.ToString(objCta).Trim.Length > 0 Then
+                intN += 1
+            End If
+        Next
+        Return intN
+    End Function
 
 End Class
