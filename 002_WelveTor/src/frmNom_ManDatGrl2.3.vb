@@ -344,10 +344,13 @@ Partial Public Class frmNom_ManDatGrl2
                         Catch ex As Exception
                             mintCondPago = 0
                         End Try
-                        ' This assignment has no inner Try. An out-of-range stored index jumps to
-                        ' the catch at 430, which skips the remaining fields and leaves
-                        ' bolExisteRegistro False.
-                        cmbCondPago.SelectedIndex = mintCondPago
+                        ' An out-of-range stored index falls back to item 0, so the remaining
+                        ' fields are still read.
+                        Try
+                            cmbCondPago.SelectedIndex = mintCondPago
+                        Catch ex As Exception
+                            cmbCondPago.SelectedIndex = 0
+                        End Try
                         mCondPag = CStr(cmbCondPago.SelectedItem)
 
                         Try
@@ -396,7 +399,7 @@ Partial Public Class frmNom_ManDatGrl2
             ' string again before opening.
             cmdPrm.Dispose()
             dapPrm.Dispose()
-            darPrm.Close()
+            If darPrm IsNot Nothing Then darPrm.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
