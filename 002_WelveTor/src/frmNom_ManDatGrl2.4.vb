@@ -224,7 +224,7 @@ Partial Public Class frmNom_ManDatGrl2
         Finally
             cmdCiudades.Dispose()
             dapCiudades.Dispose()
-            darCiudades.Close()
+            If darCiudades IsNot Nothing Then darCiudades.Close()
             cnnBDNomCiu.Close()
             cnnBDNomCiu.Dispose()
         End Try
@@ -346,7 +346,7 @@ Partial Public Class frmNom_ManDatGrl2
         Finally
             cmdCatSat.Dispose()
             dapCatSat.Dispose()
-            darCatSat.Close()
+            If darCatSat IsNot Nothing Then darCatSat.Close()
             cnnBDNomCatSat.Close()
             cnnBDNomCatSat.Dispose()
         End Try
