@@ -116,8 +116,8 @@ Partial Public Class frmNom_ManFolios
                     strTipo = "M"
                     strActividad = "Modificación: Parámetros"
                     Registra_seguridad()
-                    ' Grabar_parametros and Actualiza_datos show their own errors and do not
-                    ' rethrow. The form closes even when the update reported an error.
+                    ' Grabar_parametros shows an update error and rethrows it, so the form
+                    ' stays open when the update failed.
                     Me.Close()
                 Catch ex As Exception
 
@@ -177,9 +177,7 @@ Partial Public Class frmNom_ManFolios
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show("Error al actualizar datos:" & Err.Number() & " " & _
-               Err.Description(), "Error", MessageBoxButtons.OK, _
-               MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             ' The connection is closed but not disposed here, so a later save can open it again.
@@ -223,6 +221,7 @@ Partial Public Class frmNom_ManFolios
                 Beep()
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Throw
             End Try
         Finally
             dapNom.Dispose()
