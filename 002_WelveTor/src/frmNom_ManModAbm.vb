@@ -830,11 +830,12 @@ Public Class frmNom_ManModAbm
     Private Sub Grabar_Tabla()
         'Proceso que graba los movimientos
         Dim cmmDel As SqlCommand
-        Dim cmmIns As New SqlCommand("Insert NomAbm (NomAbm_Emp,NomAbm_Sta,NomAbm_Pue,NomAbm_FecMov,NomAbm_FecAct,NomAbm_SueDia,NomAbm_SueInt) values (@aEmp,@aSta,@aPue,@aFecMov,@aFecAct,@aSueDia,@SueInt)")
+        Dim cmmIns As New SqlCommand("Insert NomAbm (NomAbm_Emp,NomAbm_Sta,NomAbm_Pue,NomAbm_FecMov,NomAbm_FecAct,NomAbm_SueDia,NomAbm_SueInt) values (@aEmp,@aSta,@aPue,@aFecMov,@aFecAct,@aSueDia,@aSueInt)")
         Dim cmmUpd As New SqlCommand("Update NomAbm Set NomAbm_Emp = @aEmp, NomAbm_Sta = @aSta, NomAbm_Pue = @aPue, NomAbm_FecMov = @aFecMov, NomAbm_FecAct = @aFecAct, NomAbm_SueDia = @aSueDia, NomAbm_SueInt = @aSueInt Where NomAbm_Con=@aCon")
         Try
             cnnBDNomEmp.ConnectionString = modstrcnnBDNom   'Connection
             cnnBDNomEmp.Open()                              'Open
+            cmmIns.Parameters.Add("@aEmp", SqlDbType.Char, 5, "aEmp")
             cmmIns.Parameters.Add("@aSta", SqlDbType.Char, 1, "aSta")
             cmmIns.Parameters.Add("@aPue", SqlDbType.Char, 3, "aPue")
             cmmIns.Parameters.Add("@aFecMov", SqlDbType.DateTime, 8, "aFecMov")
