@@ -197,7 +197,7 @@ Public Class frmNom_ManModificarPtu
                     If decIngrAnt <> decIngr Then
                         strMsg = strMsg & "Percepciones: de " & Format(decIngrAnt, "#,##0.00").ToString & " a " & Format(decIngr, "#,##0.00").ToString
                     End If
-                    If strMsg <> "" Then
+                    If strMsg <> "" And Not bolError Then
                         strTipo = "M"
                         strActividad = "Modificación: PTU, " & strMsg
                         Call Registra_seguridad()
@@ -269,9 +269,11 @@ Public Class frmNom_ManModificarPtu
             If Len(txtEmp.Text) = txtEmp.MaxLength Then
                 strClave = txtEmp.Text.Trim
                 Leer_Emp()
-                txtEmp.Enabled = False
-                ActivarInactivar_campos(True)
-                txtDias.Focus()
+                If bolExisteEmp Then
+                    txtEmp.Enabled = False
+                    ActivarInactivar_campos(True)
+                    txtDias.Focus()
+                End If
             End If
         End If
     End Sub
@@ -641,11 +643,13 @@ Public Class frmNom_ManModificarPtu
             decIngr = 0
         End Try
         If decDias > 366 Then
+            bolError = True
             Beep()
             ErrorProv.SetError(txtDias, "No debe ser mayor a 366 dias")
             txtDias.Text = Format(decDias, "##0")
             txtDias.Focus()
         Else
+            bolError = False
             ErrorProv.SetError(txtDias, "")
             txtDias.Text = Format(decDias, "##0")
             txtIngr.Focus()
@@ -665,7 +669,11 @@ Public Class frmNom_ManModificarPtu
             End Try
             ' Actualiza_datos shows its own error and does not rethrow, so the screen is cleared
             ' whether or not the update ran.
+            Dim decDiasG As Decimal = decDias
+            Dim decIngrG As Decimal = decIngr
             Proceso_cancelar()
+            decDias = decDiasG
+            decIngr = decIngrG
         End If
     End Sub
 
@@ -733,6 +741,7 @@ Public Class frmNom_ManModificarPtu
                         Call Exhibe_Imagen()
                     Catch Ex As Exception
                     End Try
+                    decSueDia = 0
                     Try
                         lblPue.Text = darEmp.GetString(17).Trim
                         strCvePue = lblPue.Text
@@ -823,6 +832,7 @@ Public Class frmNom_ManModificarPtu
         '  Lee y carga las claves en cuetión
         Try
             bolExisteEmp = False
+            strNomCom = ""
             strEmp = "SELECT * FROM NomEmp WHERE NomEmp_Cve = " & PreparaStr(strClave)
             cmdEmp = New SqlCommand(strEmp, cnnBDNomEmp)
             dapEmp.SelectCommand = New SqlCommand(strEmp, cnnBDNomEmp)
