@@ -95,7 +95,7 @@ Partial Public Class frmNom_ManParametros
 		Finally
 			cmdCnt.Dispose()
 			dapCnt.Dispose()
-			darCnt.Close()
+			If darCnt IsNot Nothing Then darCnt.Close()
 			cnnBDCnt.Close()
 			cnnBDCnt.Dispose()
 		End Try
@@ -124,7 +124,7 @@ Partial Public Class frmNom_ManParametros
 		Finally
 			cmdTipPol.Dispose()
 			dapTipPol.Dispose()
-			darTipPol.Close()
+			If darTipPol IsNot Nothing Then darTipPol.Close()
 			cnnBDCnt.Close()
 			cnnBDCnt.Dispose()
 		End Try
@@ -182,9 +182,9 @@ Partial Public Class frmNom_ManParametros
 				Case 2
 					ErrorProv.SetError(txtForLiq, "No existe el recibo de liquidación")
 				Case 3
-					ErrorProv.SetError(txtForCred, "No existe el formato de etiquetas")
+					ErrorProv.SetError(txtForEti, "No existe el formato de etiquetas")
 				Case 4
-					ErrorProv.SetError(txtForEti, "No existe el formato de credencial")
+					ErrorProv.SetError(txtForCred, "No existe el formato de credencial")
 				Case 5
 					ErrorProv.SetError(txtForTarj, "No existe el formato de tarejetón")
 				Case 6
@@ -356,7 +356,7 @@ Partial Public Class frmNom_ManParametros
 	End Sub
 	
 	Private Sub Validar_AltaConcEsp()
-		For intI = 1 To 6
+		For intI = 1 To 9
 			Select Case intI
 				Case Is = 1
 					strTip = "0"
@@ -500,6 +500,7 @@ Partial Public Class frmNom_ManParametros
                     Beep()
                     MessageBox.Show("La longitud es mayor de 100 caracteres.", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     txtUsuPac.Text = ""
+                    stmRuta.Close()
                     Exit Sub
                 End If
                 mFeRutSel = txtUsuPac.Text
@@ -554,6 +555,7 @@ Partial Public Class frmNom_ManParametros
             cnnBDNom.Open()
 
             FileOpen(1, strTxt, OpenMode.Input)
+            Try
             While Not EOF(1)
                 '*** Lee las lineas de la primera a la última
                 strLinea = LineInput(1)
@@ -598,11 +600,13 @@ Partial Public Class frmNom_ManParametros
 
 
             End While
+            Finally
             FileClose(1)
             cnnBDNomEmp.Close()
             cnnBDNomEmp.Dispose()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
+            End Try
             Beep()
             MessageBox.Show("Fin de actualización...", "Fin de proceso...", MessageBoxButtons.OK)
         End If
@@ -613,7 +617,7 @@ Partial Public Class frmNom_ManParametros
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch excep As Exception
-
+            MessageBox.Show(excep.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
         End Try
     End Sub
@@ -633,6 +637,7 @@ Partial Public Class frmNom_ManParametros
             End If
 
         Catch excep As Exception
+            MessageBox.Show(excep.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
