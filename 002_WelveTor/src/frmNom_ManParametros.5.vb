@@ -45,7 +45,6 @@ Partial Public Class frmNom_ManParametros
                     If Mid$(modVecNom, 2, 1) <> Mid$(strVecSeg, 2, 1) Then strMsg = strMsg + ", NoCla" + Mid$(modVecNom, 2, 1)
                     If Mid$(modVecNom, 3, 1) <> Mid$(strVecSeg, 3, 1) Then strMsg = strMsg + ", NoDep" + Mid$(modVecNom, 3, 1)
                     If Mid$(modVecNom, 4, 1) <> Mid$(strVecSeg, 4, 1) Then strMsg = strMsg + ", NoPue" + Mid$(modVecNom, 4, 1)
-                    If Mid$(modVecNom, 10, 1) <> Mid$(strVecSeg, 10, 1) Then strMsg = strMsg + ", CnxCnt" + Mid$(modVecNom, 10, 1)
                     If Mid$(modVecNom, 11, 1) <> Mid$(strVecSeg, 11, 1) Then strMsg = strMsg + ", BorNom" + Mid$(modVecNom, 11, 1)
                     ' Amounts are compared with the values held before editing and logged with
                     ' their new value. For example, 1234.5 is written as "1,234.50" and a
@@ -68,10 +67,10 @@ Partial Public Class frmNom_ManParametros
                     Call Registra_seguridad()
 
                     ' The form closes only after saving and logging both succeed. If any step
-                    ' throws, the form stays open and no message is shown.
+                    ' throws, the form stays open and the error message is shown.
                     Me.Close()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
             Case 4
                 Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -84,10 +83,10 @@ Partial Public Class frmNom_ManParametros
                 ' strDirSie is appended directly to the Program Files path, so it must carry its
                 ' own leading separator.
                 strPdf = strPF + strDirSie + "\Nomina"
-                ' The working directory is changed so regsvr32 can find the control by its bare
-                ' file name.
-                ChDir(strPdf)
                 Try
+                    ' The working directory is changed so regsvr32 can find the control by its bare
+                    ' file name.
+                    ChDir(strPdf)
                     proProc = New Process
                     proProc.StartInfo.FileName = "regsvr32.exe"
                     proProc.StartInfo.Arguments = "SF_ActiveXCtrlTimbrar_1.8.3.dll"
@@ -309,7 +308,7 @@ Partial Public Class frmNom_ManParametros
         If (Valida_Formato()) Then
             txtForLiq.Focus()
         Else
-            txtForLiq.Focus()
+            txtRecNom.Focus()
         End If
     End Sub
     Private Sub txtRecNom_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtRecNom.KeyDown
@@ -379,7 +378,7 @@ Partial Public Class frmNom_ManParametros
         If (Valida_Formato()) Then
             txtForCred.Focus()
         Else
-            txtTp.Focus()
+            txtForEti.Focus()
         End If
     End Sub
     Private Sub txtForEti_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtForEti.KeyDown
