@@ -144,7 +144,10 @@ Partial Public Class frmNom_ManParametros
         End Try
         ' Setting Text raises TextChanged again. A second pass yields the same text, so it does
         ' not loop. Empty or unconvertible text shows "0".
-        txtDiasMaxIncap.Text = Format(mDiasInc, "##0")
+        If txtDiasMaxIncap.Text <> Format(mDiasInc, "##0") Then
+            txtDiasMaxIncap.Text = Format(mDiasInc, "##0")
+            txtDiasMaxIncap.SelectionStart = txtDiasMaxIncap.Text.Length
+        End If
     End Sub
 
     Private Sub txtPtuImp_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPtuImp.LostFocus
@@ -447,6 +450,7 @@ Partial Public Class frmNom_ManParametros
             ' Outputs are cleared first so a failed lookup or an unknown bank number does not
             ' leave the previous bank's values in place.
             modNomBan = ""
+            lblBan.Text = ""
             modCveBanSat = ""
             bolExisteBan = False
             ' The connection string has to be set before every Open because the Finally block
@@ -484,6 +488,7 @@ Partial Public Class frmNom_ManParametros
                     ' from column 9. If the file is missing or unreadable, imgLogo becomes Nothing
                     ' and PicLogoBanco keeps the image it already had.
                     imgLogo = Image.FromFile(strPF & modPathDirSie & modPathDirLog & "\" & strBan.Trim)
+                    If PicLogoBanco.Image IsNot Nothing Then PicLogoBanco.Image.Dispose()
                     PicLogoBanco.Image = imgLogo
                 Catch ex As Exception
                     imgLogo = Nothing
@@ -494,12 +499,12 @@ Partial Public Class frmNom_ManParametros
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
         ' This runs after Finally even when no row matched, so modNomBan then takes whatever
-        ' lblBan was already showing, not the empty value set at the start.
+        ' lblBan is showing, which is empty when no row was read.
         modNomBan = lblBan.Text.Trim
     End Sub
 
