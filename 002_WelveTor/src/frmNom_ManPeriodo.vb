@@ -202,8 +202,9 @@ Partial Public Class frmNom_ManPeriodo
             End If
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            ' The error is shown and not rethrown, so the caller carries on as if the update ran.
-            MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ' The error is rethrown; Grabar_parametros shows it, so the caller does not carry on
+            ' as if the update ran.
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -225,6 +226,7 @@ Partial Public Class frmNom_ManPeriodo
             Beep()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            Throw
         Finally
             dapNom.Dispose()
         End Try
