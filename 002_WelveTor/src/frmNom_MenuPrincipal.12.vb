@@ -110,6 +110,7 @@ Partial Public Class frmNom_MenuPrincipal
                     Exit For
                 End If
             Next
+            strNomEmpXml = strNomEmpXml.Trim
         End If
     End Sub
     Private Sub Crear_SocMerc()
