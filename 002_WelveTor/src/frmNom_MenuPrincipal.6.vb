@@ -115,6 +115,7 @@ Partial Public Class frmNom_MenuPrincipal
 
 
         If PruebaConexion_BDSeg("", "", "") <> "" Then
+            frmMsgConecSql.Close()
             modAccesoAutorizado = False
             Me.Close()
             Exit Sub
@@ -355,22 +356,22 @@ Partial Public Class frmNom_MenuPrincipal
         If File.Exists(strPath) = False Then
             If strPF2 = "AMD64" Then
                 Try
-                    Kill(strPF & "\Nortec Software\Facturación\diCrPKI32.dll")
+                    Kill(strPF & "\Nortec Software\Nomina\diCrPKI32.dll")
                 Catch ex As Exception
 
                 End Try
                 Try
-                    Rename(strPF & "\Nortec Software\Facturación\diCrPKI64.dll", strPF & "\Nortec Software\Facturación\diCrPKI.dll")
+                    Rename(strPF & "\Nortec Software\Nomina\diCrPKI64.dll", strPF & "\Nortec Software\Nomina\diCrPKI.dll")
                 Catch ex As Exception
                 End Try
             Else
                 Try
-                    Kill(strPF & "\Nortec Software\Facturación\diCrPKI64.dll")
+                    Kill(strPF & "\Nortec Software\Nomina\diCrPKI64.dll")
                 Catch ex As Exception
 
                 End Try
                 Try
-                    Rename(strPF & "\Nortec Software\Facturación\diCrPKI32.dll", strPF & "\Nortec Software\Facturación\diCrPKI.dll")
+                    Rename(strPF & "\Nortec Software\Nomina\diCrPKI32.dll", strPF & "\Nortec Software\Nomina\diCrPKI.dll")
                 Catch ex As Exception
                 End Try
 
