@@ -44,7 +44,7 @@ Partial Public Class frmNom_MenuPrincipal
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDNomBan.Close()
             cnnBDNomBan.Dispose()
         End Try
@@ -135,9 +135,13 @@ Partial Public Class frmNom_MenuPrincipal
         ' Dibuja el Bitmap rotado.
         ReDim Preserve p_astPfDst(2)
         gCliente.DrawImage(bmFuente, p_astPfDst)
+        gCliente.Dispose()
+        bmFuente.Dispose()
 
         ' Muestra el Bitmap rotado.
+        Dim imgAnterior As Image = PicLogo.Image
         PicLogo.Image = bmNuevo
+        If imgAnterior IsNot Nothing AndAlso imgAnterior IsNot PicLogoF.Image Then imgAnterior.Dispose()
         ' After one full turn this timer stops itself, and Timer2 starts it again later.
         If intIr > 360 Then
             Timer1.Enabled = False
@@ -398,7 +402,7 @@ Partial Public Class frmNom_MenuPrincipal
             cnnBDOpe.Open()
             ' sp_password takes its arguments in the order old password, new password, login.
             strParametros = "EXEC sp_password @PswAnt, @PswNvo, @Usuario"
-            cmdParametros = New SqlCommand(strParametros, cnnBDSEG)
+            cmdParametros = New SqlCommand(strParametros, cnnBDOpe)
             cmdParametros.Parameters.AddWithValue("@PswAnt", modPswSql)
             cmdParametros.Parameters.AddWithValue("@PswNvo", modPswSqlNew)
             cmdParametros.Parameters.AddWithValue("@Usuario", modSa)
@@ -538,7 +542,7 @@ Partial Public Class frmNom_MenuPrincipal
         Finally
             cmdCiudades.Dispose()
             dapCiudades.Dispose()
-            darCiudades.Close()
+            If darCiudades IsNot Nothing Then darCiudades.Close()
             cnnBDNomCiu.Close()
             cnnBDNomCiu.Dispose()
         End Try
