@@ -606,19 +606,19 @@ Public Class frmNom_AltaTabAplCon
                 Else
                     Beep()
                     ErrorProv.SetError(txtTip, "Debe asignar un tipo de Ingreso/Egreso")
-                    txtCon.Focus()
+                    txtTip.Focus()
                     Exit Sub
                 End If
             Else
                 Beep()
                 ErrorProv.SetError(txtDep, "Debe asignar un Departamento")
-                txtCon.Focus()
+                txtDep.Focus()
                 Exit Sub
             End If
         Else    '%%% Inicializamos 5 de Abril de 2008
             Beep()
             ErrorProv.SetError(txtCla, "Debe asignar una Clasificación contable")
-            txtCon.Focus()
+            txtCla.Focus()
             Exit Sub
             '%%% Finalizamos
         End If
@@ -1838,7 +1838,7 @@ Public Class frmNom_AltaTabAplCon
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
