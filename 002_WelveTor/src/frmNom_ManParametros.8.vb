@@ -372,8 +372,7 @@ Partial Public Class frmNom_ManParametros
 
     ''' <summary>
     ''' Runs the SQL text held in strDatos as a single non-query command. strDatos must be set and
-    ''' cnnBDNom must exist before the call. Errors are shown in a message box and are not rethrown,
-    ''' so the caller cannot tell whether the update succeeded.
+    ''' cnnBDNom must exist before the call. Errors are rethrown to the caller.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -385,9 +384,7 @@ Partial Public Class frmNom_ManParametros
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            ' Inside a Catch block the VB Err object reflects the caught exception, so its number
-            ' and description match ex.
-            MessageBox.Show("Error al actualizar datos:" + Err.Number.ToString + " " + Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             ' The command can still be Nothing if Open failed before it was created. The field
             ' keeps its reference after Dispose, so this test passes again on later calls.
