@@ -536,10 +536,9 @@ Partial Public Class frmNom_ManParametros
             Actualiza_datos()
             Beep()
         Catch ex As Exception
-            ' The error is shown and not rethrown. The shared variables already hold the new
-            ' values even when the row was not updated.
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, _
-                                        MessageBoxIcon.Error)
+            ' The error is rethrown, and the caller shows it without logging or closing. The shared
+            ' variables already hold the new values even when the row was not updated.
+            Throw
         Finally
             ' dapNom is disposed whether the update succeeded or failed.
             dapNom.Dispose()
