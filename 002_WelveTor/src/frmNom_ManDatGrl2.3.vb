@@ -408,7 +408,7 @@ Partial Public Class frmNom_ManDatGrl2
 
     ''' <summary>
     ''' Runs whatever statement is in strDatos, which must be built before this is called. No result
-    ''' or row count is checked, and failures are only shown in a message box.
+    ''' or row count is checked, and failures are rethrown to the caller.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -419,9 +419,7 @@ Partial Public Class frmNom_ManDatGrl2
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
-            ' Err.Number and Err.Description carry the same exception caught here, reported
-            ' through the Visual Basic Err object.
-            MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
