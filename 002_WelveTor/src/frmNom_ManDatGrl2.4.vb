@@ -119,9 +119,10 @@ Partial Public Class frmNom_ManDatGrl2
             Beep()
 
         Catch ex As Exception
-            ' The exception is not rethrown, so a failed save only shows a message and the caller
-            ' cannot tell it failed.
+            ' The exception is shown and rethrown, so the caller neither logs nor closes after a
+            ' failed save.
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             ' The adapter is disposed whether the update succeeded or failed.
             dapPrm.Dispose()
