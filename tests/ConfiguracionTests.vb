@@ -223,14 +223,20 @@ Public Class ConfiguracionTests
         Dim m As frmNom_MenuPrincipal = Sesion()
         Dim intAnt As Object = Escalar(BDNom, "SELECT NomFol_07 FROM NomFol WHERE NomFol_Cve = '0001'")
         Dim intOtro As Object = Escalar(BDNom, "SELECT NomFol_08 FROM NomFol WHERE NomFol_Cve = '0001'")
+        Dim intLog As Integer = Bitacora("Modificación: Parámetros")
         Try
             AbrirL(Of frmNom_ManFolios)(Sub() m.mnuManFolios.PerformClick(),
                                        Sub(f)
+                                           ' A folio the update rejects keeps the form open and logs nothing.
+                                           f.txtFol07.Text = "43x1"
+                                           Pulsar(f.tbaPrincipal, 2)
+                                           Assert.Equal(DialogResult.None, f.DialogResult)
                                            f.txtFol07.Text = "4321"
                                            Pulsar(f.tbaPrincipal, 2)
                                        End Sub)
             Assert.Equal(4321, CInt(Escalar(BDNom, "SELECT NomFol_07 FROM NomFol WHERE NomFol_Cve = '0001'")))
             Assert.Equal(intOtro, Escalar(BDNom, "SELECT NomFol_08 FROM NomFol WHERE NomFol_Cve = '0001'"))
+            Assert.Equal(intLog + 1, Bitacora("Modificación: Parámetros"))
         Finally
             Ejecutar(BDNom, "UPDATE NomFol SET NomFol_07 = @p0 WHERE NomFol_Cve = '0001'", intAnt)
         End Try
