@@ -315,14 +315,19 @@ Public Class TablasConceptosTests
         Assert.Equal(2, t.Rows.Count)
         Assert.Equal({"912", "0", "81", "6100 0001"}, {"Dep", "Tip", "Pos", "Cnt"}.Select(Function(c) CStr(t.Rows(0)("NomTac_" & c)).Trim()).ToArray())
         Assert.Equal("6100 0002 0001", CStr(t.Rows(1)("NomTac_Cnt")).Trim())
+        ' A mapping whose department and concept no longer exist follows the one above in the report.
+        Insertar(BDNom, "NomTac", "NomTac_Cla", "912", "NomTac_Dep", "9Z9", "NomTac_Tip", "1", "NomTac_Pos", "8Z", "NomTac_Cnt", "6100 0001")
         Dim rpt As ReportDocument = Nothing
         Ventana(Of frmNom_ConsultarTabAplCon)(Sub() m.mnuRepTabAplCon.PerformClick(),
             Sub(f) rpt = Reporte(Sub() Pulsar(f.tbaPrincipal, 2)))
         Assert.Equal("cyrTabAplCon", rpt.ReportName())
         Dim r As DataRow = rpt.DataSourceTable.Select("aCla = '912' AND aTip = '0'").Single()
         Assert.Equal({"PRUEBA NomCla", "PRUEBA NomDep", "SUELDO PRUEBA", "SUELDOS"}, {"aDcla", "aDdep", "aDpos", "aDcnt"}.Select(Function(c) CStr(r(c)).Trim()).ToArray())
-        r = rpt.DataSourceTable.Select("aCla = '912' AND aTip = '1'").Single()
+        r = rpt.DataSourceTable.Select("aCla = '912' AND aDep = '912' AND aTip = '1'").Single()
         Assert.Equal({"DESCUENTO PRUEBA", "ASIMILADOS"}, {"aDpos", "aDcnt"}.Select(Function(c) CStr(r(c)).Trim()).ToArray())
+        ' It shows them blank, not the descriptions of the row above.
+        r = rpt.DataSourceTable.Select("aDep = '9Z9'").Single()
+        Assert.Equal({"", ""}, {"aDdep", "aDpos"}.Select(Function(c) CStr(r(c)).Trim()).ToArray())
     End Sub
 
     <Fact>
