@@ -537,7 +537,7 @@ Partial Public Class frmNom_GenerarNomina
 
                     dr1.Item("aImp") = decTotal
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
