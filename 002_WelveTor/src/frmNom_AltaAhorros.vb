@@ -900,6 +900,7 @@ Public Class frmNom_AltaAhorros
                         Exhibe_Imagen()
                     Catch ex As Exception
                     End Try
+                    decSueDia = 0
                     Try
                         lblPue.Text = darEmp.GetString(17).Trim
                         strCvePue = lblPue.Text
@@ -1120,7 +1121,7 @@ Public Class frmNom_AltaAhorros
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdFol.Dispose() :        dapFol.Dispose()
-            darFol.Close()
+            If Not darFol Is Nothing Then darFol.Close()
             cnnBDNomFol.Close() :        cnnBDNomFol.Dispose()
         End Try
     End Sub
