@@ -831,6 +831,7 @@ Public Class frmNom_AltaPrestamos
                     Catch ex As Exception
                     End Try
                     'Puesto
+                    decSueDia = 0
                     Try
                         lblPue.Text = darEmp.GetString(17).Trim
                         strCvePue = lblPue.Text
@@ -1073,7 +1074,7 @@ Public Class frmNom_AltaPrestamos
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
-            darFol.Close()
+            If Not darFol Is Nothing Then darFol.Close()
             cnnBDNomFol.Close()
             cnnBDNomFol.Dispose()
         End Try
