@@ -30,7 +30,7 @@ Partial Public Class frmNom_ManCrearArchTransf
         For intI = 0 To davPag.Count - 1
             Try
                 dr1 = dasPag.Tables("tabPag").Rows(intI)
-                ' Any error for one employee is swallowed so the loop goes on to the next row.
+                ' Any error for one employee is shown, and the loop goes on to the next row.
                 ' That row keeps whatever fields were set before the failure.
                 Try
                     strClave = dr1("aCve")
@@ -80,6 +80,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                     End If
                     dr1("aImp") = decTotal
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
@@ -279,6 +280,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                         End Try
                         dr1("aNomc") = strNomCom.Trim
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message.ToString)
                     End Try
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
@@ -308,6 +310,9 @@ Partial Public Class frmNom_ManCrearArchTransf
     Private Sub Leer_Emp()
         Try
             bolExisteEmp = False
+            strNom = ""
+            strPat = ""
+            strMat = ""
             strEmp = "SELECT * FROM NomEmp WHERE NomEmp_Cve = " & PreparaStr(strClave)
             cmdEmp = New SqlCommand(strEmp, cnnBDNomEmp)
             dapEmp.SelectCommand = New SqlCommand(strEmp, cnnBDNomEmp)
