@@ -35,9 +35,10 @@ Partial Public Class frmNom_GenerarNomina
             End Try
 
 
-            ' File number 1 is used by every Print and PrintLine below and is released only by
-            ' FileClose at the end.
+            ' File number 1 is used by every Print and PrintLine below and is released by
+            ' FileClose in the Finally at the end.
             FileOpen(1, strArch, OpenMode.Output)
+            Try
 
 
             ' StrDup raises an error for a negative count, so the trimmed client number must be 12
@@ -121,7 +122,7 @@ Partial Public Class frmNom_GenerarNomina
                 ' the part into 0.
                 decDeb = CType(cmdSum.ExecuteScalar, Decimal)
 
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decDeb = 0
             End Try
 
@@ -133,7 +134,7 @@ Partial Public Class frmNom_GenerarNomina
 
                 decHab = CType(cmdSum.ExecuteScalar, Decimal)
 
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decHab = 0
             End Try
 
@@ -144,7 +145,7 @@ Partial Public Class frmNom_GenerarNomina
 
                 decSub = CType(cmdSum.ExecuteScalar, Decimal)
 
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decSub = 0
             End Try
 
@@ -221,6 +222,7 @@ Partial Public Class frmNom_GenerarNomina
 
             PrintLine(1)
 
+            intTotEmp = davPag.Count
             For intI = 0 To davPag.Count - 1
 
                 Call Me.PBar1.PerformStep()
@@ -238,7 +240,7 @@ Partial Public Class frmNom_GenerarNomina
 
                     Try
                         ' A null or unreadable account becomes an empty string, which is then
-                        ' written as 20 zeros.
+                        ' written as 20 zeros unless the row is skipped.
                         strCtaBan = CType(dr1.Item("aCtaBan"), String)
                     Catch ex As Exception
                         strCtaBan = ""
@@ -248,6 +250,7 @@ Partial Public Class frmNom_GenerarNomina
 
                     If Len(strCtaBan) = 0 AndAlso Mid(modVecNom, 17, 1) = "1" Then
                         bolGrabar = False
+                        intTotEmp = intTotEmp - 1
                     End If
 
                     Try
@@ -304,6 +307,7 @@ Partial Public Class frmNom_GenerarNomina
 
                     strLinea = "" ''Detalle de Según Servicio
 
+                    If bolGrabar Then
                     Try
 
 
@@ -335,6 +339,7 @@ Partial Public Class frmNom_GenerarNomina
 
 
                     End Try
+                    End If
 
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
@@ -342,8 +347,9 @@ Partial Public Class frmNom_GenerarNomina
 
             Next
 
-            ' The movement count is the number of payment rows, e.g. 37 becomes "000037".
-            strTot = davPag.Count.ToString
+            ' The movement count is the number of payment rows less those skipped for lacking an
+            ' account, e.g. 37 becomes "000037".
+            strTot = intTotEmp.ToString
             strTot = StrDup(6 - Len(strTot.Trim), "0") & strTot.Trim
 
 
@@ -371,7 +377,10 @@ Partial Public Class frmNom_GenerarNomina
             End Try
 
             PrintLine(1)
-            FileClose(1)
+            Finally
+                FileClose(1)
+                cnnBDNom.Close()
+            End Try
 
             Me.PBar1.Visible = False
 
