@@ -62,7 +62,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
         Finally
             cmdPat.Dispose()
             dapPat.Dispose()
-            darPat.Close()
+            If darPat IsNot Nothing Then darPat.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
