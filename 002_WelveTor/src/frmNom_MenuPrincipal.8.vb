@@ -613,9 +613,13 @@ Partial Public Class frmNom_MenuPrincipal
                     Catch ex As Exception
                         mintCondPago = 0
                     End Try
-                    ' Has no Try of its own. The stored index must be within cmbCondPago's item
-                    ' count; otherwise the read stops here and goes to the outer handler.
-                    cmbCondPago.SelectedIndex = CInt(mintCondPago)
+                    ' An out-of-range stored index falls back to item 0, so the remaining
+                    ' fields are still read.
+                    Try
+                        cmbCondPago.SelectedIndex = CInt(mintCondPago)
+                    Catch ex As Exception
+                        cmbCondPago.SelectedIndex = 0
+                    End Try
 
                     mCondPag = cmbCondPago.SelectedItem
                     Try
@@ -770,7 +774,7 @@ Partial Public Class frmNom_MenuPrincipal
             ' call.
             cmdNom.Dispose()
             dapNom.Dispose()
-            darNom.Close()
+            If darNom IsNot Nothing Then darNom.Close()
 
             cnnBDNom.Close()
             cnnBDNom.Dispose()
