@@ -469,9 +469,9 @@ Partial Public Class frmNom_AltaEmpleados
         Catch Excep As Exception
             MessageBox.Show(Excep.Message.ToString)
         Finally
-            cmdCiu.Dispose()
+            If cmdCiu IsNot Nothing Then cmdCiu.Dispose()
             dapCiu.Dispose()
-            darCiu.Close()
+            If darCiu IsNot Nothing Then darCiu.Close()
             cnnBDNomCiu.Close()
             cnnBDNomCiu.Dispose()
         End Try
