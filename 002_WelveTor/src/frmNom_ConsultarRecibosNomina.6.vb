@@ -123,10 +123,10 @@ Partial Public Class frmNom_ConsultarRecibosNomina
     End Sub
 
     Private Sub Calcular_DiasTrab()
-        Dim exc As System.Exception
+        Dim exc As InvalidCastException
         strSum = "SELECT aCan FROM vwNom WHERE aFolNom = " & PreparaStr(txtCve.Text) & " and aEmp = " & PreparaStr(strClave) & " and aTip = " & PreparaStr(strTipD) & " AND aPos = " & PreparaStr(strPosD)
-        ' cnnBDNomEmp2 is not opened here. It must already be open, or the command fails and the
-        ' quantity silently becomes 0.
+        ' cnnBDNomEmp2 is not opened here. It must already be open; a failed command is raised to
+        ' the caller.
         cmdSum = New SqlCommand(strSum, cnnBDNomEmp2)
         Try
             ' ExecuteScalar returns only the first column of the first matching row, so one aCan
