@@ -59,6 +59,53 @@ Public Class BancosTests
         End Try
     End Sub
 
+    ''' <summary>With "No grabar en archivo TEF empleados sin cta bancaria" on (and generation allowed without accounts), 13002 (no account) gets no
+    ''' line, from Pagos masivos (where the layout has it) and from Generar nómina, and the file's count leaves it out: Banamex C (00),
+    ''' Regiomontano (06) header and Santander (04) trailer.</summary>
+    <Theory>
+    <InlineData("50", "00", True, "1000000004444", "21001", "30001000000000000651898030000000000123456789013001", "4001000001")>
+    <InlineData("51", "06", True, """H""|""00001""", """D"",""1"",""0870"",""000123456789"",""6518.98"",""001234567890"",""13001""")>
+    <InlineData("52", "04", False, "100001E", "20000213001  CICLO", "300003000010000000000944349")>
+    Public Sub ArchivoDelBanco_EmpleadoSinCuenta_NoSeGraba(num As String, ban As String, pagosMasivos As Boolean, ParamArray lineas() As String)
+        Dim m As frmNom_MenuPrincipal = CicloNominaTests.Inicio()
+        If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomBan WHERE NomBan_Num = @p0", num)) = 0 Then
+            Insertar(BDNom, "NomBan", "NomBan_Num", num, "NomBan_Nom", "BANCO " & num, "NomBan_CtaBco", "0123456789", "NomBan_For", "0", "NomBan_Ban", ban,
+                     "NomBan_NumCli", "4444", "NomBan_NumSuc", "0870", "NomBan_SatCveBco", "002", "NomBan_EmiNom", "54321", "NomBan_Consec", 1)
+        End If
+        Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_Ban = @p0 WHERE NomPrm_Cve = '0001'", num)
+        Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_CtaBan = NULL WHERE NomEmp_Cve = '13002'")
+        Dim vec As String = modVecNom, arch As String = ""
+        modCveBan = num : modCveBanSat = "002" : Mid(modVecNom, 12, 1) = "1" : Mid(modVecNom, 17, 1) = "1"
+        modPathBan = Mid(CurDir(), 1, 2) & "\TrfBan\NominaTef\"
+        Try
+            If pagosMasivos Then
+                CicloNominaTests.PreNominaCalculada("000441" & num)
+                Ejecutar(BDNom, "UPDATE NomPno SET NomPno_Sta = '1' WHERE NomPno_Fol = @p0", "000441" & num)
+                Ejecutar(BDNom, "UPDATE NomNom SET NomNom_Sta = '1' WHERE NomNom_FolNom = @p0", "000441" & num)
+                CicloNominaTests.AbrirCargada(Of frmNom_ManCrearArchTransf)(Sub() m.mnuManCreArchTrf.PerformClick(),
+                                                                            Sub(f)
+                                                                                f.txtCve.Text = "000441" & num
+                                                                                arch = f.txtArch.Text
+                                                                                Pulsar(f.tbaPrincipal, 2)
+                                                                            End Sub)
+                Comparar(modPathBan & arch & ".txt", lineas)
+            End If
+            CicloNominaTests.PreNominaCalculada("000440" & num)
+            CicloNominaTests.AbrirCargada(Of frmNom_GenerarNomina)(Sub() m.mnuGenNom.PerformClick(),
+                                                                   Sub(f)
+                                                                       f.txtCve.Text = "000440" & num
+                                                                       arch = f.txtArch.Text
+                                                                       Respuestas.Enqueue("Yes")
+                                                                       Pulsar(f.tbaPrincipal, 8)
+                                                                   End Sub)
+            Comparar(modPathBan & arch & ".txt", lineas)
+        Finally
+            modVecNom = vec
+            Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_CtaBan = '2234567890' WHERE NomEmp_Cve = '13002'")
+            Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_Ban = '13' WHERE NomPrm_Cve = '0001'")
+        End Try
+    End Sub
+
     Private Shared Sub Comparar(arch As String, lineas() As String)
         Dim hay() As String = File.ReadAllLines(arch)
         Assert.Equal(lineas.Length, hay.Length)
