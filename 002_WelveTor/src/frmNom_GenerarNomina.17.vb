@@ -305,8 +305,7 @@ Partial Public Class frmNom_GenerarNomina
                 strNum = intNum.ToString & StrDup(7 - Len(intNum.ToString), " ")
                 Call Calcular_DecImp()
                 ' The amount is added before the skip check below, so the trailer total includes
-                ' rows left out for having no account. The trailer count at intTotEmp likewise
-                ' counts every row in the view.
+                ' rows left out for having no account.
                 decTot += decImp
 
                 strImp = Math.Round(decImp, 2).ToString.Trim
@@ -407,7 +406,7 @@ Partial Public Class frmNom_GenerarNomina
         strLinea = ""
         strLinea = strLinea & "3"
         strLinea = strLinea & StrDup(5 - Len(strConsec), "0") & strConsec
-        intTotEmp = davPag.Count
+        intTotEmp = intConsec - 2
         strTotEmp = intTotEmp.ToString
         strTotEmp = StrDup(5 - Len(strTotEmp), "0") & strTotEmp
         strLinea = strLinea & strTotEmp
