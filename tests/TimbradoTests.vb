@@ -30,6 +30,30 @@ Public Class TimbradoTests
     End Sub
 
     <Fact>
+    Public Sub GenerarNomina_HorasExtraDoblesYTriples_RepartenElImporte()
+        Dim m As frmNom_MenuPrincipal = Preparado("00042003")
+        If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomCon WHERE NomCon_Cve = '0' AND NomCon_Pos = '03'")) = 0 Then
+            Insertar(BDNom, "NomCon", "NomCon_Cve", "0", "NomCon_Pos", "03", "NomCon_Cid", "003", "NomCon_Des", "HORAS EXTRA", "NomCon_Uni", "1", "NomCon_Sue", "0", "NomCon_Hab", "0",
+                     "NomCon_Fac", 1D, "NomCon_Vec", New String("0"c, 100), "NomCon_Tip", "0", "NomCon_SatTipPerDed", "019")
+        End If
+        ' 12 hours at 62.50 an hour: 9 double (1125.00) and 3 triple (562.50).
+        Insertar(BDNom, "NomNom", "NomNom_Fec1", #3/1/2026#, "NomNom_Fec2", #3/15/2026#, "NomNom_Emp", "13001", "NomNom_Pag", "1", "NomNom_Cla", "131", "NomNom_Dep", "131",
+                 "NomNom_Pue", "131", "NomNom_Tip", "0", "NomNom_Pos", "03", "NomNom_Can", 12D, "NomNom_Uni", "HORAS", "NomNom_Unit", 140.625D, "NomNom_Sta", "0",
+                 "NomNom_Ncon", "HORAS EXTRA", "NomNom_FolNom", "00042003", "NomNom_Ext", 1687.5D, "NomNom_Exe", 0D, "NomNom_Mes", "03", "NomNom_SalInt", 522.6D)
+        CicloNominaTests.AbrirCargada(Of frmNom_GenerarNomina)(Sub() m.mnuGenNom.PerformClick(),
+                                                               Sub(f)
+                                                                   f.txtCve.Text = "00042003"
+                                                                   f.txtArch.Text = "San00042003"
+                                                                   Respuestas.Enqueue("Yes")
+                                                                   Pulsar(f.tbaPrincipal, 8)
+                                                               End Sub)
+        Assert.True(Ultimo("TIMBRADO EXITOSO"))
+        Dim cfdi As XElement = XElement.Load(mPathCfd.Replace("\", "/") & "13001 15-03-2026 ANA CICLO UNO.xml")
+        Dim horas = cfdi.Descendants().Where(Function(e) e.Name.LocalName = "HorasExtra").ToArray()
+        Assert.Equal({"01|9|3|1125.00", "02|3|1|562.50"}, horas.Select(Function(h) String.Join("|", {"TipoHoras", "HorasExtra", "Dias", "ImportePagado"}.Select(Function(a) h.Attribute(a).Value))).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub GenerarNomina_SinClaveSatDelBanco_NoGenera()
         Dim m As frmNom_MenuPrincipal = Preparado("00042004")
         Ejecutar(BDNom, "UPDATE NomBan SET NomBan_SatCveBco = '' WHERE NomBan_Num = '13'")
