@@ -143,6 +143,7 @@ Partial Public Class frmNom_ManCrearArchTransf
     ''' </summary>
     Private Sub Leer_IngEgr()
         Try
+            decTot = 0
             strIngEgr = "SELECT * FROM vwImp WHERE aFolNom = " & PreparaStr(strCveFol) & " AND aTip = " & PreparaStr(strCveTip) & " AND aEmp = " & PreparaStr(strCveEmp)
             cmdIngEgr = New SqlCommand(strIngEgr, cnnBDIngEgr)
             dapIngEgr.SelectCommand = New SqlCommand(strIngEgr, cnnBDIngEgr)
@@ -310,9 +311,7 @@ Partial Public Class frmNom_ManCrearArchTransf
     Private Sub Leer_Emp()
         Try
             bolExisteEmp = False
-            strNom = ""
-            strPat = ""
-            strMat = ""
+            strNom = "" : strPat = "" : strMat = "" : strCta = ""
             strEmp = "SELECT * FROM NomEmp WHERE NomEmp_Cve = " & PreparaStr(strClave)
             cmdEmp = New SqlCommand(strEmp, cnnBDNomEmp)
             dapEmp.SelectCommand = New SqlCommand(strEmp, cnnBDNomEmp)
