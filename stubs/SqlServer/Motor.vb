@@ -148,7 +148,12 @@ Public Class Motor
                 m = Regex.Match(c, "CHECKIDENT\s*\(\s*(?:" & ChrW(1) & "(\d+)" & ChrW(2) & "|`?([\w.]+)`?)\s*(,\s*RESEED\s*(,\s*(\d+))?)?", RO)
                 If m.Success Then
                     Dim t = Regex.Replace(If(m.Groups(1).Success, p.Lits(CInt(m.Groups(1).Value)), m.Groups(2).Value), "^dbo\.", "", RegexOptions.IgnoreCase)
-                    Ejecutar("ALTER TABLE `" & t & "` AUTO_INCREMENT = " & (If(m.Groups(5).Success, CLng(m.Groups(5).Value), 0) + 1), Nothing)
+                    ' As SQL Server: a table that has had no row since it was made or truncated (its counter still at 1) takes the new
+                    ' value itself as its next identity, any other the value plus the increment. MariaDB has no identity 0: 1 is its least.
+                    Dim n = If(m.Groups(5).Success, CLng(m.Groups(5).Value), 0)
+                    Dim ai = Ejecutar("SELECT AUTO_INCREMENT FROM information_schema.TABLES WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = @t", New Dictionary(Of String, Object) From {{"t", t.ToLowerInvariant()}})
+                    If ai(0).Filas.Count > 0 AndAlso CLng(If(ai(0).Filas(0)(0), 1L)) > 1 Then n += 1
+                    Ejecutar("ALTER TABLE `" & t & "` AUTO_INCREMENT = " & Math.Max(n, 1), Nothing)
                 End If
                 outs.Add(New Resultado With {.EnProc = enProc}) : Return
             Case "BEGIN", "COMMIT", "ROLLBACK"
