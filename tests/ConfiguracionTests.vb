@@ -393,7 +393,7 @@ Public Class ConfiguracionTests
     End Sub
 
     '''<summary>
-    ''' A company database of its own for the annual close (bdAnt, named as the close expects), with one employee's year:
+    ''' A company database of its own for the annual close (bdAnt, named as the close expects), with the year of one employee hired in 2020:
     ''' 100,000 of income in concept 01 (flagged for ISPT), 12,000 of ISPT withheld and the annual table 12 (1,000 plus
     ''' 10%); no files of either year left in modPathBD\Nom (the stand-in's data folder); and Module1 as the start and the
     ''' login leave it.
@@ -405,7 +405,7 @@ Public Class ConfiguracionTests
         Assert.Equal("False", New dllActualizaBDNom.ClaActBDNom().AutVerNom(Cnn(BDCnt), Cnn(bdAnt)))
         Ejecutar(bdAnt, "UPDATE NomPrm SET NomPrm_Per = '12', NomPrm_Ispt = '20' WHERE NomPrm_Cve = '0001'")
         Insertar(bdAnt, "NomPue", "NomPue_Cve", "910", "NomPue_Des", "PUESTO DEL CIERRE")
-        Insertar(bdAnt, "NomEmp", "NomEmp_Cve", "91001", "NomEmp_Nom", "EMPLEADO CIERRE", "NomEmp_StaBaj", "0")
+        Insertar(bdAnt, "NomEmp", "NomEmp_Cve", "91001", "NomEmp_Nom", "EMPLEADO CIERRE", "NomEmp_StaBaj", "0", "NomEmp_FecIng", #1/2/2020#)
         Insertar(bdAnt, "NomCon", "NomCon_Cve", "0", "NomCon_Pos", "01", "NomCon_Des", "SUELDO", "NomCon_Vec", New String("0"c, 100))
         Insertar(bdAnt, "NomCon", "NomCon_Cve", "1", "NomCon_Pos", "20", "NomCon_Des", "ISPT", "NomCon_Vec", "1" & New String("0"c, 99))
         Insertar(bdAnt, "NomTab", "NomTab_Cve", "1201", "NomTab_Inf", 0.01D, "NomTab_Sup", 9999999D, "NomTab_Fij", 1000D, "NomTab_Por", 10D)
@@ -457,6 +457,28 @@ Public Class ConfiguracionTests
             AbrirL(Of frmNom_ManCierreAnual)(Sub() m.mnuCieAnu.PerformClick(), Sub(f) Pulsar(f.tbaPrincipal, 3))
             Assert.True(Ultimo("La Base de Datos " & bdNva & ", ya existe"))
             Assert.Equal(0, mCieAnu)
+        Finally
+            Directory.SetCurrentDirectory(dirAnt)
+            Ejecutar("BDSeg", "UPDATE SegAnos SET SegAnos_VectorAnos = @p0 WHERE SegAnos_Clave = '0001'", strVec)
+            Sesion()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CierreAnual_EmpleadoDeBaja_QuedaSinIsptAFavor()
+        Dim m As frmNom_MenuPrincipal = Sesion()
+        Dim bdAnt As String = "BDNom_000012_2026", bdNva As String = PrepararCierre(bdAnt)
+        Dim strVec As String = CStr(Escalar("BDSeg", "SELECT SegAnos_VectorAnos FROM SegAnos WHERE SegAnos_Clave = '0001'"))
+        Dim dirAnt As String = Directory.GetCurrentDirectory()
+        Ejecutar(bdAnt, "UPDATE NomEmp SET NomEmp_StaBaj = '1' WHERE NomEmp_Cve = '91001'")
+        Try
+            Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
+            AbrirL(Of frmNom_ManCierreAnual)(Sub() m.mnuCieAnu.PerformClick(), Sub(f) Pulsar(f.tbaPrincipal, 3))
+            Assert.Equal(1, mCieAnu)
+            For Each bd As String In {bdAnt, bdNva}
+                Assert.Equal(0D, CDec(Escalar(bd, "SELECT NomEmp_IsptFavor FROM NomEmp WHERE NomEmp_Cve = '91001'")))
+                Assert.Equal(0D, CDec(Escalar(bd, "SELECT NomEmp_IsptSaldo FROM NomEmp WHERE NomEmp_Cve = '91001'")))
+            Next
         Finally
             Directory.SetCurrentDirectory(dirAnt)
             Ejecutar("BDSeg", "UPDATE SegAnos SET SegAnos_VectorAnos = @p0 WHERE SegAnos_Clave = '0001'", strVec)
