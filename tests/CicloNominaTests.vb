@@ -120,6 +120,15 @@ Public Class CicloNominaTests
             Assert.Equal({"""H"",""00001313"",""000123456789"",""00002"",""9443.49""",
                           """D"",""1"","""",""000123456789"",""6518.98"",""001234567890"",""13001""",
                           """D"",""2"","""",""000123456789"",""2924.51"",""002234567890"",""13002"""}, lineas)
+            ' An employee with no deductions in the folio is paid his whole income.
+            Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_FolNom = '13000008' AND NomNom_Emp = '13002' AND NomNom_Tip = '1'")
+            AbrirCargada(Of frmNom_ManCrearArchTransf)(Sub() m.mnuManCreArchTrf.PerformClick(),
+                                                       Sub(f)
+                                                           f.txtCve.Text = "13000008"
+                                                           f.txtArch.Text = "Reg13000008"
+                                                           Pulsar(f.tbaPrincipal, 2)
+                                                       End Sub)
+            Assert.Contains(""",""3000.00"",""", File.ReadAllLines(modPathBan & "Reg13000008.txt")(2))
         Finally
             Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_Ban = '13' WHERE NomPrm_Cve = '0001'")
         End Try
