@@ -101,7 +101,7 @@ Partial Public Class frmNom_GenerarNomina
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -234,7 +234,7 @@ Partial Public Class frmNom_GenerarNomina
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDNomBan.Close()
             cnnBDNomBan.Dispose()
         End Try
