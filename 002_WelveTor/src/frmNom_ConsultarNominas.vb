@@ -937,7 +937,7 @@ Public Class frmNom_ConsultarNominas
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -1035,7 +1035,7 @@ Public Class frmNom_ConsultarNominas
                     Borrar_Tabla()
                     strNom = "TRUNCATE TABLE NomCd2 "
                     Borrar_Tabla()
-                    strNom = "DBCC CHECKIDENT(NomCd2,RESEED,0)"
+                    strNom = "DBCC CHECKIDENT(NomCd2,RESEED,1)"
                     Borrar_Tabla()
                     cnnBDNom.Close()
                     cnnBDNom.Dispose()
