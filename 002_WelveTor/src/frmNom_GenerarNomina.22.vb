@@ -88,7 +88,7 @@ Partial Public Class frmNom_GenerarNomina
 
         If Respuesta = MsgBoxResult.Yes Then
             strNom = "TRUNCATE TABLE NomTim "
-            strTabla = "DBCC CHECKIDENT(NomTim,RESEED,0)"
+            strTabla = "DBCC CHECKIDENT(NomTim,RESEED,1)"
 
             ' The TRUNCATE runs first, then the CHECKIDENT through Inicializar_consecutivo. Each
             ' one opens and closes its own connection.
