@@ -134,6 +134,23 @@ Public Class CicloNominaTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CrearArchTransf_ConsultarSinCarpetaDeArchivos_AvisaQueNoExiste()
+        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim dir As String = Mid(CurDir(), 1, 2) & "/TrfBan/NominaTef", aparte As String = dir & "_aparte"
+        If Directory.Exists(dir) Then Directory.Move(dir, aparte) ' as before the first file is made
+        Try
+            AbrirCargada(Of frmNom_ManCrearArchTransf)(Sub() m.mnuManCreArchTrf.PerformClick(),
+                                                       Sub(f)
+                                                           f.txtArch.Text = "Bmx01032026"
+                                                           Pulsar(f.tbaPrincipal, 4)
+                                                       End Sub)
+            Assert.True(Ultimo("No existe el reporte..Bmx01032026.txt"))
+        Finally
+            If Directory.Exists(aparte) Then Directory.Move(aparte, dir)
+        End Try
+    End Sub
+
     ''' <summary>Session on the prepared company; Entorno fills "NomPrm_MesOpe", which is no column: the month is NomPrm_Per.</summary>
     Friend Shared Function Inicio() As frmNom_MenuPrincipal
         Preparar()
