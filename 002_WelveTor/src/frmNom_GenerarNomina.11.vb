@@ -214,6 +214,7 @@ Partial Public Class frmNom_GenerarNomina
             strNom = ""
             strPat = ""
             strMat = ""
+            mCtaBanEmp = ""
             strEmp = "SELECT * FROM NomEmp WHERE NomEmp_Cve = @Cve"
             cmdEmp = New SqlClient.SqlCommand(strEmp, cnnBDNomEmp)
             cmdEmp.Parameters.AddWithValue("@Cve", strCveEmp)
@@ -558,7 +559,7 @@ Partial Public Class frmNom_GenerarNomina
         Finally
             cmdCatSat.Dispose()
             dapCatSat.Dispose()
-            darCatSat.Close()
+            If darCatSat IsNot Nothing Then darCatSat.Close()
             cnnBDNomCatSat.Close()
             cnnBDNomCatSat.Dispose()
         End Try
