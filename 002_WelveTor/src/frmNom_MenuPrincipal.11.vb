@@ -299,7 +299,7 @@ Partial Public Class frmNom_MenuPrincipal
         Finally
             cmdCatSat.Dispose()
             dapCatSat.Dispose()
-            darCatSat.Close()
+            If darCatSat IsNot Nothing Then darCatSat.Close()
             cnnBDNomCatSat.Close()
             cnnBDNomCatSat.Dispose()
         End Try
