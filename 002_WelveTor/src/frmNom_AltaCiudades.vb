@@ -564,7 +564,7 @@ Public Class frmNom_AltaCiudades
 		Finally
 			cmdCatSat.Dispose()
 			dapCatSat.Dispose()
-			darCatSat.Close()
+			If darCatSat IsNot Nothing Then darCatSat.Close()
 			cnnBDNomCatSat.Close()
 			cnnBDNomCatSat.Dispose()
 		End Try
