@@ -469,7 +469,7 @@ Partial Public Class frmNom_AltaEmpleados
 
             cmdCatSat.Dispose()
             dapCatSat.Dispose()
-            darCatSat.Close()
+            If darCatSat IsNot Nothing Then darCatSat.Close()
 
             cnnBDNomCatSat.Close()
             cnnBDNomCatSat.Dispose()
