@@ -347,11 +347,14 @@ Partial Public Class frmNom_GenerarNomina
                         Catch ex As Exception
                             mintCondPago = 0
                         End Try
-                        ' Unlike the two lists above, an out-of-range index here is not caught
-                        ' locally. It ends the whole read in the outer handler with
-                        ' bolExisteRegistro still False. The same applies to cmbRegFis and
-                        ' cmbUsoCfdi.
-                        cmbCondPago.SelectedIndex = mintCondPago
+                        ' An out-of-range stored index falls back to item 0. For cmbRegFis and
+                        ' cmbUsoCfdi it is not caught locally and ends the whole read in the
+                        ' outer handler with bolExisteRegistro still False.
+                        Try
+                            cmbCondPago.SelectedIndex = mintCondPago
+                        Catch ex As Exception
+                            cmbCondPago.SelectedIndex = 0
+                        End Try
                         mCondPag = CStr(cmbCondPago.SelectedItem)
 
                         Try
