@@ -8,7 +8,8 @@ Partial Public Class frmNom_ManParametros
 
     Inherits System.Windows.Forms.Form
 
-
+    ' Third column of the fiscal regime catalog, kept apart from the Program Files path strPF.
+    Private strRegPF As String
 
     Private Sub cmbTabla_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTabla.SelectedIndexChanged
         ' Index 0 selects no catalog, so the reload button is hidden.
@@ -30,8 +31,18 @@ Partial Public Class frmNom_ManParametros
                 Exit Sub
         End Select
         Cursor.Current = Cursors.WaitCursor
-        ' Each case empties the table before its file is opened. If the file cannot be read, the
-        ' table is left empty.
+        ' The file is opened once as a check before the table is emptied, so a missing or
+        ' unreadable file leaves the table as it was.
+        intSel = cmbTabla.SelectedIndex
+        Asignar_strArch()
+        Try
+            FileOpen(1, strArch, OpenMode.Input)
+        Catch ex As Exception
+            Cursor.Current = Cursors.Default
+            MessageBox.Show("No se pudo abrir el archivo " & strArch, "Crear tabla Sat...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End Try
+        FileClose(1)
         Select Case cmbTabla.SelectedIndex
             Case 1
                 strVersion = "TRUNCATE TABLE NomSatTipReg"
@@ -70,6 +81,10 @@ Partial Public Class frmNom_ManParametros
                 Alta_Tabla()
         End Select
         Cursor.Current = Cursors.Default
+        If bolError Then
+            MessageBox.Show("No se pudo vaciar la tabla " & cmbTabla.SelectedItem.ToString & ".", "Crear tabla Sat...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         Beep()
         MessageBox.Show("Tabla " & cmbTabla.SelectedItem.ToString & " actualizada.", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
@@ -77,9 +92,10 @@ Partial Public Class frmNom_ManParametros
     ''' <summary>
     ''' Reloads the catalog chosen by intSel from its CSV into the matching table, one INSERT per
     ''' data row, on a connection held open for the whole file. The caller sets intSel and empties
-    ''' the table first.
+    ''' the table first; when emptying it failed (bolError), nothing is loaded.
     ''' </summary>
     Private Sub Alta_Tabla()
+        If bolError Then Exit Sub
         Asignar_strArch()
         ' File number 1 is also used by Proceso_ActualizarCatalogosSat, so it has to be closed
         ' before another reader opens it.
@@ -173,9 +189,9 @@ Partial Public Class frmNom_ManParametros
                             strDes = ""
                         End Try
                         Try
-                            strPF = strC(2)
+                            strRegPF = strC(2)
                         Catch ex As Exception
-                            strPF = ""
+                            strRegPF = ""
                         End Try
                         Try
                             strPm = strC(3)
@@ -253,7 +269,7 @@ Partial Public Class frmNom_ManParametros
             Case 2 'EntFed
                 strDatos = "INSERT INTO NomSatEntFed VALUES (" & PreparaStr(strCve) & "," & PreparaStr(strDes) & "," & PreparaStr(strPai) & "," & PreparaStr(strOrd) & ")"
             Case 3 'RegFis
-                strDatos = "INSERT INTO NomSatRegFis VALUES (" & PreparaStr(strCve) & "," & PreparaStr(strDes) & "," & PreparaStr(strPF) & "," & PreparaStr(strPm) & ")"
+                strDatos = "INSERT INTO NomSatRegFis VALUES (" & PreparaStr(strCve) & "," & PreparaStr(strDes) & "," & PreparaStr(strRegPF) & "," & PreparaStr(strPm) & ")"
             Case 4 'TipCto
                 strDatos = "INSERT INTO NomSatTipCto VALUES (" & PreparaStr(strCve) & "," & PreparaStr(strDes) & ")"
             Case 5 'TipPer
@@ -366,6 +382,7 @@ Partial Public Class frmNom_ManParametros
         Cursor.Current = Cursors.WaitCursor
         cnnBDNom.ConnectionString = modstrcnnBDNom
         cnnBDNom.Open()
+        Try
         'CATALOGO DE PERCEPCIONES
         strArch = strPF & strDirSie & "\Nomina\CatSat\c_TipoPercepcion.csv"
         FileOpen(1, strArch, OpenMode.Input)
@@ -446,11 +463,13 @@ Partial Public Class frmNom_ManParametros
             End If
             intLinea = intLinea + 1
         Loop
-        FileClose(1)
+        Finally
+            FileClose(1)
 
-        cnnBDNom.Close()
-        cnnBDNom.Dispose()
-        Cursor.Current = Cursors.Default
+            cnnBDNom.Close()
+            cnnBDNom.Dispose()
+            Cursor.Current = Cursors.Default
+        End Try
     End Sub
 
 
