@@ -166,6 +166,22 @@ Public Class ConfiguracionTests
     End Sub
 
     <Fact>
+    Public Sub Parametros_CatalogosSat_RegimenFiscalYLuegoActualizarCatalogos()
+        Dim m As frmNom_MenuPrincipal = Sesion()
+        Dim dir As String = Path.Combine(Raiz, "002_WelveTor", "db", "ActualizarCatalogosSat")
+        Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK") : Respuestas.Enqueue("Yes")
+        AbrirL(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
+                                       Sub(f)
+                                           f.cmbTabla.SelectedIndex = 3
+                                           f.btnCrearTabla.PerformClick()
+                                           Pulsar(f.tbaPrincipal, 12)
+                                       End Sub)
+        ' The persona física column goes to its own field; button 12 still reads under Program Files.
+        Assert.Equal("No", CStr(Escalar(BDNom, "SELECT NomSatRegFis_Pf FROM NomSatRegFis WHERE NomSatRegFis_Cve = '601'")).Trim)
+        Assert.Equal(File.ReadAllLines(Path.Combine(dir, "c_TipoDeduccion.csv")).Length - 1, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomSatDed")))
+    End Sub
+
+    <Fact>
     Public Sub Parametros_AbreAuditoriaSatEIsptAFavorSoloAlConfirmar()
         Dim m As frmNom_MenuPrincipal = Sesion()
         ' frmNom_ModificarIsptFavor lists the active employees (vwEmp): one of this test's own.
