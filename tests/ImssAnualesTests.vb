@@ -368,6 +368,22 @@ Public Class ImssAnualesTests
     End Sub
 
     <Fact>
+    Public Sub Ptu_ModificarDiasEIngresos_LaBitacoraLlevaLoGrabado()
+        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Empleado("15083")
+        Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_DiasTrab = 300, NomEmp_IngAnual = 60000 WHERE NomEmp_Cve = '15083'")
+        Assert.NotNull(Abrir(Of frmNom_ManModificarPtu)(Sub() m.mnuManDiaIngPtu.PerformClick(),
+                                                      Sub(f)
+                                                          f.txtEmp.Text = "15083"
+                                                          f.txtDias.Text = "250"
+                                                          f.txtIngr.Text = "50000"
+                                                          Pulsar(f.tbaPrincipal, 2)
+                                                      End Sub))
+        Assert.Equal(250D, CDec(Escalar(BDNom, "SELECT NomEmp_DiasTrab FROM NomEmp WHERE NomEmp_Cve = '15083'")))
+        Assert.True(CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomSeguridad WHERE NomSeguridad_Act LIKE @p0", "%PTU, Dias: de 300 a 250 %Percepciones: de 60,000.00 a 50,000.00%")) > 0)
+    End Sub
+
+    <Fact>
     Public Sub Ptu_ElTopeDeIngresoIgualaLaParteDeIngresos()
         Dim m As frmNom_MenuPrincipal = Sesion15()
         For Each e As Object() In {New Object() {"15081", 60000D}, New Object() {"15082", 10000D}}
