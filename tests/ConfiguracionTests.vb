@@ -104,6 +104,19 @@ Public Class ConfiguracionTests
     End Sub
 
     <Fact>
+    Public Sub Parametros_DiasMaximosDeIncapacidad_SeTecleanTrasBorrarlos()
+        Dim m As frmNom_MenuPrincipal = Sesion()
+        Dim strTexto As String = Nothing
+        AbrirL(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
+                                       Sub(f)
+                                           f.txtDiasMaxIncap.SelectAll() : f.txtDiasMaxIncap.SelectedText = ""
+                                           f.txtDiasMaxIncap.SelectedText = "1" : f.txtDiasMaxIncap.SelectedText = "5"
+                                           strTexto = f.txtDiasMaxIncap.Text
+                                       End Sub)
+        Assert.Equal("15", strTexto)
+    End Sub
+
+    <Fact>
     Public Sub Parametros_ConceptosEspeciales_GrabaElPremio_YRechazaUnConceptoInexistente()
         Dim m As frmNom_MenuPrincipal = Sesion()
         Dim fila As DataRow = Consulta(BDNom, "SELECT NomEsp_Cve, NomEsp_Premio, NomEsp_VecPos FROM NomEsp ORDER BY NomEsp_Cve").Rows(0)
