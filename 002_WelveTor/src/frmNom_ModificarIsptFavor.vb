@@ -178,6 +178,7 @@ Public Class frmNom_ModificarIsptFavor
                 modDataView = davEmp
                 Dim frmNom_ImpReportes As New frmNom_ImpReportes
                 frmNom_ImpReportes.ShowDialog()
+                frmNom_ImpReportes.Dispose()
                 strTipo = "R"
                 strActividad = "Reporte: Ispt a Favor Saldo"
                 strActividad = Mid(strActividad, 1, 200)
@@ -189,8 +190,8 @@ Public Class frmNom_ModificarIsptFavor
 
     Private Sub Proceso_Grabar()
 
-        ' An empty key becomes NULL in the WHERE clause, which matches no row. Balance text that
-        ' CDec cannot read is saved as 0.
+        ' An empty key becomes NULL in the WHERE clause, which matches no row. An empty balance is
+        ' saved as 0; other text that CDec cannot read is not saved.
         Try
             strClave = lblCve.Text
         Catch excErrr As Exception
@@ -199,6 +200,9 @@ Public Class frmNom_ModificarIsptFavor
         Try
             decSalIspt = CDec(txtSalIspt.Text)
         Catch excError As Exception
+            If txtSalIspt.Text.Trim <> "" Then
+                Exit Sub
+            End If
             decSalIspt = 0
         End Try
 
@@ -210,10 +214,15 @@ Public Class frmNom_ModificarIsptFavor
             strDatos = strEmp
             Actualiza_datos()
         Catch exc As Exception
+            Exit Sub
         End Try
         ' The grid row takes the entered value rather than a value reread from the database.
-        ' CurrentRowIndex works as a davEmp index because the grid is bound to davEmp.
-        davEmp.Item(grdEmp.CurrentRowIndex).Item("aIsptSaldo") = decSalIspt
+        ' The row is found by its key in the table behind davEmp.
+        For Each dr2 In davEmp.Table.Rows
+            If dr2("aCve").ToString.Trim = strClave Then
+                dr2("aIsptSaldo") = decSalIspt
+            End If
+        Next
         strTipo = "M"
         ' Records the old and new balances, for example "Se modificó Ispt Favor Emp 00012 de
         ' 1,500.00 a 1,250.00". The old value is the one captured on double click.
@@ -235,8 +244,8 @@ Public Class frmNom_ModificarIsptFavor
 
 
     ''' <summary>
-    ''' Runs strDatos on cnnBDNom. Errors are shown here and not rethrown, so Proceso_Grabar goes on
-    ''' to update the grid and log the change either way. The connection is closed and disposed each
+    ''' Runs strDatos on cnnBDNom. Errors are shown here and rethrown, so Proceso_Grabar stops
+    ''' before updating the grid and logging the change. The connection is closed and disposed each
     ''' time, which is why every user of it sets ConnectionString right before Open.
     ''' </summary>
     Private Sub Actualiza_datos()
@@ -249,6 +258,7 @@ Public Class frmNom_ModificarIsptFavor
         Catch exc As Exception
             MessageBox.Show("Error al actualizar datos:" & Err.Number.ToString & " " & _
                             Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -1015,13 +1025,16 @@ Public Class frmNom_ModificarIsptFavor
 
     ''' <summary>
     ''' Enter or Down reformats the balance to two decimals and saves it at once; for example
-    ''' "1250.5" becomes "1,250.50". Unreadable text becomes 0.00 before saving.
+    ''' "1250.5" becomes "1,250.50". An empty box becomes 0.00; other unreadable text is not saved.
     ''' </summary>
     Private Sub txtSalIspt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSalIspt.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Try
                 decSalIspt = CDec(txtSalIspt.Text)
             Catch excErrr As Exception
+                If txtSalIspt.Text.Trim <> "" Then
+                    Exit Sub
+                End If
                 decSalIspt = 0
             End Try
             txtSalIspt.Text = Format(decSalIspt, "#,##0.00")
@@ -1035,7 +1048,7 @@ Public Class frmNom_ModificarIsptFavor
                 e.Handled = True
             Case Else
                 ' Digits, '.', '-' and control keys are accepted. Several dots or a misplaced
-                ' minus still get through; such text fails CDec and is saved as 0.
+                ' minus still get through; such text fails CDec and is not saved.
                 If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = "." Or e.KeyChar = "-" Then
                 Else
                     e.Handled = True
