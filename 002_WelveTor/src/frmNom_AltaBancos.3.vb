@@ -202,7 +202,7 @@ Partial Public Class frmNom_AltaBancos
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
