@@ -301,7 +301,7 @@ Partial Public Class frmNom_ManCrearArchTransf
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDNomBan.Close()
             cnnBDNomBan.Dispose()
         End Try
