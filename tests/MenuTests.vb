@@ -62,6 +62,20 @@ Public Class MenuTests
         Assert.Empty(fallas)
     End Sub
 
+    ''' <summary>The logo turns on the menu: Load puts the same image in PicLogo and in PicLogoF, which each tick copies.</summary>
+    <Fact>
+    Public Sub Logo_GiraVariasVecesSinPerderLaImagen()
+        Dim m As frmNom_MenuPrincipal = Sesion()
+        EnUi(Sub()
+                 Dim logo As New Drawing.Bitmap(40, 20)
+                 m.PicLogo.Image = logo : m.PicLogoF.Image = logo
+                 For i As Integer = 1 To 3
+                     GetType(frmNom_MenuPrincipal).GetMethod("Timer1_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m, {m, EventArgs.Empty})
+                 Next
+                 Assert.Equal(40, m.PicLogoF.Image.Width)
+             End Sub)
+    End Sub
+
     Private Shared Function Modo_Actual(banderas As String) As String
         Dim partes As New List(Of String)
         For Each b As String In banderas.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
