@@ -349,6 +349,25 @@ Public Class ImssAnualesTests
         Assert.Equal(123.45D, CDec(Filas(r, "aCve", "15070").Single()("aIsptSaldo")))
     End Sub
 
+    ''' <summary>The balance goes to the employee loaded by the double click, even when another row is clicked before saving.</summary>
+    <Fact>
+    Public Sub IsptAFavor_SaldoAlEmpleadoCargadoAunqueSeElijaOtraFila()
+        Dim m As frmNom_MenuPrincipal = Sesion15()
+        For Each e As String In {"15072", "15073"}
+            Empleado(e)
+        Next
+        Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_IsptSaldo = 10 WHERE NomEmp_Cve IN ('15072', '15073')")
+        Dim r As ReportDocument = Imprimir(Of frmNom_ModificarIsptFavor)(m.mnuRepSalIsptFav, 6,
+                                                                     Sub(f)
+                                                                         Elegir(f.grdEmp, "aCve", "15072")
+                                                                         DobleClic(f.grdEmp)
+                                                                         f.txtSalIspt.Text = "77.50"
+                                                                         Elegir(f.grdEmp, "aCve", "15073")
+                                                                         Pulsar(f.tbaPrincipal, 4)
+                                                                     End Sub)
+        Assert.Equal({77.5D, 10D}, {CDec(Filas(r, "aCve", "15072").Single()("aIsptSaldo")), CDec(Filas(r, "aCve", "15073").Single()("aIsptSaldo"))})
+    End Sub
+
     <Fact>
     Public Sub Ptu_DiasEIngresosYReporte()
         Dim m As frmNom_MenuPrincipal = Sesion15()
