@@ -109,26 +109,22 @@ Public Class CicloNominaTests
             PreNominaCalculada("13000008")
             Ejecutar(BDNom, "UPDATE NomPno SET NomPno_Sta = '1' WHERE NomPno_Fol = '13000008'")
             Ejecutar(BDNom, "UPDATE NomNom SET NomNom_Sta = '1' WHERE NomNom_FolNom = '13000008'")
-            AbrirCargada(Of frmNom_ManCrearArchTransf)(Sub() m.mnuManCreArchTrf.PerformClick(),
-                                                       Sub(f)
-                                                           f.txtCve.Text = "13000008"
-                                                           f.txtArch.Text = "Reg13000008"
-                                                           Pulsar(f.tbaPrincipal, 2)
-                                                       End Sub)
+            Dim crear As Func(Of String()) = Function()
+                                                 AbrirCargada(Of frmNom_ManCrearArchTransf)(Sub() m.mnuManCreArchTrf.PerformClick(),
+                                                                                            Sub(f)
+                                                                                                f.txtCve.Text = "13000008"
+                                                                                                f.txtArch.Text = "Reg13000008"
+                                                                                                Pulsar(f.tbaPrincipal, 2)
+                                                                                            End Sub)
+                                                 Return File.ReadAllLines(modPathBan & "Reg13000008.txt")
+                                             End Function
             ' Banorte: header with client, company account in 12, count and total; one line per employee with the net pay.
-            Dim lineas() As String = File.ReadAllLines(modPathBan & "Reg13000008.txt")
             Assert.Equal({"""H"",""00001313"",""000123456789"",""00002"",""9443.49""",
                           """D"",""1"","""",""000123456789"",""6518.98"",""001234567890"",""13001""",
-                          """D"",""2"","""",""000123456789"",""2924.51"",""002234567890"",""13002"""}, lineas)
+                          """D"",""2"","""",""000123456789"",""2924.51"",""002234567890"",""13002"""}, crear())
             ' An employee with no deductions in the folio is paid his whole income.
             Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_FolNom = '13000008' AND NomNom_Emp = '13002' AND NomNom_Tip = '1'")
-            AbrirCargada(Of frmNom_ManCrearArchTransf)(Sub() m.mnuManCreArchTrf.PerformClick(),
-                                                       Sub(f)
-                                                           f.txtCve.Text = "13000008"
-                                                           f.txtArch.Text = "Reg13000008"
-                                                           Pulsar(f.tbaPrincipal, 2)
-                                                       End Sub)
-            Assert.Contains(""",""3000.00"",""", File.ReadAllLines(modPathBan & "Reg13000008.txt")(2))
+            Assert.Contains(""",""3000.00"",""", crear()(2))
         Finally
             Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_Ban = '13' WHERE NomPrm_Cve = '0001'")
         End Try

@@ -10,14 +10,7 @@ Public Class TimbradoTests
     <Fact>
     Public Sub GenerarNomina_TimbraCadaRecibo()
         Dim m As frmNom_MenuPrincipal = Preparado("00042001")
-        CicloNominaTests.AbrirCargada(Of frmNom_GenerarNomina)(Sub() m.mnuGenNom.PerformClick(),
-                                                               Sub(f)
-                                                                   f.txtCve.Text = "00042001"
-                                                                   f.txtArch.Text = "San00042001"
-                                                                   Respuestas.Enqueue("Yes")
-                                                                   Pulsar(f.tbaPrincipal, 8)
-                                                               End Sub)
-        Assert.True(Ultimo("TIMBRADO EXITOSO"))
+        Timbrar(m, "00042001")
         Assert.Equal("1", Escalar(BDNom, "SELECT NomPno_StaTim FROM NomPno WHERE NomPno_Fol = '00042001'").ToString)
         ' One stamp a receipt, with its net (7500 less 783.85 and 197.17; 3000 less 75.49) and the stamped CFDI saved under the CFD folder.
         Dim t As DataTable = Consulta(BDNom, "SELECT NomTim_Emp, NomTim_FeUuid, NomTim_FeImp FROM NomTim WHERE NomTim_Fol = '00042001' ORDER BY NomTim_Emp")
@@ -40,17 +33,22 @@ Public Class TimbradoTests
         Insertar(BDNom, "NomNom", "NomNom_Fec1", #3/1/2026#, "NomNom_Fec2", #3/15/2026#, "NomNom_Emp", "13001", "NomNom_Pag", "1", "NomNom_Cla", "131", "NomNom_Dep", "131",
                  "NomNom_Pue", "131", "NomNom_Tip", "0", "NomNom_Pos", "03", "NomNom_Can", 12D, "NomNom_Uni", "HORAS", "NomNom_Unit", 140.625D, "NomNom_Sta", "0",
                  "NomNom_Ncon", "HORAS EXTRA", "NomNom_FolNom", "00042003", "NomNom_Ext", 1687.5D, "NomNom_Exe", 0D, "NomNom_Mes", "03", "NomNom_SalInt", 522.6D)
+        Timbrar(m, "00042003")
+        Dim cfdi As XElement = XElement.Load(mPathCfd.Replace("\", "/") & "13001 15-03-2026 ANA CICLO UNO.xml")
+        Dim horas = cfdi.Descendants().Where(Function(e) e.Name.LocalName = "HorasExtra").ToArray()
+        Assert.Equal({"01|9|3|1125.00", "02|3|1|562.50"}, horas.Select(Function(h) String.Join("|", {"TipoHoras", "HorasExtra", "Dias", "ImportePagado"}.Select(Function(a) h.Attribute(a).Value))).ToArray())
+    End Sub
+
+    ''' <summary>Generar nómina of the folio, answering Yes to stamping, which must end in "TIMBRADO EXITOSO".</summary>
+    Private Shared Sub Timbrar(m As frmNom_MenuPrincipal, fol As String)
         CicloNominaTests.AbrirCargada(Of frmNom_GenerarNomina)(Sub() m.mnuGenNom.PerformClick(),
                                                                Sub(f)
-                                                                   f.txtCve.Text = "00042003"
-                                                                   f.txtArch.Text = "San00042003"
+                                                                   f.txtCve.Text = fol
+                                                                   f.txtArch.Text = "San" & fol
                                                                    Respuestas.Enqueue("Yes")
                                                                    Pulsar(f.tbaPrincipal, 8)
                                                                End Sub)
         Assert.True(Ultimo("TIMBRADO EXITOSO"))
-        Dim cfdi As XElement = XElement.Load(mPathCfd.Replace("\", "/") & "13001 15-03-2026 ANA CICLO UNO.xml")
-        Dim horas = cfdi.Descendants().Where(Function(e) e.Name.LocalName = "HorasExtra").ToArray()
-        Assert.Equal({"01|9|3|1125.00", "02|3|1|562.50"}, horas.Select(Function(h) String.Join("|", {"TipoHoras", "HorasExtra", "Dias", "ImportePagado"}.Select(Function(a) h.Attribute(a).Value))).ToArray())
     End Sub
 
     <Fact>
