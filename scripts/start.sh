@@ -5,7 +5,7 @@ cd "$(dirname "$0")/.."
 source scripts/entorno.sh
 bash stubs/SqlServer/start.sh
 bash stubs/Utilerias/start.sh
-dotnet build 002_WelveTor/src/WelveTor.vbproj -nologo -v q
-bash stubs/diCrPKI/build.sh 002_WelveTor/src/bin/Debug/net48
-cd 002_WelveTor/src/bin/Debug/net48
+dotnet build WelveTor/src/WelveTor.vbproj -nologo -v q
+bash stubs/diCrPKI/build.sh WelveTor/src/bin/Debug/net48
+cd WelveTor/src/bin/Debug/net48
 if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a mono WelveTor.exe; else exec mono WelveTor.exe; fi

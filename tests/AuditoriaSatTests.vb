@@ -15,7 +15,7 @@ Public Class AuditoriaSatTests
     End Sub
 
     ''' <summary>
-    ''' The test assembly's config gets the program's Utilerias endpoints (002_WelveTor/src/App.config), on the port
+    ''' The test assembly's config gets the program's Utilerias endpoints (WelveTor/src/App.config), on the port
     ''' the stand-in was started on (UTILERIAS_STUB_PORT).
     ''' </summary>
     Private Shared Sub Apuntar_Utilerias()
@@ -23,7 +23,7 @@ Public Class AuditoriaSatTests
         Dim doc As XDocument = XDocument.Load(strCfg)
         doc.Root.Elements("system.serviceModel").Remove()
         Dim strPuerto As String = If(Environment.GetEnvironmentVariable("UTILERIAS_STUB_PORT"), "8089")
-        Dim sm As XElement = XDocument.Load(Path.Combine(Raiz, "002_WelveTor", "src", "App.config")).Root.Element("system.serviceModel")
+        Dim sm As XElement = XDocument.Load(Path.Combine(Raiz, "WelveTor", "src", "App.config")).Root.Element("system.serviceModel")
         For Each ep As XElement In sm.Descendants("endpoint")
             ep.SetAttributeValue("address", ep.Attribute("address").Value.Replace(":8089/", ":" & strPuerto & "/"))
         Next

@@ -143,7 +143,7 @@ Public Class ConfiguracionTests
     <Fact>
     Public Sub Parametros_CatalogosSat_SeRecarganDeSusArchivos()
         Dim m As frmNom_MenuPrincipal = Sesion()
-        Dim dir As String = Path.Combine(Raiz, "002_WelveTor", "db", "ActualizarCatalogosSat")
+        Dim dir As String = Path.Combine(Raiz, "WelveTor", "db", "ActualizarCatalogosSat")
         Dim copias As New Dictionary(Of String, DataTable)
         For Each tabla As String In {"NomSatPer", "NomSatDed", "NomSatBan"}
             copias(tabla) = Consulta(BDNom, "SELECT * FROM " & tabla)
@@ -181,7 +181,7 @@ Public Class ConfiguracionTests
     <Fact>
     Public Sub Parametros_CatalogosSat_RegimenFiscalYLuegoActualizarCatalogos()
         Dim m As frmNom_MenuPrincipal = Sesion()
-        Dim dir As String = Path.Combine(Raiz, "002_WelveTor", "db", "ActualizarCatalogosSat")
+        Dim dir As String = Path.Combine(Raiz, "WelveTor", "db", "ActualizarCatalogosSat")
         Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK") : Respuestas.Enqueue("Yes")
         AbrirL(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
                                        Sub(f)

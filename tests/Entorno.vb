@@ -115,7 +115,7 @@ Public Module Entorno
     Public Sub CrearBase(bd As String, archivo As String)
         Ejecutar("master", "DROP DATABASE IF EXISTS " & bd)
         Ejecutar("master", "CREATE DATABASE " & bd)
-        Script(bd, Path.Combine(Raiz, "002_WelveTor", "db", archivo))
+        Script(bd, Path.Combine(Raiz, "WelveTor", "db", archivo))
     End Sub
 
     ''' <summary>
@@ -138,7 +138,7 @@ Public Module Entorno
                                      New String() {modPathDirSie.TrimStart("\"c), "ActualizarCatalogosSat"}}
             Dim destino As String = Path.Combine(pf, par(0), "Nomina", "CatSat")
             Directory.CreateDirectory(destino)
-            For Each f As String In Directory.GetFiles(Path.Combine(Raiz, "002_WelveTor", "db", par(1)))
+            For Each f As String In Directory.GetFiles(Path.Combine(Raiz, "WelveTor", "db", par(1)))
                 File.Copy(f, Path.Combine(destino, Path.GetFileName(f)), True)
             Next
         Next

@@ -108,7 +108,7 @@ Public Class TimbradoTests
         Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_FeRutCer = @p0, NomPrm_FeSelPsw = '12345678a', NomPrm_FeSer = 'N', NomPrm_UsuPac = 'PAC42', NomPrm_PswPac = 'CLAVE42', NomPrm_Cp = '64000' WHERE NomPrm_Cve = '0001'", cer)
         Dim destino As String = Path.Combine(Trabajo, "pf", "Sistemas SIERRA", "Nomina", "Cfdi40")
         Directory.CreateDirectory(destino)
-        For Each f As String In Directory.GetFiles(Path.Combine(Raiz, "002_WelveTor", "db", "Cfdi40"))
+        For Each f As String In Directory.GetFiles(Path.Combine(Raiz, "WelveTor", "db", "Cfdi40"))
             File.Copy(f, Path.Combine(destino, Path.GetFileName(f)), True)
         Next
         modVecNom = New String("0"c, 19) & "1" & New String("0"c, 10)

@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Stands in for the stamping provider's Utilerias web service: builds (once) and starts UtileriasStandIn in the background.
-# Settings (environment): UTILERIAS_STUB_PORT (8089, as in 002_WelveTor/src/App.config), SF_STUB_DIR (the stamping
+# Settings (environment): UTILERIAS_STUB_PORT (8089, as in WelveTor/src/App.config), SF_STUB_DIR (the stamping
 # stand-in's folder, default /tmp/SfConectorStub), UTILSTUB_DATA (/tmp/utilstub: build log, log, pid).
 set -euo pipefail
 HERE="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"

@@ -1,5 +1,5 @@
 /* Stand-in for the four functions of the native CryptoSys PKI library (diCrPKI.dll) that
-   002_WelveTor/src/CFD/CryptoCFD.vb calls, written on OpenSSL's libcrypto. Mono loads it as
+   WelveTor/src/CFD/CryptoCFD.vb calls, written on OpenSSL's libcrypto. Mono loads it as
    libdiCrPKI.so from the directory of WelveTor.exe (build.sh puts it there).
    The "internal key string" handed between the calls is the base64 of the decrypted key (DER). */
 #define OPENSSL_SUPPRESS_DEPRECATED
