@@ -120,7 +120,7 @@ Public Module Entorno
 
     ''' <summary>
     ''' Once a run: the stand-in, the three databases from the shipped scripts with the rows the start and the
-    ''' login read, BDNom brought to step 47 by 001, the shipped SAT catalogue files where 001 and Parámetros
+    ''' login read, BDNom brought to step 47 by dllActualizaBDNom, the shipped SAT catalogue files where dllActualizaBDNom and Parámetros
     ''' read them, and the company's month, RFC and document type as the settings screens set them.
     ''' </summary>
     Public Sub Preparar()
