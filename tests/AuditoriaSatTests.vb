@@ -108,7 +108,7 @@ Public Class AuditoriaSatTests
         Assert.Equal("RECIBOS TIMBRADOS EN EL SAT QUE NO ESTAN REGISTRADAS EN CONTABILIDAD", CStr(rep.DataDefinition.ParameterFields("Msg").CurrentValue))
         Assert.True(File.Exists(Path.Combine(SF_ConectorWS_TypeLib.Timbrar.Carpeta(), strNoReg & ".cancel")))
         Assert.False(File.Exists(Path.Combine(SF_ConectorWS_TypeLib.Timbrar.Carpeta(), strReg & ".cancel")))
-        Assert.True(Ultimo("Fueron cancelados 1 recibos."))
+        Assert.True(Mostrado("Fueron cancelados 1 recibos."))
         Assert.Equal(1, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomSeguridad WHERE NomSeguridad_Tip = 'B' AND NomSeguridad_Act LIKE @p0", "Baja exitosa auditoria Sat: Folio 16002AUD16001%")))
     End Sub
 
@@ -201,7 +201,7 @@ Public Class AuditoriaSatTests
                       bolCanc = a.btnCanc.Enabled
                       intFilas = Campo(Of DataView)(a, "davCdx").Count
                   End Sub)
-        Assert.True(Ultimo("Si coinciden los recibos en SAT vs contabilidad."))
+        Assert.True(Mostrado("Si coinciden los recibos en SAT vs contabilidad."))
         Assert.False(bolCanc)
         Assert.Equal(0, intFilas)
     End Sub

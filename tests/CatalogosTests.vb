@@ -115,7 +115,7 @@ Public Class CatalogosTests
             Sub(f)
                 f.txtCve.Text = "612"
                 Pulsar(f.tbaPrincipal, 12)
-                Assert.True(Ultimo("No se permite la baja de este puesto"))
+                Assert.True(Mostrado("No se permite la baja de este puesto"))
                 Assert.Equal(1, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomPue WHERE NomPue_Cve = '612'")))
                 Ejecutar(BDNom, "DELETE FROM NomEmp WHERE NomEmp_Cve = '61201'")
                 f.txtCve.Text = "612"
@@ -170,7 +170,7 @@ Public Class CatalogosTests
             Sub(f)
                 f.txtCve.Text = "614"
                 Pulsar(f.tbaPrincipal, 12)
-                Assert.True(Ultimo("No se permite la baja de este departamento"))
+                Assert.True(Mostrado("No se permite la baja de este departamento"))
             End Sub)
         Assert.Equal(1, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomDep WHERE NomDep_Cve = '614'")))
         Abrir(Of frmNom_ConsultarDeptos)(Sub() m.mnuRepDep.PerformClick(),
@@ -239,7 +239,7 @@ Public Class CatalogosTests
                 f.txtClaveCiudad.Text = "615"
                 Assert.Equal("CIUDAD PRUEBA", f.cstrNombreCiudad.Text)
                 Pulsar(f.tbaPrincipal, 13)
-                Assert.True(Ultimo("No se permite la baja de este registro"))
+                Assert.True(Mostrado("No se permite la baja de este registro"))
             End Sub)
         Abrir(Of frmNom_ConsultarCiudades)(Sub() m.mnuRepCiu.PerformClick(),
             Sub(f)
@@ -479,7 +479,7 @@ Public Class CatalogosTests
             Sub(f)
                 f.txtEmp.Text = "61902"
                 Pulsar(f.tbaPrincipal, 6)
-                Assert.True(Ultimo("tiene nómina aplicada"))
+                Assert.True(Mostrado("tiene nómina aplicada"))
                 f.txtEmp.Text = "61902"
                 f.chkBaj.Checked = True
                 f.dtpFecBaj.Value = New Date(2026, 1, 2)
@@ -516,7 +516,7 @@ Public Class CatalogosTests
                 Ejecutar(BDNom, usar)
                 txtCve.Text = "616"
                 Pulsar(barra, 8)
-                Assert.True(Ultimo("No se permite la baja"))
+                Assert.True(Mostrado("No se permite la baja"))
             End Sub)
         Assert.Equal("CATALOGO CAMBIADO", CStr(Escalar(BDNom, "SELECT " & colDes & " FROM " & tabla & " WHERE " & colCve & " = '616'")).Trim())
         Abrir(Of TC)(rep,

@@ -65,7 +65,7 @@ Public Class CicloNominaTests
                                                   Respuestas.Enqueue("Yes")
                                                   Pulsar(f.tbaPrincipal, 8)
                                               End Sub)
-        Assert.True(Ultimo("Archivo creado en"))
+        Assert.True(Mostrado("Archivo creado en"))
         Assert.Equal("1", Escalar(BDNom, "SELECT NomPno_Sta FROM NomPno WHERE NomPno_Fol = '13000003'").ToString)
         Assert.Equal(0, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomNom WHERE NomNom_FolNom = '13000003' AND NomNom_Sta <> '1'")))
         Dim arch As String = Mid(CurDir(), 1, 2) & "\TrfBan\NominaTef\San13000003.txt" ' Santander's layout goes where Validar_CarpetaTrfBan makes it
@@ -91,8 +91,8 @@ Public Class CicloNominaTests
                                                 Assert.False(f.txtEmp.Enabled)
                                             End Sub)
         Next
-        Assert.True(Ultimo("La nómina ya fué generada."))
-        Assert.True(Ultimo("La PreNómina 13000006 pertenece a un periodo diferente."))
+        Assert.True(Mostrado("La nómina ya fué generada."))
+        Assert.True(Mostrado("La PreNómina 13000006 pertenece a un periodo diferente."))
     End Sub
 
     <Fact>
@@ -141,7 +141,7 @@ Public Class CicloNominaTests
                                                            f.txtArch.Text = "Bmx01032026"
                                                            Pulsar(f.tbaPrincipal, 4)
                                                        End Sub)
-            Assert.True(Ultimo("No existe el reporte..Bmx01032026.txt"))
+            Assert.True(Mostrado("No existe el reporte..Bmx01032026.txt"))
         Finally
             If Directory.Exists(aparte) Then Directory.Move(aparte, dir)
         End Try

@@ -163,7 +163,7 @@ Public Class ConfiguracionTests
             Assert.Equal(File.ReadAllLines(Path.Combine(dir, "c_TipoDeduccion.csv")).Length - 1, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomSatDed")))
             Assert.Equal("Sueldos Salarios Rayas y Jornales", CStr(Escalar(BDNom, "SELECT NomSatPer_Nom FROM NomSatPer WHERE NomSatPer_Cve = '001'")).Trim)
             Assert.Equal(copias("NomSatBan").Rows.Count, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomSatBan")))
-            Assert.True(Ultimo("Tabla Bancos actualizada."))
+            Assert.True(Mostrado("Tabla Bancos actualizada."))
         Finally
             For Each par In copias
                 Ejecutar(BDNom, "DELETE FROM " & par.Key)
@@ -413,7 +413,7 @@ Public Class ConfiguracionTests
                                             f.txtPsw.Text = "otra"
                                             Pulsar(f.tbaPrincipal, 2)
                                         End Sub)
-            Assert.True(Ultimo("El password del sello seleccionado, es erróneo"))
+            Assert.True(Mostrado("El password del sello seleccionado, es erróneo"))
             Assert.Equal("", mFeSelDig)
         Finally
             RestaurarPrm(ant)
@@ -460,7 +460,7 @@ Public Class ConfiguracionTests
         Try
             Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
             AbrirL(Of frmNom_ManCierreAnual)(Sub() m.mnuCieAnu.PerformClick(), Sub(f) Pulsar(f.tbaPrincipal, 3))
-            Assert.True(Ultimo("Listo para trabajar con el año 2027"))
+            Assert.True(Mostrado("Listo para trabajar con el año 2027"))
             Assert.Equal(1, mCieAnu)
             Assert.Equal({"2027", bdNva}, {modAno, modstrBDNom})
             Assert.True(File.Exists(Path.Combine(dirBd, bdNva & "_Log.LDF")))
@@ -484,7 +484,7 @@ Public Class ConfiguracionTests
             modstrBDNom = bdAnt : modstrcnnBDNom = Cnn(bdAnt) : modCnx = 0 : modVectorAnos = New String(" "c, 20) & Ano
             Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
             AbrirL(Of frmNom_ManCierreAnual)(Sub() m.mnuCieAnu.PerformClick(), Sub(f) Pulsar(f.tbaPrincipal, 3))
-            Assert.True(Ultimo("La Base de Datos " & bdNva & ", ya existe"))
+            Assert.True(Mostrado("La Base de Datos " & bdNva & ", ya existe"))
             Assert.Equal(0, mCieAnu)
         Finally
             Directory.SetCurrentDirectory(dirAnt)
@@ -524,7 +524,7 @@ Public Class ConfiguracionTests
                 otro.Open()
                 Respuestas.Enqueue("No")
                 EnUi(Sub() m.mnuCieAnu.PerformClick())
-                Assert.True(Ultimo("usuarios conectados"))
+                Assert.True(Mostrado("usuarios conectados"))
                 Assert.Equal(0, mCieAnu)
                 Assert.Throws(Of SqlClient.SqlException)(Function() Escalar(bdNva, "SELECT 1"))
                 Assert.Equal(0D, CDec(Escalar(bdAnt, "SELECT NomEmp_IsptFavor FROM NomEmp WHERE NomEmp_Cve = '91001'")))

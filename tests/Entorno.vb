@@ -275,7 +275,7 @@ Public Module Entorno
         m.Invoke(barra, {New ToolBarButtonClickEventArgs(barra.Buttons(indice))})
     End Sub
 
-    Public Function Ultimo(texto As String) As Boolean
+    Public Function Mostrado(texto As String) As Boolean
         Return Mensajes.Any(Function(m) m IsNot Nothing AndAlso m.Contains(texto))
     End Function
 End Module

@@ -303,7 +303,7 @@ Public Class ImssAnualesTests
                                                Pulsar(f.tbaPrincipal, 2)
                                                strArch = CStr(GetType(frmNom_ConsultarDecAnual).GetField("strArch", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
                                            End Sub)
-        Assert.True(Ultimo("Archivo creado en:"))
+        Assert.True(Mostrado("Archivo creado en:"))
         Dim linea As String = File.ReadAllLines(strArch.Replace("\", "/")).Single(Function(l) l.Contains("|PUEI800101060|"))
         Assert.Contains("|EMPLEADO 15060|", linea)
         Assert.Contains("|9000|", linea)

@@ -161,7 +161,7 @@ Public Class RecibosDocumentosTests
                 Pulsar(f.tbaPrincipal, 10)
             End Sub)
         ' 14003 has no e-mail: skipped, yet counted in the total.
-        Assert.True(Ultimo("Fueron enviados 2 de 3"), String.Join(" | ", Mensajes))
+        Assert.True(Mostrado("Fueron enviados 2 de 3"), String.Join(" | ", Mensajes))
         Assert.Equal(2, Correos.Count)
         Dim pdf As String = "14002 2026-03-15 LUIS GIL PEREZ.pdf"
         Assert.Matches("(?s)From: nomina@empresa.mx.*To: ana@ejemplo.mx.*Subject: Recibo - 14001 ", Correos(0))
@@ -268,8 +268,8 @@ Public Class RecibosDocumentosTests
             End Sub)
         Assert.True(File.Exists(doc), String.Join(" | ", Mensajes))
         Assert.Equal("{\rtf1 PLANTILLA " & prefijo & "}", File.ReadAllText(doc))
-        Assert.True(Ultimo("Se abre nuevo") AndAlso Ultimo("14002"), String.Join(" | ", Mensajes))
-        Assert.True(Ultimo("Verifique en parámetros el Path de Word."), String.Join(" | ", Mensajes))
+        Assert.True(Mostrado("Se abre nuevo") AndAlso Mostrado("14002"), String.Join(" | ", Mensajes))
+        Assert.True(Mostrado("Verifique en parámetros el Path de Word."), String.Join(" | ", Mensajes))
     End Sub
 
     ''' <summary>The printed documents of one employee, each to its report.</summary>
@@ -359,7 +359,7 @@ Public Class RecibosDocumentosTests
             Threading.Thread.Sleep(100)
         Loop
         Assert.True(File.Exists(abierto), String.Join(" | ", Mensajes))
-        Assert.True(Ultimo("No se localizó ningún documento del 14001"), String.Join(" | ", Mensajes))
+        Assert.True(Mostrado("No se localizó ningún documento del 14001"), String.Join(" | ", Mensajes))
     End Sub
 
     ''' <summary>

@@ -337,9 +337,9 @@ Public Class TablasConceptosTests
         Ventana(Of frmNom_AltaTabAplCon)(Sub() m.mnuAltTabAplCon.PerformClick(),
             Sub(f)
                 Renglon(f, "0", "0002")
-                Assert.True(Ultimo("Solo se permiten movimientos a último nivel"))
+                Assert.True(Mostrado("Solo se permiten movimientos a último nivel"))
                 f.txtCc1.Text = "" : f.txtCc1.Text = "6199"
-                Assert.True(Ultimo("No existe la cuenta de mayor 6199"))
+                Assert.True(Mostrado("No existe la cuenta de mayor 6199"))
                 Pulsar(f.tbaPrincipal, 2)
             End Sub)
         Assert.Equal(0, Escalar(BDNom, "SELECT COUNT(*) FROM NomTac WHERE NomTac_Cla = '912'"))

@@ -48,7 +48,7 @@ Public Class TimbradoTests
                                                                    Respuestas.Enqueue("Yes")
                                                                    Pulsar(f.tbaPrincipal, 8)
                                                                End Sub)
-        Assert.True(Ultimo("TIMBRADO EXITOSO"))
+        Assert.True(Mostrado("TIMBRADO EXITOSO"))
     End Sub
 
     <Fact>
@@ -64,7 +64,7 @@ Public Class TimbradoTests
         Finally
             Ejecutar(BDNom, "UPDATE NomBan SET NomBan_SatCveBco = '014' WHERE NomBan_Num = '13'")
         End Try
-        Assert.True(Ultimo("Debe asignar clave del SAT al Banco"))
+        Assert.True(Mostrado("Debe asignar clave del SAT al Banco"))
         Assert.Equal("0", Escalar(BDNom, "SELECT NomPno_Sta FROM NomPno WHERE NomPno_Fol = '00042004'").ToString)
     End Sub
 
@@ -81,7 +81,7 @@ Public Class TimbradoTests
                                                                       Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
                                                                       Pulsar(f.tbaPrincipal, 6)
                                                                   End Sub)
-        Assert.True(Ultimo("Nómina cancelada..."))
+        Assert.True(Mostrado("Nómina cancelada..."))
         Assert.Equal("0", Escalar(BDNom, "SELECT NomPno_Sta FROM NomPno WHERE NomPno_Fol = '00042002'").ToString)
         Assert.Equal(0, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomNom WHERE NomNom_FolNom = '00042002' AND NomNom_Sta <> '0'")))
     End Sub
