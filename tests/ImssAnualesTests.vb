@@ -53,7 +53,7 @@ Public Class ImssAnualesTests
     End Function
 
     ''' <summary>The session plus what the start sets beside the login: operating month (NomPrm_Per), system concepts, IMSS/SAT folders.</summary>
-    Friend Shared Function Sesion15() As frmNom_MenuPrincipal
+    Friend Shared Function SesionConArranque() As frmNom_MenuPrincipal
         Preparar()
         Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_Per = '03' WHERE NomPrm_Cve = '0001'")
         Dim m As frmNom_MenuPrincipal = Sesion()
@@ -89,7 +89,7 @@ Public Class ImssAnualesTests
     <InlineData(1, "15011", "cyrBajas", "Bajas02.dat")>
     <InlineData(2, "15012", "cyrModSalario", "Salarios.txt")>
     Public Sub AvisosImss_ReporteYArchivoDelMovimiento(sta As Integer, cve As String, rpt As String, archivo As String)
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado(cve)
         Insertar(BDNom, "NomAbm", "NomAbm_Emp", cve, "NomAbm_Sta", sta.ToString, "NomAbm_Pue", "150", "NomAbm_FecMov", Date.Today, "NomAbm_SueDia", 500D, "NomAbm_SueInt", 522.6D)
         Dim item As MenuItem = {m.mniImsInscTra, m.mnuImsBaj, m.mnuImsModSal}(sta)
@@ -103,7 +103,7 @@ Public Class ImssAnualesTests
 
     <Fact>
     Public Sub ArchivoSua_UnaLineaDeAseguradoPorAlta()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15013")
         Insertar(BDNom, "NomAbm", "NomAbm_Emp", "15013", "NomAbm_Sta", "0", "NomAbm_Pue", "150", "NomAbm_FecMov", Date.Today, "NomAbm_SueDia", 500D, "NomAbm_SueInt", 522.6D)
         Dim r As ReportDocument = Imprimir(Of frmNom_ConsultarModSal)(m.mnuCrearSua, 6)
@@ -119,7 +119,7 @@ Public Class ImssAnualesTests
 
     <Fact>
     Public Sub Patrones_AltaYReporte()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Ejecutar(BDNom, "DELETE FROM NomPat WHERE NomPat_Cve = '151'")
         Abrir(Of frmNom_AltaPatron)(Sub() m.mnuAltPatrones.PerformClick(),
                                     Sub(f)
@@ -136,7 +136,7 @@ Public Class ImssAnualesTests
 
     <Fact>
     Public Sub Incapacidades_AltaYReporte()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15020")
         Ejecutar(BDNom, "DELETE FROM NomInc WHERE NomInc_Cve = 'INC15020'")
         mDiasInc = 90
@@ -161,7 +161,7 @@ Public Class ImssAnualesTests
     ''' <summary>An incapacity whose employee is no longer in the catalogue, listed after one whose employee is: its name stays empty, not the previous one's.</summary>
     <Fact>
     Public Sub Incapacidades_SinEmpleadoNoTomaElNombreAnterior()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15021")
         Ejecutar(BDNom, "DELETE FROM NomEmp WHERE NomEmp_Cve = '15022'")
         Ejecutar(BDNom, "DELETE FROM NomInc WHERE NomInc_Cve IN ('INC15021', 'INC15022')")
@@ -175,7 +175,7 @@ Public Class ImssAnualesTests
 
     <Fact>
     Public Sub Abm_Reporte()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15030")
         Insertar(BDNom, "NomAbm", "NomAbm_Emp", "15030", "NomAbm_Sta", "2", "NomAbm_Pue", "150", "NomAbm_FecMov", Date.Today, "NomAbm_SueDia", 600D, "NomAbm_SueInt", 627.12D)
         Dim r As ReportDocument = Imprimir(Of frmNom_ConsultarAbm)(m.mnuRepAbm, 6)
@@ -190,7 +190,7 @@ Public Class ImssAnualesTests
     <InlineData("Agu", "cyrAguinaldos")>
     <InlineData("CalcVac", "cyrCalcVac")>
     Public Sub EmpleadosAnuales_ReporteConElEmpleado(menu As String, rpt As String)
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         ' On a personal salary of 800 (the position's is 500), 6 years of seniority: 10 days of vacation.
         Empleado("15040", Date.Today.AddYears(-6).AddMonths(-1), 800D)
         Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_CmbBasSue = '1' WHERE NomEmp_Cve = '15040'")
@@ -211,7 +211,7 @@ Public Class ImssAnualesTests
     ''' <summary>The five Plaza values of the employee form, each with its label in the three lists that name them, and its months of seniority in Onomásticos.</summary>
     <Fact>
     Public Sub Plazas_CadaUnaConSuNombreYSusMeses()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Dim plazas As String() = {"PLANTA", "EVENTUAL", "CONFIANZA", "SINDICALIZADO", "A PRUEBA"}
         For i As Integer = 0 To 4
             Empleado("1504" & (i + 1))
@@ -227,7 +227,7 @@ Public Class ImssAnualesTests
     ''' <summary>Seniority counts whole years from the anniversary: four years less a day, over a leap day, is 3 years and 11 months.</summary>
     <Fact>
     Public Sub Antiguedad_UnDiaAntesDelAniversarioNoCuentaElAno()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15046", Date.Today.AddYears(-4).AddDays(1))
         Dim fila As DataRow = Filas(Imprimir(Of frmNom_ConsultarAntiguedad)(m.mnuRepAntig, 6), "aCve", "15046").Single()
         Assert.Equal({3D, 11D}, {CDec(fila("aAnt")), CDec(fila("aAmeses"))})
@@ -247,7 +247,7 @@ Public Class ImssAnualesTests
     <InlineData("AcumCon", "cyrAcumuladoCon")>
     <InlineData("ConPer", "cyrConstanciaPer")>
     Public Sub Acumulados_ReporteConLaNomina(menu As String, rpt As String)
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15050")
         Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = '15050'")
         Nomina("15050", "00015001", New Date(2026, 2, 15), "0", "01", 7500D)
@@ -266,7 +266,7 @@ Public Class ImssAnualesTests
     ''' <summary>The unit value of a deduction is its amount over its quantity, as for incomes: 900 over 15 is 60.</summary>
     <Fact>
     Public Sub Acumulados_ValorUnitarioDeLaDeduccion()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15052")
         Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = '15052'")
         Nomina("15052", "00015009", New Date(2026, 2, 15), "0", "01", 7500D)
@@ -277,7 +277,7 @@ Public Class ImssAnualesTests
 
     <Fact>
     Public Sub PercepcionesYDeducciones_Reporte()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15051")
         Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = '15051'")
         Nomina("15051", "00015002", New Date(2026, 3, 15), "0", "01", 6000D)
@@ -292,7 +292,7 @@ Public Class ImssAnualesTests
 
     <Fact>
     Public Sub DeclaracionAnual_ArchivoDem()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15060")
         Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = '15060'")
         Nomina("15060", "00015003", New Date(2026, 4, 15), "0", "01", 9000D)
@@ -311,7 +311,7 @@ Public Class ImssAnualesTests
 
     <Fact>
     Public Sub IsptAFavor_CalculoYSaldoModificado()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         ' 15071 has the same year as 15070 but has left: nothing stays in its favour.
         For Each e As String In {"15070", "15071"}
             Empleado(e)
@@ -352,7 +352,7 @@ Public Class ImssAnualesTests
     ''' <summary>The balance goes to the employee loaded by the double click, even when another row is clicked before saving.</summary>
     <Fact>
     Public Sub IsptAFavor_SaldoAlEmpleadoCargadoAunqueSeElijaOtraFila()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         For Each e As String In {"15072", "15073"}
             Empleado(e)
         Next
@@ -370,7 +370,7 @@ Public Class ImssAnualesTests
 
     <Fact>
     Public Sub Ptu_DiasEIngresosYReporte()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15080")
         Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = '15080'")
         Nomina("15080", "00015005", New Date(2026, 6, 15), "0", "01", 3000D)
@@ -388,7 +388,7 @@ Public Class ImssAnualesTests
 
     <Fact>
     Public Sub Ptu_ModificarDiasEIngresos_LaBitacoraLlevaLoGrabado()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15083")
         Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_DiasTrab = 300, NomEmp_IngAnual = 60000 WHERE NomEmp_Cve = '15083'")
         Assert.NotNull(Abrir(Of frmNom_ManModificarPtu)(Sub() m.mnuManDiaIngPtu.PerformClick(),
@@ -404,7 +404,7 @@ Public Class ImssAnualesTests
 
     <Fact>
     Public Sub Ptu_ElTopeDeIngresoIgualaLaParteDeIngresos()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         For Each e As Object() In {New Object() {"15081", 60000D}, New Object() {"15082", 10000D}}
             Empleado(CStr(e(0)))
             Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = @p0", e(0))
@@ -420,7 +420,7 @@ Public Class ImssAnualesTests
 
     <Fact>
     Public Sub SalarioIntegrado_ReporteBimestral()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15090")
         Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = '15090'")
         Nomina("15090", "00015006", New Date(2026, 3, 15), "0", "01", 7500D)
@@ -432,7 +432,7 @@ Public Class ImssAnualesTests
     ''' <summary>A daily wage of 2,490 under the ceiling of 25 UMA of 100 (2,500) whose integrated wage, with 15 days of bonus, passes it: the integrated wage is capped at 2,500.</summary>
     <Fact>
     Public Sub SalarioIntegrado_TopadoAlTecho()
-        Dim m As frmNom_MenuPrincipal = Sesion15()
+        Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado("15091", New Date(2020, 1, 15), 2490D)
         Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_CmbBasSue = '1' WHERE NomEmp_Cve = '15091'")
         Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_Emp = '15091'")

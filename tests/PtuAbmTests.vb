@@ -62,7 +62,7 @@ Public Class PtuAbmTests
 
     ''' <summary>Last year's database with these employees (key, days, income) in its December payroll, and PTU settings of 12,000 shared 50/50 over a 60-day minimum.</summary>
     Private Shared Function PtuDelAnoAnterior(ParamArray empleados As Object()()) As frmNom_MenuPrincipal
-        Dim m As frmNom_MenuPrincipal = ImssAnualesTests.Sesion15()
+        Dim m As frmNom_MenuPrincipal = ImssAnualesTests.SesionConArranque()
         Dim bdAnt As String = "BDNom_" & Licencia & "_" & (CInt(Ano) - 1).ToString
         CrearBase(bdAnt, "BDNom.sql")
         Assert.Equal("False", New dllActualizaBDNom.ClaActBDNom().AutVerNom(Cnn(BDCnt), Cnn(bdAnt)))
@@ -108,7 +108,7 @@ Public Class PtuAbmTests
 
     <Fact>
     Public Sub Abm_ModificaYGrabaElMovimiento()
-        Dim m As frmNom_MenuPrincipal = ImssAnualesTests.Sesion15()
+        Dim m As frmNom_MenuPrincipal = ImssAnualesTests.SesionConArranque()
         ImssAnualesTests.Empleado("45030")
         Ejecutar(BDNom, "DELETE FROM NomAbm WHERE NomAbm_Emp = '45030'")
         Insertar(BDNom, "NomAbm", "NomAbm_Emp", "45030", "NomAbm_Sta", "2", "NomAbm_Pue", "150", "NomAbm_FecMov", #3/2/2026#, "NomAbm_SueDia", 600D, "NomAbm_SueInt", 627.12D)
