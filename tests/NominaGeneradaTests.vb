@@ -8,8 +8,8 @@ Public Class NominaGeneradaTests
 
     <Fact>
     Public Sub GenerarNomina_RegistraPrestamoAhorroYPoliza()
-        Dim m As frmNom_MenuPrincipal = Sesion43("0000000001") ' position 10 of the options vector: post the entry in BDCnt
-        PreNomina43("00043001")
+        Dim m As frmNom_MenuPrincipal = SesionConPoliza("0000000001") ' position 10 of the options vector: post the entry in BDCnt
+        PreNominaConPrestamoYAhorro("00043001")
         Dim fol As Integer = CInt(Escalar(BDCnt, "SELECT COALESCE(MAX(CntTipPol_Fol03), 0) FROM CntTipPol WHERE CntTipPol_Clave = 'PD'")) + 1
         Try
             CicloNominaTests.AbrirCargada(Of frmNom_GenerarNomina)(Sub() m.mnuGenNom.PerformClick(),
@@ -49,8 +49,8 @@ Public Class NominaGeneradaTests
     <InlineData(4, "cyrPreNominab")>
     <InlineData(5, "cyrDistContable")>
     Public Sub ReportesNomina_LleganAlVisorConLaNominaGenerada(menu As Integer, rpt As String)
-        Dim m As frmNom_MenuPrincipal = Sesion43("")
-        PreNomina43("00043002")
+        Dim m As frmNom_MenuPrincipal = SesionConPoliza("")
+        PreNominaConPrestamoYAhorro("00043002")
         Ejecutar(BDNom, "UPDATE NomPno SET NomPno_Sta = '1', NomPno_Fec = '20260315' WHERE NomPno_Fol = '00043002'")
         Ejecutar(BDNom, "UPDATE NomNom SET NomNom_Sta = '1', NomNom_Fec = '20260315' WHERE NomNom_FolNom = '00043002'")
         Dim item As MenuItem = {m.mnuRepNom, m.mnuRepNomRes, m.mnuDesgBill, m.mnuRepNomNominas, m.mnuRepNominas, m.mnuRepDistContab}(menu)
@@ -121,7 +121,7 @@ Public Class NominaGeneradaTests
 
     ''' <summary>Session with the options vector given, on employee 43001 (department 43 of cost centre 43) with loan 43 and savings 44,
     ''' the accounts of class 43 / department 43 (NomTac), the bank's and the subsidy's, and entry type PD in BDCnt.</summary>
-    Private Shared Function Sesion43(vecNom As String) As frmNom_MenuPrincipal
+    Private Shared Function SesionConPoliza(vecNom As String) As frmNom_MenuPrincipal
         Preparar()
         CicloNominaTests.Datos()
         If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomEmp WHERE NomEmp_Cve = '43001'")) = 0 Then
@@ -154,7 +154,7 @@ Public Class NominaGeneradaTests
     End Function
 
     ''' <summary>Pre-payroll of 43001: salary 15 x 400 less ISPT 512.35 (50 subsidy), loan 300 (credit 4300043001) and savings 200 (4400043001).</summary>
-    Private Shared Sub PreNomina43(fol As String)
+    Private Shared Sub PreNominaConPrestamoYAhorro(fol As String)
         CicloNominaTests.FolioPreNomina(fol, "0")
         Ejecutar(BDNom, "DELETE FROM NomNom WHERE NomNom_FolNom = @p0", fol)
         For Each r As Object() In {New Object() {"0", "01", 15D, 400D, "SUELDO", "", 0D}, New Object() {"1", "01", 0D, 512.35D, "ISPT", "", 50D},
