@@ -85,7 +85,7 @@ Public Class PreNominaTests
     <InlineData("Nominas", "cyrPreNominab", "aFol", "00041001", "aImp", "9443.49")>
     Public Sub ReportesPreNomina_LlegaAlVisor(menu As String, nombres As String, col As String, clave As String, colImp As String, importe As String)
         Dim m As frmNom_MenuPrincipal = CicloNominaTests.Inicio()
-        PreNomina41()
+        PreNominaConCentroDeCosto()
         Dim rpts As List(Of ReportDocument) = Nothing
         If menu = "Nominas" Then
             Abrir(Of frmNom_ConsultarNominas)(Sub() m.mnuRepPreNomNominas.PerformClick(), Sub(f) rpts = NominaGeneradaTests.Reportes(Sub() Pulsar(f.tbaPrincipal, 4)))
@@ -107,7 +107,7 @@ Public Class PreNominaTests
     End Sub
 
     ''' <summary>CicloNominaTests' calculated pre-payroll as folio 00041001, in department 41 with its cost centre (vwNom joins NomCec).</summary>
-    Private Shared Sub PreNomina41()
+    Private Shared Sub PreNominaConCentroDeCosto()
         CicloNominaTests.PreNominaCalculada("00041001")
         If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomCec WHERE NomCec_Clave = '41'")) = 0 Then
             Insertar(BDNom, "NomCec", "NomCec_Clave", "41", "NomCec_Nombre", "CENTRO 41")
