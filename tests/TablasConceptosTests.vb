@@ -487,7 +487,7 @@ Public Class TablasConceptosTests
     End Sub
 
     ' --- Préstamos y ahorros ---
-    Private Shared Sub EmpleadoYFolios()
+    Private Shared Sub EmpleadoDePrestamos()
         If Escalar(BDNom, "SELECT COUNT(*) FROM NomEmp WHERE NomEmp_Cve = '90012'") = 0 Then
             Insertar(BDNom, "NomEmp", "NomEmp_Cve", "90012", "NomEmp_Nom", "JUAN", "NomEmp_ApePat", "PEREZ", "NomEmp_ApeMat", "LOPEZ", "NomEmp_StaBaj", "0")
         End If
@@ -500,7 +500,7 @@ Public Class TablasConceptosTests
     <Fact>
     Public Sub Prestamo_AltaConFolioDeSuSerieGrabaCxcYCdxYSaleEnElReporte()
         Dim m As frmNom_MenuPrincipal = Inicio()
-        EmpleadoYFolios()
+        EmpleadoDePrestamos()
         Concepto("1", "88", "PRESTAMO PRUEBA")
         Ejecutar(BDNom, "UPDATE NomCon SET NomCon_Tip = '1', NomCon_Fol = '24' WHERE NomCon_Cve = '1' AND NomCon_Pos = '88'")
         Const intFol As Integer = 1 ' the first of its series on the shipped NomFol row
@@ -540,7 +540,7 @@ Public Class TablasConceptosTests
     <Fact>
     Public Sub Prestamo_RechazaConceptoQueNoEsPrestamoYEmpleadoInexistente()
         Dim m As frmNom_MenuPrincipal = Inicio()
-        EmpleadoYFolios()
+        EmpleadoDePrestamos()
         Concepto("1", "89", "CUOTA NO PRESTAMO")
         Ventana(Of frmNom_AltaPrestamos)(Sub() m.mnuAltPrestamos.PerformClick(),
             Sub(f)
@@ -556,7 +556,7 @@ Public Class TablasConceptosTests
     <Fact>
     Public Sub Ahorro_AltaConFolioGrabaCxpYCd2ElCambioConservaLaFechaYSaleEnElReporte()
         Dim m As frmNom_MenuPrincipal = Inicio()
-        EmpleadoYFolios()
+        EmpleadoDePrestamos()
         Concepto("1", "90", "AHORRO PRUEBA")
         Ejecutar(BDNom, "UPDATE NomCon SET NomCon_Tip = '2', NomCon_Fol = '25' WHERE NomCon_Cve = '1' AND NomCon_Pos = '90'")
         Dim intFol As Integer = Folio("25") + 1
