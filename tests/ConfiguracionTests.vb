@@ -40,7 +40,7 @@ Public Class ConfiguracionTests
     End Function
 
     ''' <summary>Abrir, then disposes the window, which ShowDialog leaves to the finalizer (where Mono's GDI+ can fail).</summary>
-    Private Shared Function AbrirL(Of T As Form)(disparar As Action, Optional accion As Action(Of T) = Nothing) As T
+    Private Shared Function AbrirYLiberar(Of T As Form)(disparar As Action, Optional accion As Action(Of T) = Nothing) As T
         Dim f As T = Abrir(Of T)(disparar, accion)
         If f IsNot Nothing Then EnUi(Sub() f.Dispose())
         Return f
@@ -80,7 +80,7 @@ Public Class ConfiguracionTests
         Dim m As frmNom_MenuPrincipal = Sesion()
         Dim ant As DataRow = Consulta(BDNom, "SELECT * FROM NomPrm WHERE NomPrm_Cve = '0001'").Rows(0)
         Try
-            AbrirL(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
+            AbrirYLiberar(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
                                            Sub(f)
                                                f.txtCntAgu.Text = "20"
                                                f.txtPri.Text = "30"
@@ -107,7 +107,7 @@ Public Class ConfiguracionTests
     Public Sub Parametros_DiasMaximosDeIncapacidad_SeTecleanTrasBorrarlos()
         Dim m As frmNom_MenuPrincipal = Sesion()
         Dim strTexto As String = Nothing
-        AbrirL(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
+        AbrirYLiberar(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
                                        Sub(f)
                                            f.txtDiasMaxIncap.SelectAll() : f.txtDiasMaxIncap.SelectedText = ""
                                            f.txtDiasMaxIncap.SelectedText = "1" : f.txtDiasMaxIncap.SelectedText = "5"
@@ -121,7 +121,7 @@ Public Class ConfiguracionTests
         Dim m As frmNom_MenuPrincipal = Sesion()
         Dim fila As DataRow = Consulta(BDNom, "SELECT NomEsp_Cve, NomEsp_Premio, NomEsp_VecPos FROM NomEsp ORDER BY NomEsp_Cve").Rows(0)
         Try
-            AbrirL(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
+            AbrirYLiberar(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
                 Sub(p) Dentro(Of frmNom_ConceptosEsp)(Sub() Pulsar(p.tbaPrincipal, 4),
                     Sub(f)
                         f.grdCdx.CurrentRowIndex = 0
@@ -152,7 +152,7 @@ Public Class ConfiguracionTests
             Ejecutar(BDNom, "UPDATE NomSatPer SET NomSatPer_Nom = 'X' WHERE NomSatPer_Cve = '001'")
             Ejecutar(BDNom, "DELETE FROM NomSatBan")
             Respuestas.Enqueue("Yes") : Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
-            AbrirL(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
+            AbrirYLiberar(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
                                            Sub(f)
                                                Pulsar(f.tbaPrincipal, 12)
                                                f.cmbTabla.SelectedIndex = 7
@@ -183,7 +183,7 @@ Public Class ConfiguracionTests
         Dim m As frmNom_MenuPrincipal = Sesion()
         Dim dir As String = Path.Combine(Raiz, "WelveTor", "db", "ActualizarCatalogosSat")
         Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK") : Respuestas.Enqueue("Yes")
-        AbrirL(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
+        AbrirYLiberar(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
                                        Sub(f)
                                            f.cmbTabla.SelectedIndex = 3
                                            f.btnCrearTabla.PerformClick()
@@ -205,7 +205,7 @@ Public Class ConfiguracionTests
             Insertar(BDNom, "NomEmp", "NomEmp_Cve", "91002", "NomEmp_Nom", "EMPLEADO DIEZ", "NomEmp_Ciu", "910", "NomEmp_Pue", "910", "NomEmp_Dep", "910",
                      "NomEmp_Gpo", "910", "NomEmp_ClaCon", "910", "NomEmp_StaBaj", "0")
         End If
-        AbrirL(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
+        AbrirYLiberar(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
                                        Sub(p)
                                            ' (Entorno answers a box only when its text differs from the last one's.)
                                            Respuestas.Enqueue("No")
@@ -223,7 +223,7 @@ Public Class ConfiguracionTests
         Dim strAnt As String = CStr(Escalar(BDNom, "SELECT NomPrm_Per FROM NomPrm WHERE NomPrm_Cve = '0001'"))
         Try
             Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_Per = '3' WHERE NomPrm_Cve = '0001'")
-            AbrirL(Of frmNom_ManPeriodo)(Sub() m.mnuManPer.PerformClick(),
+            AbrirYLiberar(Of frmNom_ManPeriodo)(Sub() m.mnuManPer.PerformClick(),
                                         Sub(f)
                                             Assert.Equal(3D, f.nupMes.Value)
                                             f.nupMes.Value = 2
@@ -234,7 +234,7 @@ Public Class ConfiguracionTests
             Assert.Equal("Febrero", m.lblNomMes.Text)
             Assert.Equal(28, CInt(modDia))
             Assert.True(Bitacora("Modificación: a período 02") > 0)
-            AbrirL(Of frmNom_ManPeriodo)(Sub() Pulsar(m.tbaPrincipal, 4),
+            AbrirYLiberar(Of frmNom_ManPeriodo)(Sub() Pulsar(m.tbaPrincipal, 4),
                                         Sub(f)
                                             f.nupMes.Value = 11
                                             Pulsar(f.tbaPrincipal, 2)
@@ -254,7 +254,7 @@ Public Class ConfiguracionTests
         Dim intOtro As Object = Escalar(BDNom, "SELECT NomFol_08 FROM NomFol WHERE NomFol_Cve = '0001'")
         Dim intLog As Integer = Bitacora("Modificación: Parámetros")
         Try
-            AbrirL(Of frmNom_ManFolios)(Sub() m.mnuManFolios.PerformClick(),
+            AbrirYLiberar(Of frmNom_ManFolios)(Sub() m.mnuManFolios.PerformClick(),
                                        Sub(f)
                                            ' A folio the update rejects keeps the form open and logs nothing.
                                            f.txtFol07.Text = "43x1"
@@ -275,7 +275,7 @@ Public Class ConfiguracionTests
     Public Sub ServidorSmtp_Grabar_LoLeeElArranque_YSinServidorNoGraba()
         Dim m As frmNom_MenuPrincipal = Sesion()
         Dim ant As DataRow = Consulta(BDNom, "SELECT * FROM NomPrm WHERE NomPrm_Cve = '0001'").Rows(0)
-        AbrirL(Of frmNom_ManEmail)(Sub() m.mnuManAltSvrSmtp.PerformClick(),
+        AbrirYLiberar(Of frmNom_ManEmail)(Sub() m.mnuManAltSvrSmtp.PerformClick(),
                                   Sub(f)
                                       f.txtSvr.Text = ""
                                       f.txtDe.Text = "nadie@prueba.mx"
@@ -303,7 +303,7 @@ Public Class ConfiguracionTests
         Insertar(BDNom, "NomSeguridad", "NomSeguridad_Fec", Date.Today.AddDays(-400), "NomSeguridad_Usu", "U10", "NomSeguridad_Nom", "VIEJO DIEZ", "NomSeguridad_Tip", "B", "NomSeguridad_Act", "Baja: prueba diez vieja")
         Insertar(BDNom, "NomSeguridad", "NomSeguridad_Fec", Date.Today.AddDays(-2), "NomSeguridad_Usu", "U10", "NomSeguridad_Nom", "USUARIO DIEZ", "NomSeguridad_Tip", "A", "NomSeguridad_Act", "Alta: prueba diez")
         Insertar(BDNom, "NomSeguridad", "NomSeguridad_Fec", Date.Today.AddDays(-1), "NomSeguridad_Usu", "U10", "NomSeguridad_Nom", "USUARIO DIEZ", "NomSeguridad_Tip", "M", "NomSeguridad_Act", "Modificación: prueba diez")
-        AbrirL(Of frmNom_ConsultarSeguridad)(Sub() m.mnuConSeg.PerformClick(),
+        AbrirYLiberar(Of frmNom_ConsultarSeguridad)(Sub() m.mnuConSeg.PerformClick(),
                                             Sub(f)
                                                 f.txtNombre.Text = "USUARIO DIEZ"
                                                 Assert.Equal("2", f.lblReg.Text)
@@ -316,7 +316,7 @@ Public Class ConfiguracionTests
                                                 Assert.Equal("1", f.lblReg.Text)
                                             End Sub)
         Respuestas.Enqueue("Yes")
-        AbrirL(Of frmNom_BorrarSeguridad)(Sub() m.mnuBorSeg.PerformClick(),
+        AbrirYLiberar(Of frmNom_BorrarSeguridad)(Sub() m.mnuBorSeg.PerformClick(),
                                          Sub(f)
                                              f.dtpFec.Value = Date.Today.AddDays(-300)
                                              Assert.True(CInt(f.lblReg.Text) >= 1)
@@ -337,14 +337,14 @@ Public Class ConfiguracionTests
                                             Assert.Contains(BDNom, f.lblInf.Text)
                                         End Sub)
         Assert.NotNull(f1)
-        Assert.NotNull(AbrirL(Of frmNom_AcercaDe)(Sub() Pulsar(m.tbaPrincipal, 14)))
+        Assert.NotNull(AbrirYLiberar(Of frmNom_AcercaDe)(Sub() Pulsar(m.tbaPrincipal, 14)))
     End Sub
 
     <Fact>
     Public Sub ReportePersonalizado_AltaModificaYBorra()
         Dim m As frmNom_MenuPrincipal = Sesion()
         Ejecutar(BDNom, "DELETE FROM NomRep WHERE NomRep_Cve = '910'")
-        AbrirL(Of frmNom_AltaRepPer)(Sub() m.mnuAltRepPer.PerformClick(),
+        AbrirYLiberar(Of frmNom_AltaRepPer)(Sub() m.mnuAltRepPer.PerformClick(),
                                     Sub(f)
                                         f.txtCve.Text = "910"
                                         f.txtDesc.Text = "EMPLEADOS POR BANCO"
@@ -352,7 +352,7 @@ Public Class ConfiguracionTests
                                     End Sub)
         Assert.Equal("EMPLEADOS POR BANCO", CStr(Escalar(BDNom, "SELECT NomRep_Des FROM NomRep WHERE NomRep_Cve = '910'")).Trim)
         Respuestas.Enqueue("Yes")
-        AbrirL(Of frmNom_AltaRepPer)(Sub() m.mnuAltRepPer.PerformClick(),
+        AbrirYLiberar(Of frmNom_AltaRepPer)(Sub() m.mnuAltRepPer.PerformClick(),
                                     Sub(f)
                                         f.txtCve.Text = "910"
                                         Assert.Equal("EMPLEADOS POR BANCO", f.txtDesc.Text)
@@ -367,7 +367,7 @@ Public Class ConfiguracionTests
         Dim m As frmNom_MenuPrincipal = Sesion()
         Ejecutar(BDNom, "DELETE FROM NomRep WHERE NomRep_Cve = '911'")
         Insertar(BDNom, "NomRep", "NomRep_Cve", "911", "NomRep_Des", "EMPLEADOS POR PUESTO")
-        Dim rpt = AbrirL(Of frmNom_ImpReportes)(Sub() m.mnuRepPer.PerformClick()).Reporte
+        Dim rpt = AbrirYLiberar(Of frmNom_ImpReportes)(Sub() m.mnuRepPer.PerformClick()).Reporte
         Assert.Equal("cyrRepPer", rpt.ReportName())
         Assert.Contains("911|EMPLEADOS POR PUESTO", rpt.DataSourceTable.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("aCve")).Trim & "|" & CStr(r("aDes")).Trim))
         Assert.True(Bitacora("Reporte: Reportes personalizados.") > 0)
@@ -459,7 +459,7 @@ Public Class ConfiguracionTests
         Dim dirAnt As String = Directory.GetCurrentDirectory()
         Try
             Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
-            AbrirL(Of frmNom_ManCierreAnual)(Sub() m.mnuCieAnu.PerformClick(), Sub(f) Pulsar(f.tbaPrincipal, 3))
+            AbrirYLiberar(Of frmNom_ManCierreAnual)(Sub() m.mnuCieAnu.PerformClick(), Sub(f) Pulsar(f.tbaPrincipal, 3))
             Assert.True(Mostrado("Listo para trabajar con el año 2027"))
             Assert.Equal(1, mCieAnu)
             Assert.Equal({"2027", bdNva}, {modAno, modstrBDNom})
@@ -483,7 +483,7 @@ Public Class ConfiguracionTests
             m = Sesion()
             modstrBDNom = bdAnt : modstrcnnBDNom = Cnn(bdAnt) : modCnx = 0 : modVectorAnos = New String(" "c, 20) & Ano
             Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
-            AbrirL(Of frmNom_ManCierreAnual)(Sub() m.mnuCieAnu.PerformClick(), Sub(f) Pulsar(f.tbaPrincipal, 3))
+            AbrirYLiberar(Of frmNom_ManCierreAnual)(Sub() m.mnuCieAnu.PerformClick(), Sub(f) Pulsar(f.tbaPrincipal, 3))
             Assert.True(Mostrado("La Base de Datos " & bdNva & ", ya existe"))
             Assert.Equal(0, mCieAnu)
         Finally
@@ -502,7 +502,7 @@ Public Class ConfiguracionTests
         Ejecutar(bdAnt, "UPDATE NomEmp SET NomEmp_StaBaj = '1' WHERE NomEmp_Cve = '91001'")
         Try
             Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
-            AbrirL(Of frmNom_ManCierreAnual)(Sub() m.mnuCieAnu.PerformClick(), Sub(f) Pulsar(f.tbaPrincipal, 3))
+            AbrirYLiberar(Of frmNom_ManCierreAnual)(Sub() m.mnuCieAnu.PerformClick(), Sub(f) Pulsar(f.tbaPrincipal, 3))
             Assert.Equal(1, mCieAnu)
             For Each bd As String In {bdAnt, bdNva}
                 Assert.Equal(0D, CDec(Escalar(bd, "SELECT NomEmp_IsptFavor FROM NomEmp WHERE NomEmp_Cve = '91001'")))
