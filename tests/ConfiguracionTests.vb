@@ -207,7 +207,6 @@ Public Class ConfiguracionTests
         End If
         AbrirYLiberar(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
                                        Sub(p)
-                                           ' (Entorno answers a box only when its text differs from the last one's.)
                                            Respuestas.Enqueue("No")
                                            Assert.Null(Dentro(Of frmNom_ModificarIsptFavor)(Sub() Pulsar(p.tbaPrincipal, 10)))
                                            Respuestas.Enqueue("Yes")
