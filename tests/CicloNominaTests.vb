@@ -147,7 +147,7 @@ Public Class CicloNominaTests
         End Try
     End Sub
 
-    ''' <summary>Session on the prepared company; Entorno fills "NomPrm_MesOpe", which is no column: the month is NomPrm_Per.</summary>
+    ''' <summary>Session on the prepared company with the cycle's catalogues (Datos), month (NomPrm_Per), minimum wages, payroll type, bank and IMSS quotas.</summary>
     Friend Shared Function Inicio() As frmNom_MenuPrincipal
         Preparar()
         Datos()
