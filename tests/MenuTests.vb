@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports Xunit
 Imports WelveTor
 
-''' <summary>Each menu item that had no handler opens its form in the mode that form reads in Load.</summary>
+''' <summary>Each of these menu items opens its form in the mode that form reads in Load.</summary>
 Public Class MenuTests
 
     Private Shared ReadOnly Elementos As String() = {
