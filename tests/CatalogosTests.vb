@@ -38,7 +38,6 @@ Public Class CatalogosTests
         Return t
     End Function
 
-    ''' <summary>What leaving a box does (LostFocus), as when the user tabs out of it.</summary>
     ''' <summary>In a lookup: types the name filter and presses Insertar (toolbar index 4).</summary>
     Private Shared Sub Elegir(c As Form, nombre As String)
         c.Controls.Find("txtNombre", True)(0).Text = nombre
@@ -49,6 +48,7 @@ Public Class CatalogosTests
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New KeyEventArgs(k)})
     End Sub
 
+    ''' <summary>What leaving a box does (LostFocus), as when the user tabs out of it.</summary>
     Private Shared Sub Salir(c As Control)
         GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
