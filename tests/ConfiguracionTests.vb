@@ -93,8 +93,8 @@ Public Class ConfiguracionTests
             Assert.Equal("1", CStr(t(2)).Substring(0, 1))
             mdecAgu = 0 : mdecPri = 0 : modVecNom = ""
             Sesion()
-            Assert.Equal(20D, CDec(mdecAgu))
-            Assert.Equal(30D, CDec(mdecPri))
+            Assert.Equal(20D, mdecAgu)
+            Assert.Equal(30D, mdecPri)
             Assert.Equal("1", Mid(modVecNom, 1, 1))
             Assert.True(Bitacora("Modificación: Parámetros , %ExhEmp1") > 0)
         Finally
