@@ -271,8 +271,7 @@ Public Module Entorno
 
     ''' <summary>Clicks a button of a legacy ToolBar, as the user does.</summary>
     Public Sub Pulsar(barra As ToolBar, indice As Integer)
-        Dim m As MethodInfo = GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance)
-        m.Invoke(barra, {New ToolBarButtonClickEventArgs(barra.Buttons(indice))})
+        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(barra, {New ToolBarButtonClickEventArgs(barra.Buttons(indice))})
     End Sub
 
     Public Function Mostrado(texto As String) As Boolean
