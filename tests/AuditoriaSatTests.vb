@@ -55,8 +55,7 @@ Public Class AuditoriaSatTests
             New XElement(ns + "Emisor", New XAttribute("Rfc", RfcEmi), New XAttribute("Nombre", "EMPRESA DE PRUEBA")),
             New XElement(ns + "Receptor", New XAttribute("Rfc", "REC" & Right(strFolio, 9)), New XAttribute("Nombre", "EMPLEADO " & strFolio)))
         comp.Save(strXml)
-        Dim strRes As String = New SF_ConectorWS_TypeLib.TimbrarClass().timbrarCFDI("u", "p", strXml, False)
-        Return XElement.Parse(strRes).Descendants("UUID").First().Value
+        Return XElement.Parse(New SF_ConectorWS_TypeLib.TimbrarClass().timbrarCFDI("u", "p", strXml, False)).Descendants("UUID").First().Value
     End Function
 
     ''' <summary>Disposes a closed dialog on the UI thread, so that Mono's finalizer does not (it fails at unload).</summary>
