@@ -418,8 +418,7 @@ Public Class TablasConceptosTests
     ''' <summary>Clicks the grid row whose aPos is strPos, as the user does.</summary>
     Private Shared Sub ElegirRenglon(f As Form, grd As DataGrid, strPos As String)
         Dim dav As DataView = DirectCast(Campo(f, "davCdx"), DataView)
-        Dim i As Integer = Enumerable.Range(0, dav.Count).First(Function(n) CStr(dav(n)("aPos")).Trim() = strPos)
-        grd.CurrentRowIndex = i
+        grd.CurrentRowIndex = Enumerable.Range(0, dav.Count).First(Function(n) CStr(dav(n)("aPos")).Trim() = strPos)
         Llamar(f, "grdCdx_Click", grd, EventArgs.Empty)
     End Sub
 
