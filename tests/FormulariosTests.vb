@@ -12,10 +12,7 @@ Public Class FormulariosTests
         For Each tipo As Type In GetType(frmNom_MenuPrincipal).Assembly.GetTypes().Where(Function(t) GetType(Form).IsAssignableFrom(t) AndAlso Not t.IsAbstract).OrderBy(Function(t) t.Name)
             If tipo Is GetType(frmNom_MenuPrincipal) Then Continue For
             Try
-                AbrirTipo(tipo, Sub()
-                                    Dim f As Form = DirectCast(Activator.CreateInstance(tipo), Form)
-                                    f.Show()
-                                End Sub)
+                AbrirTipo(tipo, Sub() DirectCast(Activator.CreateInstance(tipo), Form).Show())
             Catch ex As Exception
                 Dim e As Exception = ex
                 Do While e IsNot Nothing
