@@ -330,12 +330,11 @@ Public Class ConfiguracionTests
     <Fact>
     Public Sub AcercaDe_DesdeMenuYBarra_MuestraLicenciaYBase()
         Dim m As frmNom_MenuPrincipal = Sesion()
-        Dim f1 As frmNom_AcercaDe = Abrir(Of frmNom_AcercaDe)(Sub() m.mnuAcercaDe.PerformClick(),
+        Assert.NotNull(Abrir(Of frmNom_AcercaDe)(Sub() m.mnuAcercaDe.PerformClick(),
                                         Sub(f)
                                             Assert.Contains(Licencia, f.lblInf.Text)
                                             Assert.Contains(BDNom, f.lblInf.Text)
-                                        End Sub)
-        Assert.NotNull(f1)
+                                        End Sub))
         Assert.NotNull(AbrirYLiberar(Of frmNom_AcercaDe)(Sub() Pulsar(m.tbaPrincipal, 14)))
     End Sub
 
