@@ -184,8 +184,7 @@ Public Class Motor
             Dim k = Regex.Match(c, "\bFROM\b", RO), cab = If(k.Success, c.Substring(0, k.Index), c)
             c = Regex.Replace(cab, "(^SELECT\s+|,\s*)(@\w+)\s*=(?!=)", "$1$2 :=", RO) & c.Substring(cab.Length)
         End If
-        Dim bd = Ses.Bd
-        Dim r = Reescribir(c, bd, AddressOf ColsChar)
+        Dim r = Reescribir(c, Ses.Bd, AddressOf ColsChar)
         Dim mv = Regex.Match(r, "^INSERT\s+INTO\s+`?([\w]+)`?\s+VALUES\b", RO)
         If mv.Success Then
             Dim cs As List(Of Object()) = Nothing
@@ -197,8 +196,7 @@ Public Class Motor
                 r = "INSERT INTO `" & mv.Groups(1).Value & "` (" & String.Join(", ", cs.Where(Function(x) Not CStr(x(1)).Contains("auto_increment")).Select(Function(x) "`" & CStr(x(0)) & "`")) & ") " & r.Substring(mv.Length - 6)
             End If
         End If
-        Dim sql = Restaurar(r, p.Lits)
-        Dim res = Ejecutar(sql, prm)
+        Dim res = Ejecutar(Restaurar(r, p.Lits), prm)
         Dim esSel = Primera(r) = "SELECT" AndAlso Not asigna
         Dim mt = Regex.Match(r, "^CREATE\s+TEMPORARY\s+TABLE\s+`?(\w+)", RO)
         If mt.Success Then temporales.Add(mt.Groups(1).Value) : charCols = Nothing
