@@ -201,12 +201,12 @@ Public Class Motor
         Dim mt = Regex.Match(r, "^CREATE\s+TEMPORARY\s+TABLE\s+`?(\w+)", RO)
         If mt.Success Then temporales.Add(mt.Groups(1).Value) : charCols = Nothing
         If Regex.IsMatch(r, "^(CREATE|ALTER|DROP)\b", RO) Then charCols = Nothing : columnasTabla.Clear()
-        Dim fila = res.LastOrDefault()
+        Dim ultimo = res.LastOrDefault()
         For Each x In res
             If esSel Then x.Sel = True : x.EnProc = enProc : outs.Add(x)
         Next
         If Not esSel Then
-            Dim cuenta = If(Regex.IsMatch(r, "^(INSERT|UPDATE|DELETE|REPLACE)\b|^CREATE\s+(TEMPORARY\s+)?TABLE\s+\S+\s+AS\s+SELECT", RO), fila.Cuenta, -1)
+            Dim cuenta = If(Regex.IsMatch(r, "^(INSERT|UPDATE|DELETE|REPLACE)\b|^CREATE\s+(TEMPORARY\s+)?TABLE\s+\S+\s+AS\s+SELECT", RO), ultimo.Cuenta, -1)
             outs.Add(New Resultado With {.Cuenta = cuenta, .EnProc = enProc})
         End If
     End Sub
