@@ -41,7 +41,7 @@ End Class
 
 Public Class Motor
     Const RO As RegexOptions = RegexOptions.IgnoreCase Or RegexOptions.Singleline
-    Public Shared MyPuerto As Integer = 3307, Sesiones As New Concurrent.ConcurrentDictionary(Of Integer, Sesion)
+    Public Shared PuertoMySql As Integer = 3307, Sesiones As New Concurrent.ConcurrentDictionary(Of Integer, Sesion)
     Public Shared DirDatos As String
     Public Cn As MySqlConnection, Ses As Sesion
     Private columnasTabla As New Dictionary(Of String, List(Of Object()))(StringComparer.OrdinalIgnoreCase), charCols As HashSet(Of String), temporales As New List(Of String)
@@ -54,7 +54,7 @@ Public Class Motor
 
     Public Sub New(ses As Sesion)
         Me.Ses = ses
-        Cn = New MySqlConnection("Server=127.0.0.1;Port=" & MyPuerto & ";User ID=root;Password=;Pooling=false;UseAffectedRows=false;AllowUserVariables=true;" &
+        Cn = New MySqlConnection("Server=127.0.0.1;Port=" & PuertoMySql & ";User ID=root;Password=;Pooling=false;UseAffectedRows=false;AllowUserVariables=true;" &
                                  "ConvertZeroDateTime=true;TreatTinyAsBoolean=false;GuidFormat=None;CharacterSet=utf8mb4;DefaultCommandTimeout=0;AllowLoadLocalInfile=false")
         Cn.Open()
         Ejecutar("SET NAMES utf8mb4; SET collation_connection = @@collation_server", Nothing)
@@ -384,7 +384,7 @@ Public Class Motor
     ' Runs a MariaDB client on this server, its input from a file when one is given.
     Private Shared Sub Cliente(programa As String, entrada As String, ParamArray args() As String)
         Dim psi As New ProcessStartInfo(programa) With {.RedirectStandardInput = entrada IsNot Nothing, .RedirectStandardError = True}
-        For Each a In {"--no-defaults", "--host=127.0.0.1", "--port=" & MyPuerto, "--user=root", "--default-character-set=utf8mb4"}.Concat(args)
+        For Each a In {"--no-defaults", "--host=127.0.0.1", "--port=" & PuertoMySql, "--user=root", "--default-character-set=utf8mb4"}.Concat(args)
             psi.ArgumentList.Add(a)
         Next
         Using pr = Process.Start(psi)

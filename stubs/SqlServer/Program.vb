@@ -14,7 +14,7 @@ Module Program
         Next
         Dim v As String = Nothing
         If op.TryGetValue("mysql-port", v) OrElse Environment.GetEnvironmentVariable("SQLSTUB_MYSQL_PORT") IsNot Nothing Then
-            Motor.MyPuerto = CInt(If(v, Environment.GetEnvironmentVariable("SQLSTUB_MYSQL_PORT")))
+            Motor.PuertoMySql = CInt(If(v, Environment.GetEnvironmentVariable("SQLSTUB_MYSQL_PORT")))
         End If
         Motor.DirDatos = If(op.TryGetValue("db-files", v), v, If(Environment.GetEnvironmentVariable("SQLSTUB_DB_FILES"), "."))
         If op.ContainsKey("script") OrElse op.ContainsKey("query") Then Return Guion(op)
@@ -27,7 +27,7 @@ Module Program
         Catch ex As Exception
             ls.RemoveAt(ls.Count - 1)
         End Try
-        Console.WriteLine("SQL Server stand-in listening on 127.0.0.1," & puerto & " (MariaDB port " & Motor.MyPuerto & ")")
+        Console.WriteLine("SQL Server stand-in listening on 127.0.0.1," & puerto & " (MariaDB port " & Motor.PuertoMySql & ")")
         Dim hilos = ls.Select(Function(l) New Threading.Thread(Sub() Aceptar(l))).ToList()
         hilos.ForEach(Sub(h) h.Start())
         hilos.ForEach(Sub(h) h.Join())
