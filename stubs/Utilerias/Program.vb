@@ -101,12 +101,12 @@ Module Program
             New XElement(NS + "return",
                 New XElement(XSD + "cantidad", lista.Count),
                 pagina.Select(Function(c) New XElement(XSD + "cfdis",
-                    E("cancelado", If(c.fechaCancelacion.HasValue, "true", "false")), E("emisorNombre", c.emisorNombre),
-                    E("emisorRFC", c.emisorRFC), E("fechaCancelacion", Fecha(c.fechaCancelacion)),
-                    E("fechaEmision", Fecha(c.fechaEmision)), E("fechaTimbrado", Fecha(c.fechaTimbrado)),
-                    E("folio", c.folio), E("receptorNombre", c.receptorNombre), E("receptorRFC", c.receptorRFC),
-                    E("selloDigital", c.sello), E("selloSAT", c.selloSAT), E("serie", c.serie),
-                    E("total", XmlConvert.ToString(c.total)), E("uuid", c.uuid))),
+                    Elemento("cancelado", If(c.fechaCancelacion.HasValue, "true", "false")), Elemento("emisorNombre", c.emisorNombre),
+                    Elemento("emisorRFC", c.emisorRFC), Elemento("fechaCancelacion", Fecha(c.fechaCancelacion)),
+                    Elemento("fechaEmision", Fecha(c.fechaEmision)), Elemento("fechaTimbrado", Fecha(c.fechaTimbrado)),
+                    Elemento("folio", c.folio), Elemento("receptorNombre", c.receptorNombre), Elemento("receptorRFC", c.receptorRFC),
+                    Elemento("selloDigital", c.sello), Elemento("selloSAT", c.selloSAT), Elemento("serie", c.serie),
+                    Elemento("total", XmlConvert.ToString(c.total)), Elemento("uuid", c.uuid))),
                 New XElement(XSD + "mensaje", lista.Count & " comprobantes encontrados"),
                 New XElement(XSD + "status", 200)))
     End Function
@@ -119,12 +119,12 @@ Module Program
             If comp.Name.LocalName <> "Comprobante" OrElse tfd Is Nothing Then Return Nothing
             Dim emi As XElement = comp.Elements().FirstOrDefault(Function(x) x.Name.LocalName = "Emisor")
             Dim rec As XElement = comp.Elements().FirstOrDefault(Function(x) x.Name.LocalName = "Receptor")
-            Dim c As New CfdiDatos With {.uuid = At(tfd, "UUID"), .emisorRFC = At(emi, "Rfc"), .emisorNombre = At(emi, "Nombre"),
-                .receptorRFC = At(rec, "Rfc"), .receptorNombre = At(rec, "Nombre"), .folio = At(comp, "Folio"), .serie = At(comp, "Serie"),
-                .sello = At(comp, "Sello"), .selloSAT = At(tfd, "SelloSAT"), .total = Decimal.Parse(If(At(comp, "Total"), "0"), INV),
-                .fechaEmision = Utc(At(comp, "Fecha")), .fechaTimbrado = Utc(At(tfd, "FechaTimbrado"))}
+            Dim c As New CfdiDatos With {.uuid = Atributo(tfd, "UUID"), .emisorRFC = Atributo(emi, "Rfc"), .emisorNombre = Atributo(emi, "Nombre"),
+                .receptorRFC = Atributo(rec, "Rfc"), .receptorNombre = Atributo(rec, "Nombre"), .folio = Atributo(comp, "Folio"), .serie = Atributo(comp, "Serie"),
+                .sello = Atributo(comp, "Sello"), .selloSAT = Atributo(tfd, "SelloSAT"), .total = Decimal.Parse(If(Atributo(comp, "Total"), "0"), INV),
+                .fechaEmision = Utc(Atributo(comp, "Fecha")), .fechaTimbrado = Utc(Atributo(tfd, "FechaTimbrado"))}
             Dim strCan As String = Path.ChangeExtension(strArc, ".cancel")
-            If File.Exists(strCan) Then c.fechaCancelacion = Utc(At(XElement.Load(strCan), "Fecha"))
+            If File.Exists(strCan) Then c.fechaCancelacion = Utc(Atributo(XElement.Load(strCan), "Fecha"))
             Return c
         Catch ex As Exception
             Console.Error.WriteLine(strArc & ": " & ex.Message)
@@ -133,7 +133,7 @@ Module Program
     End Function
 
     ' CFDI 4.0/3.3 names start in upper case, 3.2 ones in lower case.
-    Private Function At(el As XElement, strNombre As String) As String
+    Private Function Atributo(el As XElement, strNombre As String) As String
         If el Is Nothing Then Return Nothing
         Return If(el.Attribute(strNombre)?.Value, el.Attribute(LCase(Left(strNombre, 1)) & Mid(strNombre, 2))?.Value)
     End Function
@@ -157,7 +157,7 @@ Module Program
     End Function
 
     ' An element of the reply's data type; Nothing goes out as xsi:nil, as the proxy's IsNullable members expect.
-    Private Function E(strNombre As String, strValor As String) As XElement
+    Private Function Elemento(strNombre As String, strValor As String) As XElement
         If strValor Is Nothing Then Return New XElement(XSD + strNombre, New XAttribute(XSI + "nil", "true"))
         Return New XElement(XSD + strNombre, strValor)
     End Function
