@@ -80,9 +80,6 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
         Public Sub SetParameterValue(name As String, val As Object)
             DataDefinition.ParameterFields(name).CurrentValue = val
         End Sub
-        Public Sub SetParameterValue(index As Integer, val As Object)
-            DataDefinition.ParameterFields(index).CurrentValue = val
-        End Sub
         Public Sub ExportToDisk(formatType As [Shared].ExportFormatType, fileName As String)
             Dim strDir As String = Path.GetDirectoryName(fileName)
             If strDir <> "" Then Directory.CreateDirectory(strDir)
@@ -92,9 +89,6 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
             SyncLock PrintLog
                 PrintLog.Add(ReportName() & "|" & nCopies & "|" & collated & "|" & startPageN & "|" & endPageN)
             End SyncLock
-        End Sub
-        Public Sub Close()
-            DataSourceTable = Nothing
         End Sub
         ''' <summary>The report as text: name, one "name: value" line per parameter, then the rows tab-separated.</summary>
         Public Function ToText() As String
@@ -154,7 +148,6 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
     End Class
     Public Class Section
         Public Property Name As String
-        Public Property SuppressSection As Boolean
     End Class
 
     Public Class DataDefinition
@@ -185,11 +178,6 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
     Public Class ParameterFieldDefinition
         Implements [Shared].IParameterField
         Public Property Name As String Implements [Shared].IParameterField.Name
-        Public ReadOnly Property ParameterFieldName As String
-            Get
-                Return Name
-            End Get
-        End Property
         Public Property CurrentValue As Object Implements [Shared].IParameterField.CurrentValue
     End Class
 End Namespace
@@ -225,10 +213,6 @@ Namespace Global.CrystalDecisions.Windows.Forms
             End If
             lblTitulo.Text = String.Join(vbCrLf, rpt.ToText().Split({vbCrLf, vbLf}, StringSplitOptions.None).TakeWhile(Function(s) s <> ""))
             grdDatos.DataSource = rpt.DataSourceTable
-        End Sub
-        Public Sub PrintReport()
-            Dim rpt As CrystalReports.Engine.ReportDocument = TryCast(objReportSource, CrystalReports.Engine.ReportDocument)
-            If rpt IsNot Nothing Then rpt.PrintToPrinter(1, False, 0, 0)
         End Sub
     End Class
 End Namespace
