@@ -8,7 +8,7 @@ if [ ! -e "$zonas/Central Standard Time (Mexico)" ]; then
 fi
 export TZDIR=$zonas
 # Mono's DataGrid.CurrentRowIndex is not the list position as on .NET (0 on an empty list, ignored on a grid not shown):
-# a System.Windows.Forms with it mended (scripts/DataGridMono.cs) goes in a private GAC that Mono searches first.
+# a System.Windows.Forms patched to act as .NET's (scripts/DataGridMono.cs) goes in a private GAC that Mono searches first.
 gac=${TMPDIR:-/tmp}/nomina-swf-$(md5sum < "$(dirname "${BASH_SOURCE[0]}")/DataGridMono.cs" | cut -c1-8); swf=$gac/lib/mono/gac/System.Windows.Forms/4.0.0.0__b77a5c561934e089
 if [ ! -f "$swf/System.Windows.Forms.dll" ]; then
   cecil=$(ls -d /usr/lib/mono/gac/Mono.Cecil/0.11*/ | head -1); tmp=$(mktemp -d)
