@@ -116,7 +116,7 @@ Public Class frmNom_AltaHistorialDig
     Dim proProc As New Process
 
     '--> Inicializaciones
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaHistorialDig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         claExhibeLogo.clase_ExhibeLogo()          'Método para ejecutar la imagen del logo 
         PicLogo.Image = claExhibeLogo.clase_imgLogo
