@@ -48,7 +48,7 @@ Public Class frmNom_AltaPorImss
     Dim strClave As String = "0001"
     Dim claRegSeg As New claseRegistraSeguridad
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaPorImss_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         Call Msg_Error()
