@@ -200,7 +200,7 @@ Partial Public Class frmNom_CalcularIspt
 
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_CalcularIspt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo() 'Muestra el logotipo
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
@@ -212,7 +212,7 @@ Partial Public Class frmNom_CalcularIspt
         ActivarInactivar_campos(False)
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_CalcularIspt_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
     End Sub
 
