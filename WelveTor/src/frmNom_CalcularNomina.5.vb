@@ -5,7 +5,7 @@ Imports System.Data.SqlClient
 Partial Public Class frmNom_CalcularNomina
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_CalcularNomina_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call clase_ExhibeLogo()
         PicLogo.Image = clase_imgLogo
 
@@ -76,7 +76,7 @@ Partial Public Class frmNom_CalcularNomina
         End If
         txtCve.Focus()
     End Sub
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmNom_CalcularNomina_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
     End Sub
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
         Dim frmTmp As frmNom_ConsultarNomCdx
