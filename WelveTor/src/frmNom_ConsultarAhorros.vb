@@ -180,7 +180,7 @@ Public Class frmNom_ConsultarAhorros
 
 #End Region
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarAhorros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '*** llama la clase para leer el logo bmp
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
@@ -209,7 +209,7 @@ Public Class frmNom_ConsultarAhorros
         txtNombre.Focus()
 
     End Sub
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_ConsultarAhorros_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
     End Sub
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
