@@ -40,7 +40,7 @@ Public Class frmNom_ConsultarCiudades
     Dim intColAnt As Integer = -1
     Dim strColSort As String
 
-    Private Sub frmCom_CatalogoCiudades_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarCiudades_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Exhibe el logo.
         claExhibeLogo.clase_ExhibeLogo()
 
