@@ -111,7 +111,7 @@ Public Class frmNom_ConsultarEmps
     ''' Procesa_grid sets a RowFilter. carga_Vista walks davEmp.Count rows by table index, so it
     ''' only sees every row while the view is unfiltered.
     ''' </summary>
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarEmps_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveEmp = ""
