@@ -271,7 +271,7 @@ Public Class frmNom_ConsultarTabVacAgu
     ''' set and view with the full table and sets the print button. If that second load fails, the
     ''' grid and the button stay on the rows from Carga_FormatoCdx.
     ''' </summary>
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarTabVacAgu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         ' Clears the shared Module1 value every time this screen loads.
@@ -284,7 +284,7 @@ Public Class frmNom_ConsultarTabVacAgu
 
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_ConsultarTabVacAgu_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
         Dim intB As Integer
