@@ -88,7 +88,7 @@ Public Class frmNom_ManCierreAnual
     Dim intPos As Integer
     Dim decImp, decPag, decDias, decIngr As Decimal
 
-    Private Sub frmCnt_CierreAnual_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ManCierreAnual_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Carga_ParametrosImagenes()
         'exhibe el logo de acuerdo al sistema en el que se esta trabajando
         claExhibeLogo.clase_ExhibeLogo()
