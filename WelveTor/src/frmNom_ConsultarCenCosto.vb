@@ -8,10 +8,10 @@ Public Class frmNom_ConsultarCenCosto
 
     Dim claExhibeLogo As New claseExhibeLogo
     Dim cnnBD As New SqlConnection
-    Dim dapGpo As New SqlDataAdapter
-    Dim dasGpo As New DataSet
-    Dim davGpo As New DataView
-    Dim strGpo As String
+    Dim dapCec As New SqlDataAdapter
+    Dim dasCec As New DataSet
+    Dim davCec As New DataView
+    Dim strCec As String
     Dim strFiltro As String
 
     Public Sub New()
@@ -50,7 +50,7 @@ Public Class frmNom_ConsultarCenCosto
                 Cursor.Current = Cursors.WaitCursor
                 Try
                     modRep = 9
-                    modDataView = davGpo
+                    modDataView = davCec
                     Dim frmImp As New frmNom_ImpReportes
                     frmImp.ShowDialog()
                     strTipo = "R"
@@ -83,47 +83,47 @@ Public Class frmNom_ConsultarCenCosto
         If txtNombre.Text <> "" Then
             strFiltro = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         End If
-        davGpo.RowFilter = strFiltro
+        davCec.RowFilter = strFiltro
         modStrFiltro = strFiltro
-        grdGpo.DataSource = davGpo
+        grdGpo.DataSource = davCec
         ' Se revisa la vista: con Mono, CurrentRowIndex puede quedar en 0 aunque el filtro no deje renglones.
-        If davGpo.Count > 0 Then
+        If davCec.Count > 0 Then
             grdGpo.CurrentRowIndex = 0
             grdGpo.Select(0)
         End If
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davCec.Count.ToString
     End Sub
 
     Private Function Hay_Renglon() As Boolean
-        Return grdGpo.CurrentRowIndex >= 0 And grdGpo.CurrentRowIndex < davGpo.Count
+        Return grdGpo.CurrentRowIndex >= 0 And grdGpo.CurrentRowIndex < davCec.Count
     End Function
 
     Private Sub Asigna_campos()
-        modClaveCec = davGpo(grdGpo.CurrentRowIndex)("aCve").ToString.Trim
+        modClaveCec = davCec(grdGpo.CurrentRowIndex)("aCve").ToString.Trim
     End Sub
 
     Private Sub Exhibe_grid()
         Try
             cnnBD.ConnectionString = modstrcnnBDNom
             cnnBD.Open()
-            strGpo = "SELECT NomCec_Clave AS aCve, NomCec_Nombre AS aDes FROM NomCec ORDER BY NomCec_Clave"
-            dapGpo.SelectCommand = New SqlCommand(strGpo, cnnBD)
-            dasGpo = New DataSet()
+            strCec = "SELECT NomCec_Clave AS aCve, NomCec_Nombre AS aDes FROM NomCec ORDER BY NomCec_Clave"
+            dapCec.SelectCommand = New SqlCommand(strCec, cnnBD)
+            dasCec = New DataSet()
             ' El nombre de la tabla debe ser el MappingName de DataGridTableStyle1.
-            dapGpo.Fill(dasGpo, "grdGpo")
-            davGpo = dasGpo.Tables("grdGpo").DefaultView
-            grdGpo.DataSource = davGpo
-            If davGpo.Count > 0 Then
+            dapCec.Fill(dasCec, "grdGpo")
+            davCec = dasCec.Tables("grdGpo").DefaultView
+            grdGpo.DataSource = davCec
+            If davCec.Count > 0 Then
                 grdGpo.CurrentRowIndex = 0
                 grdGpo.Select(0)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            dapGpo.Dispose()
+            dapCec.Dispose()
             cnnBD.Close()
         End Try
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davCec.Count.ToString
     End Sub
 
     Private Function PreparaStr(ByVal strValor As String) As String
