@@ -1111,8 +1111,8 @@ Public Class frmNom_ConsultarAhorros
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
 
-        Catch cxpt As Exception
-            MessageBox.Show(cxpt.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
