@@ -72,8 +72,8 @@ Public Class frmNom_ConsultarBancos
                     ' The report receives the filtered view, so it prints only the rows now
                     ' listed.
                     modDataView = davBan
-                    Dim frmCnt_Rep As New frmNom_ImpReportes
-                    frmCnt_Rep.ShowDialog()
+                    Dim frmImp As New frmNom_ImpReportes
+                    frmImp.ShowDialog()
                     strTipo = "R"
                     strActividad = "Reporte: Catálogo de Bancos."
                     ' Logged only after the report dialog returns without an exception.
