@@ -280,7 +280,7 @@ Public Class frmNom_ConsultarTabVacAgu
         Call Carga_FormatoCdx()
 
         lblNomMes.Text = modNomMes
-        Call Exhibe_TablaIspt()
+        Call Exhibe_TablaVacAgu()
 
     End Sub
 
@@ -326,7 +326,7 @@ Public Class frmNom_ConsultarTabVacAgu
             grdCdx.Select(grdCdx.CurrentRowIndex)
         End If
     End Sub
-    Private Sub Exhibe_TablaIspt()
+    Private Sub Exhibe_TablaVacAgu()
         Call Exhibe_Cdx()
     End Sub
     Private Sub Exhibe_Cdx()
