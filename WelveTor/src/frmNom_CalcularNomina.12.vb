@@ -450,67 +450,67 @@ Partial Public Class frmNom_CalcularNomina
             If darIms.HasRows Then
                 If darIms.Read Then
                     Try
-                        decRieTraEmp = CType(darIms.GetDecimal(2), Decimal)
+                        decRieTraEmp = darIms.GetDecimal(2)
                     Catch ex As Exception
                         decRieTraEmp = 0
                     End Try
                     Try
-                        decEnfMatH3Emp = CType(darIms.GetDecimal(5), Decimal)
+                        decEnfMatH3Emp = darIms.GetDecimal(5)
                     Catch ex As Exception
                         decEnfMatH3Emp = 0
                     End Try
                     Try
-                        decEnfMatM3Emp = CType(darIms.GetDecimal(8), Decimal)
+                        decEnfMatM3Emp = darIms.GetDecimal(8)
                     Catch ex As Exception
                         decEnfMatM3Emp = 0
                     End Try
                     Try
-                        decEnfMatDinEmp = CType(darIms.GetDecimal(11), Decimal)
+                        decEnfMatDinEmp = darIms.GetDecimal(11)
                     Catch ex As Exception
                         decEnfMatDinEmp = 0
                     End Try
                     Try
-                        decEnfMatPenEmp = CType(darIms.GetDecimal(14), Decimal)
+                        decEnfMatPenEmp = darIms.GetDecimal(14)
                     Catch ex As Exception
                         decEnfMatPenEmp = 0
                     End Try
                     Try
-                        decInvVidEmp = CType(darIms.GetDecimal(17), Decimal)
+                        decInvVidEmp = darIms.GetDecimal(17)
                     Catch ex As Exception
                         decInvVidEmp = 0
                     End Try
                     Try
-                        decGuaEmp = CType(darIms.GetDecimal(20), Decimal)
+                        decGuaEmp = darIms.GetDecimal(20)
                     Catch ex As Exception
                         decGuaEmp = 0
                     End Try
                     Try
-                        decCesVejEmp = CType(darIms.GetDecimal(23), Decimal)
+                        decCesVejEmp = darIms.GetDecimal(23)
                     Catch ex As Exception
                         decCesVejEmp = 0
                     End Try
                     Try
-                        decRetEmp = CType(darIms.GetDecimal(26), Decimal)
+                        decRetEmp = darIms.GetDecimal(26)
                     Catch ex As Exception
                         decRetEmp = 0
                     End Try
                     Try
-                        decTopEnfMat = CType(darIms.GetDecimal(28), Decimal)
+                        decTopEnfMat = darIms.GetDecimal(28)
                     Catch ex As Exception
                         decTopEnfMat = 0
                     End Try
                     Try
-                        decTopInvVej = CType(darIms.GetDecimal(29), Decimal)
+                        decTopInvVej = darIms.GetDecimal(29)
                     Catch ex As Exception
                         decTopInvVej = 0
                     End Try
                     Try
-                        decTopInf = CType(darIms.GetDecimal(30), Decimal)
+                        decTopInf = darIms.GetDecimal(30)
                     Catch ex As Exception
                         decTopInf = 0
                     End Try
                     Try
-                        decTopSar = CType(darIms.GetDecimal(31), Decimal)
+                        decTopSar = darIms.GetDecimal(31)
                     Catch ex As Exception
                         decTopSar = 0
                     End Try

@@ -25,10 +25,10 @@ Partial Public Class frmNom_CalcularNomina
             darCon3 = cmdCon3.ExecuteReader()
             If darCon3.HasRows Then
                 If darCon3.Read() Then
-                    Try : lblDes.Text = CStr(darCon3.GetString(4)).Trim : Catch ex As Exception
+                    Try : lblDes.Text = darCon3.GetString(4).Trim : Catch ex As Exception
                         lblDes.Text = ""
                     End Try
-                    Try : strUni = CStr(darCon3.GetString(5)).Trim : Catch ex As Exception
+                    Try : strUni = darCon3.GetString(5).Trim : Catch ex As Exception
                         strUni = "0"
                     End Try
                     ' Side effect: the ordinary concept's unit is saved only for type "0".
@@ -40,35 +40,35 @@ Partial Public Class frmNom_CalcularNomina
                         Case "1" : lblUni.Text = "HORAS"
                         Case "2" : lblUni.Text = "UNIDAD"
                     End Select
-                    Try : strCmbSue = CStr(darCon3.GetString(6)).Trim : Catch ex As Exception
+                    Try : strCmbSue = darCon3.GetString(6).Trim : Catch ex As Exception
                         strCmbSue = "0"
                     End Try
-                    Try : strHab = CStr(darCon3.GetString(7)).Trim : Catch ex As Exception
+                    Try : strHab = darCon3.GetString(7).Trim : Catch ex As Exception
                         strHab = "0"
                     End Try
-                    Try : decFac = CDec(darCon3.GetDecimal(8)) : Catch ex As Exception
+                    Try : decFac = darCon3.GetDecimal(8) : Catch ex As Exception
                         decFac = CDec("0")
                     End Try
                     If strCmbTip = "1" And txtCon.Text = "13" Then decFacFonAho = decFac
                     ' Four decimals are always shown, e.g. 12.5 appears as "12.5000".
                     lblFac.Text = Format(decFac, "##0.0000")
-                    Try : strVecCon = CStr(darCon3.GetString(9)).Trim : Catch ex As Exception
+                    Try : strVecCon = darCon3.GetString(9).Trim : Catch ex As Exception
                         ' Default is a string of 100 "0" characters.
                         strVecCon = StrDup(100, "0")
                     End Try
-                    Try : strTip = CStr(darCon3.GetString(10)).Trim : Catch ex As Exception
+                    Try : strTip = darCon3.GetString(10).Trim : Catch ex As Exception
                         strTip = "0"
                     End Try
-                    Try : strEspOpc = CStr(darCon3.GetString(16)).Trim : Catch ex As Exception
+                    Try : strEspOpc = darCon3.GetString(16).Trim : Catch ex As Exception
                         strEspOpc = "0"
                     End Try
-                    Try : strEspSue = CStr(darCon3.GetString(17)).Trim : Catch ex As Exception
+                    Try : strEspSue = darCon3.GetString(17).Trim : Catch ex As Exception
                         strEspSue = "0"
                     End Try
-                    Try : decEspPor = CDec(darCon3.GetDecimal(18)) : Catch ex As Exception
+                    Try : decEspPor = darCon3.GetDecimal(18) : Catch ex As Exception
                         decEspPor = 0
                     End Try
-                    Try : decEspFij = CDec(darCon3.GetDecimal(19)) : Catch ex As Exception
+                    Try : decEspFij = darCon3.GetDecimal(19) : Catch ex As Exception
                         decEspFij = 0
                     End Try
                     bolExisteCon3 = True
@@ -110,17 +110,17 @@ Partial Public Class frmNom_CalcularNomina
             If darCon.HasRows Then                          'Si existe el registro...
                 If darCon.Read() Then
                     'Obtengo los datos del registro
-                    Try : strDesCon = CStr(darCon.GetString(4)).Trim : Catch ex As Exception
+                    Try : strDesCon = darCon.GetString(4).Trim : Catch ex As Exception
                         strDesCon = ""
                     End Try
-                    Try : strTip = CStr(darCon.GetString(10)).Trim : Catch ex As Exception
+                    Try : strTip = darCon.GetString(10).Trim : Catch ex As Exception
                         strTip = "0"
                     End Try
                     strCveTipX = strTip
-                    Try : strCveFolX = CStr(darCon.GetString(11)).Trim : Catch ex As Exception
+                    Try : strCveFolX = darCon.GetString(11).Trim : Catch ex As Exception
                         strCveFolX = "00"
                     End Try
-                    Try : strMod = CStr(darCon.GetString(12)).Trim : Catch ex As Exception
+                    Try : strMod = darCon.GetString(12).Trim : Catch ex As Exception
                         strMod = "0"
                     End Try
                     bolExisteCon = True
@@ -161,7 +161,7 @@ Partial Public Class frmNom_CalcularNomina
             If darCxc.HasRows Then                          'Si existe el registro...
                 If darCxc.Read() Then
                     'Obtengo los datos del registro
-                    Try : strDesc = CStr(darCxc.GetString(10)).Trim : Catch ex As Exception
+                    Try : strDesc = darCxc.GetString(10).Trim : Catch ex As Exception
                         strDesc = ""
                     End Try
                     bolExisteCxc = True
@@ -196,7 +196,7 @@ Partial Public Class frmNom_CalcularNomina
             If darCxp.HasRows Then                          'Si existe el registro...
                 If darCxp.Read() Then
                     'Obtengo los datos del registro
-                    Try : strDesc = CStr(darCxp.GetString(9)).Trim : Catch ex As Exception
+                    Try : strDesc = darCxp.GetString(9).Trim : Catch ex As Exception
                         strDesc = ""
                     End Try
                     bolExisteCxp = True
@@ -235,7 +235,7 @@ Partial Public Class frmNom_CalcularNomina
             If darEmp.HasRows Then                          'Si existe el registro...
                 If darEmp.Read() Then
                     'Obtengo los datos del registro
-                    Try : intEmp = CInt(darEmp.GetInt32(1)) : Catch ex As Exception
+                    Try : intEmp = darEmp.GetInt32(1) : Catch ex As Exception
                         intEmp = 0
                     End Try
                     bolExisteEmp = True
