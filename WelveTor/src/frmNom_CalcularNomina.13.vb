@@ -172,8 +172,8 @@ Partial Public Class frmNom_CalcularNomina
             strFolio = davCdx.Item(grdCdx.CurrentRowIndex).Item("aFol")
             decSubFijo = davCdx.Item(grdCdx.CurrentRowIndex).Item("aFij")
             modClaveNom = davCdx.Item(grdCdx.CurrentRowIndex).Item("aFolNom")
-            txtCan.Text = Format(decCan, "#,##0.00").ToString
-            txtUnit.Text = Format(decUnit, "#,##0.00").ToString
+            txtCan.Text = Format(decCan, "#,##0.00")
+            txtUnit.Text = Format(decUnit, "#,##0.00")
             grdCdx.Select(grdCdx.CurrentRowIndex)
             btnBorrar.Visible = True
             btnGrabar.Visible = True
@@ -318,9 +318,9 @@ Partial Public Class frmNom_CalcularNomina
         End If
         '* 03-Nov-2017
 
-        strFec1G = Format(dtpFec1.Value.Date, "yyyyMMdd").ToString
-        strFec2G = Format(dtpFec2.Value.Date, "yyyyMMdd").ToString
-        strFecG = Format(Today.Date, "yyyyMMdd").ToString
+        strFec1G = Format(dtpFec1.Value.Date, "yyyyMMdd")
+        strFec2G = Format(dtpFec2.Value.Date, "yyyyMMdd")
+        strFecG = Format(Today.Date, "yyyyMMdd")
 
         decUnit = Round(decUnit, 2)
 

@@ -336,8 +336,8 @@ Partial Public Class frmNom_CalcularNomina
 
     Private Sub Leer_Pago()
         ' Only the date part is compared, and it is sent as yyyyMMdd text.
-        strFec1G = Format(dtpFec1.Value.Date, "yyyyMMdd").ToString
-        strFec2G = Format(dtpFec2.Value.Date, "yyyyMMdd").ToString
+        strFec1G = Format(dtpFec1.Value.Date, "yyyyMMdd")
+        strFec2G = Format(dtpFec2.Value.Date, "yyyyMMdd")
         Try
             'Verificar si existe
             bolExistePag = False

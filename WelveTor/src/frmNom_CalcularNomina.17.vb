@@ -501,7 +501,7 @@ Partial Public Class frmNom_CalcularNomina
     Private Sub Calcular_SubAnt()
         ' Indexes 0 to 2 take no prior subsidy. Index 3 sums within month mMes. Index 4 sums every
         ' period. Only rows with type and status "1" count.
-        Dim strEmpSub As String = If(bolPtu, CStr(strClave), txtEmp.Text).Trim
+        Dim strEmpSub As String = If(bolPtu, strClave, txtEmp.Text).Trim
         Select Case cmbTab.SelectedIndex
             Case 0, 1, 2
                 ' Both prior amounts are cleared here.
@@ -519,7 +519,7 @@ Partial Public Class frmNom_CalcularNomina
 
                 cmdSum = New SqlClient.SqlCommand(strSum, cnnBDNomSub)
                 cmdSum.Parameters.AddWithValue("@Emp", strEmpSub)
-                cmdSum.Parameters.AddWithValue("@Mes", CStr(mMes).Trim)
+                cmdSum.Parameters.AddWithValue("@Mes", mMes.Trim)
                 Try
                     decSubAnt = cmdSum.ExecuteScalar
                 Catch ex As Exception
@@ -534,7 +534,7 @@ Partial Public Class frmNom_CalcularNomina
 
                 cmdSum = New SqlClient.SqlCommand(strSum, cnnBDNomSub)
                 cmdSum.Parameters.AddWithValue("@Emp", strEmpSub)
-                cmdSum.Parameters.AddWithValue("@Mes", CStr(mMes).Trim)
+                cmdSum.Parameters.AddWithValue("@Mes", mMes.Trim)
                 Try
                     decFijAnt = cmdSum.ExecuteScalar
                 Catch ex As Exception
@@ -617,7 +617,7 @@ Partial Public Class frmNom_CalcularNomina
              & " AND NomNom_Sta = " & PreparaStr("1")
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDNom)
         cmdSum.Parameters.AddWithValue("@Emp", strClave.Trim)
-        cmdSum.Parameters.AddWithValue("@Pos", CStr(modCveVac).Trim)
+        cmdSum.Parameters.AddWithValue("@Pos", modCveVac.Trim)
         Try
             decDiaPag = cmdSum.ExecuteScalar
         Catch exc As Exception
@@ -631,7 +631,7 @@ Partial Public Class frmNom_CalcularNomina
              & " AND NomNom_Sta = " & PreparaStr("1")
         cmdSum = New SqlClient.SqlCommand(strSum, cnnBDNom)
         cmdSum.Parameters.AddWithValue("@Emp", strClave.Trim)
-        cmdSum.Parameters.AddWithValue("@Pos", CStr(modCveVac).Trim)
+        cmdSum.Parameters.AddWithValue("@Pos", modCveVac.Trim)
         Try
             decImpPag = cmdSum.ExecuteScalar
         Catch exc As Exception

@@ -153,7 +153,7 @@ Partial Public Class frmNom_CalcularNomina
                 If decHrsReloj > mdecMaxHrs Then
                     strMsg = "Emp: " & strCveEmpReloj & "  " & strNomCom & "   Hrs trab: " & _
                     Format(decHrsReloj, "00.00") & "   Hrs ext: " & _
-                    Format(decHrsExtReloj, "00.00") & "   Horas trabajadas mayor que " & Format(mdecMaxHrs, "#0.00").ToString
+                    Format(decHrsExtReloj, "00.00") & "   Horas trabajadas mayor que " & Format(mdecMaxHrs, "#0.00")
                     Crear_ArchivoTxt()
                     intKont = intKont + 1
                 ElseIf bolExisteEmp = False Then
