@@ -679,12 +679,12 @@ Public Class frmNom_ConsultarEmps
             If darCiu.HasRows Then
                 If darCiu.Read Then
                     Try
-                        strNomCiu = CStr(darCiu.GetString(1)).Trim
+                        strNomCiu = darCiu.GetString(1).Trim
                     Catch ex As Exception
                         strNomCiu = ""
                     End Try
                     Try
-                        strNomEdo = CStr(darCiu.GetString(2)).Trim
+                        strNomEdo = darCiu.GetString(2).Trim
                     Catch ex As Exception
                         strNomEdo = ""
                     End Try
@@ -723,17 +723,17 @@ Public Class frmNom_ConsultarEmps
             If darEmp.HasRows Then
                 If darEmp.Read Then
                     Try
-                        strNombre = CStr(darEmp.GetString(3).Trim)
+                        strNombre = darEmp.GetString(3).Trim
                     Catch ex As Exception
                         strNombre = ""
                     End Try
                     Try
-                        strPaterno = CStr(darEmp.GetString(4).Trim)
+                        strPaterno = darEmp.GetString(4).Trim
                     Catch ex As Exception
                         strPaterno = ""
                     End Try
                     Try
-                        strMaterno = CStr(darEmp.GetString(5).Trim)
+                        strMaterno = darEmp.GetString(5).Trim
                     Catch ex As Exception
                         strMaterno = ""
                     End Try
@@ -769,7 +769,7 @@ Public Class frmNom_ConsultarEmps
             If darDep.HasRows Then
                 If darDep.Read Then
                     Try
-                        strNomDep = CStr(darDep.GetString(1)).Trim
+                        strNomDep = darDep.GetString(1).Trim
                     Catch ex As Exception
                         strNomDep = ""
                     End Try
@@ -802,7 +802,7 @@ Public Class frmNom_ConsultarEmps
             If darCla.HasRows Then
                 If darCla.Read Then
                     Try
-                        strNomCla = CStr(darCla.GetString(1)).Trim
+                        strNomCla = darCla.GetString(1).Trim
                     Catch ex As Exception
                         strNomCla = ""
                     End Try
@@ -836,13 +836,13 @@ Public Class frmNom_ConsultarEmps
             If darPue.HasRows Then
                 If darPue.Read Then
                     Try
-                        strNomPue = CStr(darPue.GetString(1)).Trim
+                        strNomPue = darPue.GetString(1).Trim
                     Catch ex As Exception
                         strNomPue = ""
                     End Try
 
                     Try
-                        decSueDia = CType(darPue.GetDecimal(2), Decimal)
+                        decSueDia = darPue.GetDecimal(2)
                     Catch ex As Exception
                         decSueDia = CType(0, Decimal)
                     End Try
@@ -876,7 +876,7 @@ Public Class frmNom_ConsultarEmps
             If darGpo.HasRows Then
                 If darGpo.Read Then
                     Try
-                        strNomGpo = CStr(darGpo.GetString(1)).Trim
+                        strNomGpo = darGpo.GetString(1).Trim
                     Catch ex As Exception
                         strNomGpo = ""
                     End Try
