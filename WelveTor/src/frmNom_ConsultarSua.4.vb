@@ -147,8 +147,8 @@ Partial Public Class frmNom_ConsultarSua
         strMsg = ""
 
         modFiltros = ""
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         ' Both bounds are inclusive and use yyyyMMdd, so 15 March 2024 becomes 20240315.
         strFilFecha = "(NomAbm_FecMov >= " & PreparaStr(strFec1) & " AND " & "NomAbm_FecMov <= " & PreparaStr(strFec2) & ")"
         If txtCla.Text <> "" Then
@@ -164,8 +164,8 @@ Partial Public Class frmNom_ConsultarSua
             modFiltros = modFiltros & ",  " & txtNombre.Text.Trim
         End If
         modMsg = Mid(modFiltros, 1, 200)
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         mRegPat = "REGISTRO PATRONAL  " & modImss & "          NUMERO DE GUIA  01400"
         ' modFiltros is reused. The filter list built above has already been copied into modMsg
         ' (cut to 200 characters), and from here on modFiltros holds only the date range. Keep

@@ -16,8 +16,8 @@ Partial Public Class frmNom_ConsultarSua
             cnnBDNomEmp.Open()
             cnnBDNomAbm.ConnectionString = modstrcnnBDNom
             cnnBDNomAbm.Open()
-            strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-            strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+            strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+            strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
             ' The range is built once before the loop and is reused by Leer_Abm and
             ' Leer_Incapacidad. Both bounds are inclusive and written as yyyyMMdd text.
             strFilFecha = "(NomAbm_FecMov >= " & PreparaStr(strFec1) & " AND NomAbm_FecMov <= " & PreparaStr(strFec2) & ")"
@@ -191,7 +191,7 @@ Partial Public Class frmNom_ConsultarSua
                     Try
                         ' The date is written as 8 digits in day, month, year order. If it can't
                         ' be read, it becomes eight zeros.
-                        strInfFec = Format(darCdx2.GetDateTime(7), "ddMMyyyy").ToString
+                        strInfFec = Format(darCdx2.GetDateTime(7), "ddMMyyyy")
                     Catch ex As Exception
                         strInfFec = StrDup(8, "0")
                     End Try

@@ -225,8 +225,8 @@ Partial Public Class frmNom_ConsultarSua
             dtpFecMod.Value = Today.Date
         End If
 
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
         ' mStaOpc picks the output names. Only option 3 writes a second file, for movements.
         Select Case mStaOpc
@@ -370,7 +370,7 @@ Partial Public Class frmNom_ConsultarSua
                     ' the repeat count negative, which sends the value to the fallback of
                     ' seven zeros.
                     decSueInt = CDec(davEmp.Item(grdEmp.CurrentRowIndex).Item("aSueInt"))
-                    strSueInt = Format(decSueInt, "##0.00").ToString
+                    strSueInt = Format(decSueInt, "##0.00")
                     strSueInt = Replace(strSueInt, ".", "")
                     strSueInt = StrDup(7 - Len(strSueInt), "0") & strSueInt
                 Catch ex As Exception
@@ -399,7 +399,7 @@ Partial Public Class frmNom_ConsultarSua
                 End Try
                 ' Dates are written as day, month and four-digit year with no separators. A
                 ' missing or invalid change date is written as today.
-                strFecMod = Format(datFecMod, "ddMMyyyy").ToString
+                strFecMod = Format(datFecMod, "ddMMyyyy")
 
                 Try
                     strCveEmp = davEmp.Item(grdEmp.CurrentRowIndex).Item("aEmp").ToString
@@ -442,7 +442,7 @@ Partial Public Class frmNom_ConsultarSua
                     Catch ex As Exception
                         datFecIng = Today.Date
                     End Try
-                    strFecIng = Format(datFecIng, "ddMMyyyy").ToString
+                    strFecIng = Format(datFecIng, "ddMMyyyy")
 
                     Try
                         strInfNum = davEmp.Item(grdEmp.CurrentRowIndex).Item("aCreInf").Trim
@@ -453,7 +453,7 @@ Partial Public Class frmNom_ConsultarSua
 
                     Try
                         datInfFec = CDate(davEmp.Item(grdEmp.CurrentRowIndex).Item("aFecIni"))
-                        strInfFec = Format(datInfFec, "ddMMyyyy").ToString
+                        strInfFec = Format(datInfFec, "ddMMyyyy")
                     Catch ex As Exception
                         strInfFec = StrDup(8, " ")
                     End Try
