@@ -145,7 +145,7 @@ Public Class frmNom_ManCierreAnual
         pbar1.PerformStep()
         ' Val gives 0 for a non-numeric modAno, which makes the new year "0001"; the format always
         ' keeps four digits.
-        strNuevoAno = Format(Val(modAno) + 1, "0000").ToString
+        strNuevoAno = Format(Val(modAno) + 1, "0000")
         ' The new name keeps the first 13 characters of the current name and appends the new year.
         ' A name of 13 characters plus a 4-digit year yields another name of that shape; a shorter
         ' name is kept whole.
@@ -202,7 +202,7 @@ Public Class frmNom_ManCierreAnual
         Asignar_conexion()
         Adjuntar_BD()
         If bolCierreAnual = False Then
-            modstrBDNom = strBDAnt : modstrcnnBDNom = strCnnBDant : modAno = Format(Val(strNuevoAno) - 1, "0000").ToString
+            modstrBDNom = strBDAnt : modstrcnnBDNom = strCnnBDant : modAno = Format(Val(strNuevoAno) - 1, "0000")
             strConecBD = strConecBDant
             Adjuntar_BD()
             Exit Sub
@@ -211,7 +211,7 @@ Public Class frmNom_ManCierreAnual
         ' Each system owns four characters of the year vector, starting at 4 * (modSistema - 1) +
         ' 1. For modSistema 3 the new year overwrites characters 9 to 12, and the other systems'
         ' years stay as they are.
-        Mid(strVectorAnos, (4 * (modSistema - 1) + 1), 4) = strNuevoAno.ToString
+        Mid(strVectorAnos, (4 * (modSistema - 1) + 1), 4) = strNuevoAno
         modAno = strNuevoAno : modVectorAnos = strVectorAnos
         Grabar_VectorAnos()
         ' Copiar_BaseDatos has already pointed modstrcnnBDNom at the new database, so this
@@ -289,7 +289,7 @@ Public Class frmNom_ManCierreAnual
             Actualiza_DatosNom()
         Catch exc As Exception
             strError = exc.Message
-            MessageBox.Show(strError.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(strError, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapTabla.Dispose()
         End Try
@@ -372,7 +372,7 @@ Public Class frmNom_ManCierreAnual
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
             strError = exc.Message
-            MessageBox.Show("Error al adjuntar la Base de Datos: " & Chr(13) & strError.ToString, strSistema, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error al adjuntar la Base de Datos: " & Chr(13) & strError, strSistema, MessageBoxButtons.OK, MessageBoxIcon.Error)
             bolCierreAnual = False
         Finally
             cmdDatos.Dispose()
@@ -398,7 +398,7 @@ Public Class frmNom_ManCierreAnual
             bolCierreAnual = True
         Catch exc As Exception
             strError = exc.Message
-            MessageBox.Show("Error al separar la Base de Datos" & Chr(13) & strError.ToString, strSistema, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Error al separar la Base de Datos" & Chr(13) & strError, strSistema, MessageBoxButtons.OK, MessageBoxIcon.Error)
             bolCierreAnual = False
         Finally
             cmdDatos.Dispose()
@@ -419,7 +419,7 @@ Public Class frmNom_ManCierreAnual
 
         'cpm los archivos de la BD a copiar
         strBDAnt = modstrBDNom
-        strNuevoAno = Format(Val(modAno) + 1, "0000").ToString
+        strNuevoAno = Format(Val(modAno) + 1, "0000")
         strBDNva = Mid(modstrBDNom, 1, 13) & strNuevoAno
         Select Case modCnx
             Case 0
@@ -444,7 +444,7 @@ Public Class frmNom_ManCierreAnual
             bolCierreAnual = True
         Catch exc As Exception
             strError = exc.Message
-            MessageBox.Show(strError.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(strError, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             bolCierreAnual = False
             Exit Sub
         End Try
@@ -467,7 +467,7 @@ Public Class frmNom_ManCierreAnual
             Actualiza_DatosSeg()
         Catch exc As Exception
             strError = exc.Message
-            MessageBox.Show(strError.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(strError, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cnnBDSEG.Close()
             cnnBDSEG.Dispose()
@@ -513,7 +513,7 @@ Public Class frmNom_ManCierreAnual
             Actualiza_DatosNom()
         Catch exc As Exception
             strError = exc.Message
-            MessageBox.Show(strError.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(strError, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
         End Try
@@ -530,7 +530,7 @@ Public Class frmNom_ManCierreAnual
             Inicializar_consecutivo()
         Catch exc As Exception
             strError = exc.Message
-            MessageBox.Show(strError.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(strError, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
         End Try
@@ -570,7 +570,7 @@ Public Class frmNom_ManCierreAnual
             Inicializar_consecutivo()
         Catch exc As Exception
             strError = exc.Message
-            MessageBox.Show(strError.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(strError, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
         End Try
@@ -638,7 +638,7 @@ Public Class frmNom_ManCierreAnual
             bolCierreAnual = True
         Catch exc As Exception
             strError = exc.Message
-            MessageBox.Show(strError.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(strError, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             bolCierreAnual = False
         Finally
             cmdDatos.Dispose()
