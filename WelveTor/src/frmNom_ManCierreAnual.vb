@@ -306,7 +306,7 @@ Public Class frmNom_ManCierreAnual
         Dim dasUsua As New DataSet
         Dim strUsua As String
         Dim cnnBDM As New SqlClient.SqlConnection
-        Dim strCnnBDM, strUsuRet, strConteo As String
+        Dim strCnnBDM, strUsuRet As String
         Dim NumUsu As Integer
         strCnnBDM = "Data Source=" & modSvrSql & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=master"
         Try
@@ -319,8 +319,7 @@ Public Class frmNom_ManCierreAnual
             dasUsua = New DataSet
             dapUsua.Fill(dasUsua, "tblUsuario")
             strUsuRet = dasUsua.Tables(0).Rows.Count.ToString
-            strConteo = strUsuRet
-            NumUsu = strConteo
+            NumUsu = strUsuRet
             If NumUsu > 0 Then
                 Respuesta = MessageBox.Show("No se debe hacer el cierre " & Chr(13) & "Hay " & NumUsu & " usuarios conectados Confirmar cierre...", "Status", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
                 If Respuesta = MsgBoxResult.Yes Then
@@ -604,8 +603,6 @@ Public Class frmNom_ManCierreAnual
     ''' open; otherwise returns the error message.
     ''' </summary>
     Public Function PruebaConexion_BDNom(Optional ByVal UserName As String = "", Optional ByVal Password As String = "", Optional ByVal DataSource As String = "") As String
-        Dim strError As String
-
         strCnnBD = "Data Source=" & modSvrSql & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=" & strBDNva & ";POOLING=FALSE"
         If cnnBDNom.State = ConnectionState.Open Then
             Return ""
@@ -613,11 +610,9 @@ Public Class frmNom_ManCierreAnual
         Try
             cnnBDNom.ConnectionString = strCnnBD
             cnnBDNom.Open()
-            strError = ""
-            Return strError
+            Return ""
         Catch exc As Exception
-            strError = exc.Message
-            Return strError
+            Return exc.Message
         Finally
             cnnBDNom.Close()
             cnnBDNom.Dispose()
