@@ -241,7 +241,7 @@ Public Class frmNom_AltaHistorialDig
                 ' Counts the matches and keeps the last path, which is used only when exactly one
                 ' file matched.
                 For Each strTxt In objArchivos
-                    strPdf2 = strTxt.ToString()
+                    strPdf2 = strTxt
                     intK += 1
                 Next
                 If intK > 1 Then
