@@ -287,12 +287,9 @@ Public Class frmNom_ConsultarTabVacAgu
     Private Sub frmNom_ConsultarTabVacAgu_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
-        Dim intB As Integer
-
         ' Buttons 0 and 1 are separators, so index 2 is always Imprimir. Reordering the toolbar
         ' buttons breaks this Case and Botones_ImprimeModifica.
-        intB = tbaPrincipal.Buttons.IndexOf(e.Button)
-        Select Case intB
+        Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
             Case 2
                 Cursor.Current = Cursors.WaitCursor
                 modStaRei = ""
