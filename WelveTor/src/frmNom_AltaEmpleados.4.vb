@@ -7,7 +7,7 @@ Partial Public Class frmNom_AltaEmpleados
 	Inherits System.Windows.Forms.Form
 	
 	
-	Private Sub frmCnt_AltaInsMp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmNom_AltaEmpleados_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		
 		strPF = Environment.GetEnvironmentVariable("processor_architecture")
 		If strPF = "AMD64" Then
@@ -58,7 +58,7 @@ Partial Public Class frmNom_AltaEmpleados
 	
 	
 	
-	Private Sub frmCnt_AltaConc_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+	Private Sub frmNom_AltaEmpleados_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 		
 		Dispose_Imagen()
 		
