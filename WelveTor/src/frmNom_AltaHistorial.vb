@@ -99,7 +99,7 @@ Public Class frmNom_AltaHistorial
     Dim decDiaAgu As Decimal
     Dim strAntig As String
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaHistorial_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         ' On 64-bit Windows the 32-bit program-files folder is used. The document templates and
