@@ -85,7 +85,7 @@ Public Class frmNom_AltaPreNom
         InitializeComponent()
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaPreNom_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
@@ -108,7 +108,7 @@ Public Class frmNom_AltaPreNom
 
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaPreNom_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
         Inicializar_CamposTxt()
         txtCve.Focus()
