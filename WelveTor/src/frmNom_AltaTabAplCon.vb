@@ -119,7 +119,7 @@ Public Class frmNom_AltaTabAplCon
     ''' Load order: connection check, blank fields, empty grid, full table with descriptions, then
     ''' menu permissions.
     ''' </summary>
-    Private Sub frmCom_Compras_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaTabAplCon_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()   '1/12/2011
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveIns = ""
@@ -149,7 +149,7 @@ Public Class frmNom_AltaTabAplCon
         txtCla.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaTabAplCon_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
 
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
