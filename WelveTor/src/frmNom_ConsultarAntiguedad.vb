@@ -17,7 +17,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
     ''' The filters are initialised before the grid and view are built, so the first view is
     ''' unfiltered.
     ''' </summary>
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarAntiguedad_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Inicializa las variables con la información del logo
         claExhibeLogo.clase_ExhibeLogo()
         Me.PicLogo.Image = claExhibeLogo.clase_imgLogo
