@@ -284,7 +284,7 @@ Public Class frmNom_ConsultarConceptosDem
     ''' Order matters here. Carga_FormatoCdx binds the grid before any concept is shown, and cmbDem
     ''' must hold a valid index before Exhibe_Conceptos uses it as a lookup list.
     ''' </summary>
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarConceptosDem_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
@@ -308,7 +308,7 @@ Public Class frmNom_ConsultarConceptosDem
 
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_ConsultarConceptosDem_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
     End Sub
 
