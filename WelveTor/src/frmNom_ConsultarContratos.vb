@@ -59,7 +59,7 @@ Partial Public Class frmNom_ConsultarContratos
 
 	Dim bolExisteCt2 As Boolean
 
-	Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub frmNom_ConsultarContratos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		claExhibeLogo.clase_ExhibeLogo()
 		PicLogo.Image = claExhibeLogo.clase_imgLogo
 
