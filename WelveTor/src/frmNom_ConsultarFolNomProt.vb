@@ -41,7 +41,7 @@ Public Class frmNom_ConsultarFolNomProt
     Dim dr2 As DataRow
     Dim intI As Integer
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarFolNomProt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Para ponerle el logotipo a la forma
         claExhibeLogo.clase_ExhibeLogo()
