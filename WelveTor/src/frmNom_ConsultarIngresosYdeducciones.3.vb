@@ -13,7 +13,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
     ' ******************************************************************************
 
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarIngresosYdeducciones_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         Me.PicLogo.Image = claExhibeLogo.clase_imgLogo
 
