@@ -214,7 +214,7 @@ Public Class frmNom_ManModAbm
     Dim claRegSeg As New claseRegistraSeguridad
 
 
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ManModAbm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Carga inicial
 
         '******exhibe logo*******
@@ -234,7 +234,7 @@ Public Class frmNom_ManModAbm
 
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, _
+    Private Sub frmNom_ManModAbm_Closed(ByVal sender As Object, _
        ByVal e As System.EventArgs) _
        Handles MyBase.Closed
     End Sub
