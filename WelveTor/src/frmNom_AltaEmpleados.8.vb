@@ -245,8 +245,8 @@ Partial Public Class frmNom_AltaEmpleados
 
             'Sueldo integrado bimestral
 
-            decVacBim = (decSueIntBim * decDiasAgu)
-            decAguBim = (decSueIntBim * decDiasVac) * decPriVac
+            decAguBim = (decSueIntBim * decDiasAgu)
+            decVacBim = (decSueIntBim * decDiasVac) * decPriVac
             decTem = Math.Round((decVacBim + decAguBim) / 365, 2)
 
             decSueIntBim += decTem
