@@ -11,7 +11,7 @@ Public Class frmNom_AltaPreNom
     Private cnnBDNom As New SqlConnection
     Private cnnBDNom2 As New SqlConnection
     Private cnnBDNomFol As New SqlConnection
-    Private cnnBDCntfolio As New SqlConnection
+    Private cnnBDNomFolio As New SqlConnection
     Private cnnBDCnt As New SqlConnection
     Private dapDoc As New SqlDataAdapter
     Private strDoc As String
@@ -850,17 +850,17 @@ Public Class frmNom_AltaPreNom
     Private Sub Genera_folio()
 
         Try
-            cnnBDCntfolio.ConnectionString = modstrcnnBDNom
-            cnnBDCntfolio.Open()
-            cmdFolio = New SqlCommand(strIncFolio, cnnBDCntfolio)
+            cnnBDNomFolio.ConnectionString = modstrcnnBDNom
+            cnnBDNomFolio.Open()
+            cmdFolio = New SqlCommand(strIncFolio, cnnBDNomFolio)
             intFolio = cmdFolio.ExecuteScalar
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
             Throw
         Finally
             cmdFolio.Dispose()
-            cnnBDCntfolio.Close()
-            cnnBDCntfolio.Dispose()
+            cnnBDNomFolio.Close()
+            cnnBDNomFolio.Dispose()
         End Try
 
     End Sub
