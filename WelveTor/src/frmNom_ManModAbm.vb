@@ -243,9 +243,7 @@ Public Class frmNom_ManModAbm
     ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) _
     Handles tbaPrincipal.ButtonClick
 
-        Dim intMNcia As Integer = tbaPrincipal.Buttons.IndexOf(e.Button)
-
-        Select Case intMNcia
+        Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
             ' Index 2 is Grabar because buttons 0 and 1 are separators. ActivarInactivar_Grabar
             ' uses the same index, so reordering the toolbar breaks both.
             Case 2
