@@ -313,13 +313,9 @@ Public Class frmNom_ConsultarConceptosDem
     End Sub
 
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
-        Dim intBoton As Integer
-        Dim strBoton As String
-
         ' Buttons 0 and 1 are separators, so Imprimir is index 2. Adding or reordering toolbar
         ' buttons shifts this number.
-        intBoton = tbaPrincipal.Buttons.IndexOf(e.Button)
-        Select Case intBoton
+        Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
 
             Case 2 'Imprimir
                 Cursor.Current = Cursors.WaitCursor
@@ -327,8 +323,7 @@ Public Class frmNom_ConsultarConceptosDem
                 modStaRei = ""
                 ' With no selection this is "-1", and strMsg and modMsg keep whatever values they
                 ' held before.
-                strBoton = cmbTab.SelectedIndex.ToString
-                Select Case strBoton
+                Select Case cmbTab.SelectedIndex.ToString
                     Case "0"
                         strMsg = "Percepciones"
                         modMsg = "PERCEPCIONES"
@@ -357,10 +352,7 @@ Public Class frmNom_ConsultarConceptosDem
     End Sub
 
     Private Sub Inhabilitar_Campos()
-        Dim strBoton As String
-
-        strBoton = cmbTab.SelectedIndex.ToString
-        Select Case strBoton
+        Select Case cmbTab.SelectedIndex.ToString
             Case "0"
                 cmbDem.SelectedIndex = 0
             Case "1"
