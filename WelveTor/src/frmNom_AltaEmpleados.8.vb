@@ -5,7 +5,7 @@ Partial Public Class frmNom_AltaEmpleados
 
     Private Sub Borrar_Registros()
 
-        strFecModG = Format(dtpFecMod.Value.Date, "yyyyMMdd").ToString 'Asegura formato de Fecha
+        strFecModG = Format(dtpFecMod.Value.Date, "yyyyMMdd") 'Asegura formato de Fecha
 
         Try
 
@@ -112,8 +112,8 @@ Partial Public Class frmNom_AltaEmpleados
 
         Definir_Fechas()
 
-        strFecModG = Format(dtpFecMod.Value.Date, "yyyyMMdd").ToString 'Asegura formato de Fecha
-        strFecActG = Format(Today.Date, "yyyyMMdd").ToString 'Asegura formato de Fecha
+        strFecModG = Format(dtpFecMod.Value.Date, "yyyyMMdd") 'Asegura formato de Fecha
+        strFecActG = Format(Today.Date, "yyyyMMdd") 'Asegura formato de Fecha
 
         Try
 
