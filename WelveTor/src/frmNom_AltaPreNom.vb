@@ -489,7 +489,7 @@ Public Class frmNom_AltaPreNom
                 ' value falls back to the current month.
                 cmbMes.SelectedIndex = CInt(davCdx.Item(grdCdx.CurrentRowIndex).Item("aMes").ToString.Trim) - 1
             Catch exc As Exception
-                cmbMes.SelectedIndex = CInt(Today.Month.ToString) - 1
+                cmbMes.SelectedIndex = Today.Month - 1
             End Try
 
             Try
@@ -736,9 +736,9 @@ Public Class frmNom_AltaPreNom
 
     Private Sub Proceso_grabar()
 
-        strFec1 = Format(dtpFec1.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFec2.Value.Date, "yyyyMMdd").ToString
-        strFecG = Format(Today.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFec1.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFec2.Value.Date, "yyyyMMdd")
+        strFecG = Format(Today.Date, "yyyyMMdd")
         strMes = cmbMes.SelectedItem
         strArcTxt = ""
         strCvePol = ""
@@ -772,7 +772,7 @@ Public Class frmNom_AltaPreNom
                 dapCdx.InsertCommand = New SqlCommand(strCdx, cnnBDNom)
                 strDatos = strCdx
                 Actualiza_datos()
-                Select Case CInt(cmbTab.SelectedIndex)
+                Select Case cmbTab.SelectedIndex
                     Case 0
                         strMsg = "Semanal"
                     Case 1
