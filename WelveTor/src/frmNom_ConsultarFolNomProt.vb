@@ -236,7 +236,7 @@ Public Class frmNom_ConsultarFolNomProt
             grdGpo.Select(0)
         End If
         ' Counts visible rows, so it reflects the filter.
-        lblReg.Text = CType(davGpo.Count.ToString, String)
+        lblReg.Text = davGpo.Count.ToString
     End Sub
     Private Sub Ejecuta_Proceso()
         ''Obteniendo los filtros
@@ -313,7 +313,7 @@ Public Class frmNom_ConsultarFolNomProt
         End Try
 
         Asigna_campos()
-        lblReg.Text = CType(davGpo.Count.ToString, String)
+        lblReg.Text = davGpo.Count.ToString
 
     End Sub
     Private Sub Carga_NomProt()
