@@ -130,8 +130,8 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
             modFiltros = modFiltros & ",  " & txtNombre.Text.Trim
         End If
         modMsg = Mid(modFiltros, 1, 200)
-        strFec1 = Format((dtpFechaIni.Value).Date, "yyyyMMdd").ToString
-        strFec2 = Format((dtpFechaFin.Value).Date, "yyyyMMdd").ToString
+        strFec1 = Format((dtpFechaIni.Value).Date, "yyyyMMdd")
+        strFec2 = Format((dtpFechaFin.Value).Date, "yyyyMMdd")
 
         If Not Me.chkIngVar.Checked Then
 

@@ -347,7 +347,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
     Private Sub Borrar_SalInt()
         ' The date is passed as yyyyMMdd with the time removed, which is the same form
         ' Leer_FecSalInt uses to look up these rows.
-        strFecModG = Format(dtpFecMod.Value.Date(), "yyyyMMdd").ToString()
+        strFecModG = Format(dtpFecMod.Value.Date(), "yyyyMMdd")
         Try
             ' Every row with Sta "2" on that date is removed, for all employees. The statement is
             ' passed on through strDatos.
@@ -365,7 +365,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
     End Sub
 
     Private Sub Leer_FecSalInt()
-        strFecModG = Format(dtpFecMod.Value.Date(), "yyyyMMdd").ToString()
+        strFecModG = Format(dtpFecMod.Value.Date(), "yyyyMMdd")
         Try
             ' The flag is cleared before the connection opens, so any failure leaves it False.
             bolExisteReg = False

@@ -26,8 +26,8 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
         ' strBim is a SQL condition appended to every query on NomNom.
         strBim = "(NomNom_Bim = " + PreparaStr(strBim) + ")"
         Definir_Fechas()
-        strFecModG = (Format(dtpFecMod.Value.Date, "yyyyMMdd")).ToString
-        strFecActG = (Format(Today.Date, "yyyyMMdd")).ToString
+        strFecModG = Format(dtpFecMod.Value.Date, "yyyyMMdd")
+        strFecActG = Format(Today.Date, "yyyyMMdd")
         For intI = 0 To davEmp.Count - 1
             PBar1.PerformStep()
             'Toma los datos del DataViewGrid

@@ -411,8 +411,8 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
             dtpFecMod.Value = Today.Date
         End If
 
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
     End Sub
 
@@ -482,7 +482,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
     End Sub
 
     Private Sub Verifica_UltFec()
-        If CDate(dtpFecMod.Value.Date) <= datUltFec.Date Then
+        If dtpFecMod.Value.Date <= datUltFec.Date Then
             Beep()
             If chkBim.Checked Then
                 ErrorProv.SetError(dtpFecMod, "Ya existen registros con fecha igual o mayor. " & Chr(13) & _
@@ -499,7 +499,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
 
     Private Sub Leer_UltimaFec()
         datUltFec = Today.Date
-        strFechaG = Format(dtpFecMod.Value.Date, "yyyyMMdd").ToString
+        strFechaG = Format(dtpFecMod.Value.Date, "yyyyMMdd")
         Try
             cnnBDNom.ConnectionString = modstrcnnBDNom 'strConn
             cnnBDNom.Open()
