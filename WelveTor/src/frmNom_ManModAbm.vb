@@ -374,8 +374,8 @@ Public Class frmNom_ManModAbm
             cmbTip.SelectedIndex = strSta
             txtPue.Text = strPue.Trim
             dtpFecMov.Value = datFecMov
-            txtSueDia.Text = Format(decSueDia, "#,##0.00").ToString
-            txtSueInt.Text = Format(decSueInt, "#,##0.00").ToString
+            txtSueDia.Text = Format(decSueDia, "#,##0.00")
+            txtSueInt.Text = Format(decSueInt, "#,##0.00")
 
             ActivarInactivar_Registro(True)
             grdEmp.Select(grdEmp.CurrentRowIndex)
