@@ -286,8 +286,8 @@ Public Class frmNom_AltaTabAplCon
     End Sub
 
     Private Sub txtDep_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDep.KeyUp
-        ' Key codes 27 and 38 are Esc and Up arrow; both step back to the previous field.
-        If (e.KeyCode = 27) Or (e.KeyCode = 38) Then
+        ' Esc and Up arrow both step back to the previous field.
+        If (e.KeyCode = Keys.Escape) Or (e.KeyCode = Keys.Up) Then
             txtCla.Focus()
         End If
     End Sub
@@ -340,7 +340,7 @@ Public Class frmNom_AltaTabAplCon
     End Sub
 
     Private Sub txtTip_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTip.KeyUp
-        If (e.KeyCode = 27) Or (e.KeyCode = 38) Then
+        If (e.KeyCode = Keys.Escape) Or (e.KeyCode = Keys.Up) Then
             txtDep.Focus()
         End If
 
@@ -407,7 +407,7 @@ Public Class frmNom_AltaTabAplCon
     End Sub
 
     Private Sub txtCon_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCon.KeyUp
-        If (e.KeyCode = 27) Or (e.KeyCode = 38) Then
+        If (e.KeyCode = Keys.Escape) Or (e.KeyCode = Keys.Up) Then
             txtTip.Focus()
         End If
     End Sub
@@ -1311,7 +1311,7 @@ Public Class frmNom_AltaTabAplCon
     End Sub
 
     Private Sub txtCc2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc2.KeyUp
-        If (e.KeyCode = 38) Or (e.KeyCode = 27) Then
+        If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Escape) Then
             txtCc1.Focus()
         End If
     End Sub
@@ -1383,7 +1383,7 @@ Public Class frmNom_AltaTabAplCon
     End Sub
 
     Private Sub txtCc3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc3.KeyUp
-        If (e.KeyCode = 38) Or (e.KeyCode = 27) Then
+        If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Escape) Then
             txtCc2.Focus()
         End If
     End Sub
@@ -1477,7 +1477,7 @@ Public Class frmNom_AltaTabAplCon
     End Sub
 
     Private Sub txtCc4_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc4.KeyUp
-        If (e.KeyCode = 38) Or (e.KeyCode = 27) Then
+        If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Escape) Then
             txtCc3.Focus()
         End If
     End Sub
