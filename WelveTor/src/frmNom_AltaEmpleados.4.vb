@@ -219,7 +219,7 @@ Partial Public Class frmNom_AltaEmpleados
 	End Sub
 	
 	Private Sub txtEmp_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtEmp.KeyDown
-		If e.KeyCode = 13 Or e.KeyCode = 40 Then ' Cuando presione ENTER.
+		If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then ' Cuando presione ENTER.
 			If Len(txtEmp.Text) = 0 Then
 				txtEmp.Focus()
 			Else
@@ -269,7 +269,7 @@ Partial Public Class frmNom_AltaEmpleados
 	
 	Private Sub txtCiu_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCiu.KeyDown
 		
-		If e.KeyCode = 13 Or e.KeyCode = 40 Then ' Cuando presione ENTER.
+		If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then ' Cuando presione ENTER.
 			strCveCiu = txtCiu.Text.Trim
 			Leer_Ciudad()
 			' Chequear que el código de ciudad exista.
@@ -290,7 +290,7 @@ Partial Public Class frmNom_AltaEmpleados
 	Private Sub txtCiu_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCiu.KeyUp
 		
 		' Up arrow or Escape returns to the previous field.
-		If e.KeyCode = 38 Or e.KeyCode = 27 Then ' Cuando presione flecha Up.
+		If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then ' Cuando presione flecha Up.
 			txtCol.Focus()
 		End If
 		
@@ -315,7 +315,7 @@ Partial Public Class frmNom_AltaEmpleados
 	
 	Private Sub txtClaCon_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtClaCon.KeyDown
 		
-		If e.KeyCode = 13 Or e.KeyCode = 40 Then ' Cuando presione ENTER.
+		If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then ' Cuando presione ENTER.
 			' A three-character code gives no padding; reaching the full length triggers the
 			' lookup in TextChanged.
 			txtClaCon.Text = StrDup(3 - Len(txtClaCon.Text), "0") & txtClaCon.Text
@@ -339,7 +339,7 @@ Partial Public Class frmNom_AltaEmpleados
 	
 	Private Sub txtClaCon_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtClaCon.KeyUp
 		
-		If e.KeyCode = 38 Or e.KeyCode = 27 Then ' Cuando presione flecha Up.
+		If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then ' Cuando presione flecha Up.
 			txtCur.Focus()
 		End If
 		
@@ -364,7 +364,7 @@ Partial Public Class frmNom_AltaEmpleados
 	
 	Private Sub txtDep_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDep.KeyDown
 		
-		If e.KeyCode = 13 Or e.KeyCode = 40 Then ' Cuando presione ENTER.
+		If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then ' Cuando presione ENTER.
 			txtDep.Text = StrDup(3 - Len(txtDep.Text), "0") & txtDep.Text
 		End If
 		
@@ -386,7 +386,7 @@ Partial Public Class frmNom_AltaEmpleados
 	
 	Private Sub txtDep_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDep.KeyUp
 		
-		If e.KeyCode = 38 Or e.KeyCode = 27 Then ' Cuando presione flecha Up.
+		If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then ' Cuando presione flecha Up.
 			txtClaCon.Focus()
 		End If
 		
@@ -431,7 +431,7 @@ Partial Public Class frmNom_AltaEmpleados
 	
 	Private Sub txtPue_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPue.KeyDown
 		
-		If e.KeyCode = 13 Or e.KeyCode = 40 Then ' Cuando presione ENTER.
+		If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then ' Cuando presione ENTER.
 			txtPue.Text = StrDup(3 - Len(txtPue.Text), "0") & txtPue.Text
 		End If
 		
@@ -453,7 +453,7 @@ Partial Public Class frmNom_AltaEmpleados
 	
 	Private Sub txtPue_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPue.KeyUp
 		
-		If e.KeyCode = 38 Or e.KeyCode = 27 Then ' Cuando presione flecha Up.
+		If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then ' Cuando presione flecha Up.
 			txtDep.Focus()
 		End If
 		
@@ -477,7 +477,7 @@ Partial Public Class frmNom_AltaEmpleados
 	End Sub
 	
 	Private Sub txtGpo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtGpo.KeyDown
-		If e.KeyCode = 13 Or e.KeyCode = 40 Then ' Cuando presione ENTER flecha abajo
+		If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then ' Cuando presione ENTER flecha abajo
 			txtGpo.Text = StrDup(3 - Len(txtGpo.Text), "0") & txtGpo.Text
 		End If
 	End Sub
@@ -497,7 +497,7 @@ Partial Public Class frmNom_AltaEmpleados
 	End Sub
 	
 	Private Sub txtGpo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtGpo.KeyUp
-		If e.KeyCode = 38 Or e.KeyCode = 27 Then ' Cuando presione flecha Up.
+		If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then ' Cuando presione flecha Up.
 			txtPue.Focus()
 		End If
 	End Sub
@@ -524,7 +524,7 @@ Partial Public Class frmNom_AltaEmpleados
 	
 	Private Sub txtCiuNac_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCiuNac.KeyDown
 		
-		If e.KeyCode = 40 Or e.KeyCode = 13 Then ' Cuando presione ENTER flecha abajo
+		If e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then ' Cuando presione ENTER flecha abajo
 			strCveCiu = txtCiuNac.Text.Trim
 			Leer_Ciudad()
 			' Chequear que el código de ciudad exista.
@@ -543,7 +543,7 @@ Partial Public Class frmNom_AltaEmpleados
 	End Sub
 	
 	Private Sub txtCiuNac_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCiuNac.KeyUp
-		If e.KeyCode = 38 Or e.KeyCode = 27 Then ' Cuando presione flecha Up.
+		If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then ' Cuando presione flecha Up.
 			dtpFecNac.Focus()
 		End If
 	End Sub
