@@ -1,4 +1,0 @@
-Partial Class frmNom_ConsultarAntiguedad
-    Inherits System.Windows.Forms.Form
-
-End Class
