@@ -1,7 +1,7 @@
 Partial Public Class frmNom_AltaConceptos
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmCom_Compras_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaConceptos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
 
         Me.PicLogo.Image = claExhibeLogo.clase_imgLogo
@@ -25,7 +25,7 @@ Partial Public Class frmNom_AltaConceptos
         Me.txtRen.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmNom_AltaConceptos_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
     End Sub
 
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
