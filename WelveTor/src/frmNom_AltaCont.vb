@@ -33,7 +33,7 @@ Partial Public Class frmNom_AltaCont
     End Sub
 
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaCont_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         ' The lookup form reports the chosen code through modClaveRep, with an empty value meaning
@@ -49,7 +49,7 @@ Partial Public Class frmNom_AltaCont
     End Sub
 
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaCont_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Inicializar_camposTxt()
         txtCve.Focus()
     End Sub
