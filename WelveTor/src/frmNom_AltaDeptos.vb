@@ -68,7 +68,7 @@ Public Class frmNom_AltaDeptos
         InitializeComponent()
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaDeptos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
@@ -85,7 +85,7 @@ Public Class frmNom_AltaDeptos
     ''' <summary>
     ''' Empties the fields on close, so they start blank if this instance is shown again.
     ''' </summary>
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaDeptos_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Inicializar_camposTxt()
         txtCve.Focus()
     End Sub
