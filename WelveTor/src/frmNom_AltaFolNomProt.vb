@@ -248,7 +248,7 @@ Partial Public Class frmNom_AltaFolNomProt
 
 #Region "Eventos del Form"
 
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaFolNomProt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Exhibir al logo
         'Procedimiento para exhibir logo
         claExhibeLogo.clase_ExhibeLogo()
@@ -272,7 +272,7 @@ Partial Public Class frmNom_AltaFolNomProt
         txtCve.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaFolNomProt_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
 
 #End Region
