@@ -148,7 +148,7 @@ Public Class frmNom_AuditoriaSat
         AddHandler cmbMes.SelectedIndexChanged, AddressOf cmbMes_SelectedIndexChanged
     End Sub
 
-    Private Sub FrmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AuditoriaSat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblRfcEmisor.Text = mRfcEmisor
         txtSerie.Text = mFeSer
         ' The 22nd character of modVecNom (Mid is 1-based) selects test mode when it is "1". Then
