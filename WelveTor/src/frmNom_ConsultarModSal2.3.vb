@@ -9,7 +9,7 @@ Imports System.Security.Cryptography
 Partial Public Class frmNom_ConsultarModSal2
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarModSal2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Exhibimos la imagen del logotipo.
         claExhibeLogo.clase_ExhibeLogo()
