@@ -10,7 +10,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
 
 #Region "Generales del sistema"
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarRecibosNomina_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         claExhibeLogo.clase_ExhibeLogo()
