@@ -160,7 +160,7 @@ Public Class frmNom_ManModificarPtu
     Dim dr1, dr2, dr3 As DataRow
     Dim claRegSeg As New claseRegistraSeguridad
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ManModificarPtu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '-----Exhibe el logo de la compañía seleccionada
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
@@ -174,7 +174,7 @@ Public Class frmNom_ManModificarPtu
         txtEmp.Focus()
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_ManModificarPtu_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Call Dispose_Imagen()
     End Sub
 
