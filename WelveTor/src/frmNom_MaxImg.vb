@@ -9,7 +9,7 @@ Partial Public Class frmNom_MaxImg
         'Agregar cualquier inicialización después de la llamada a InitializeComponent()
     End Sub
 
-    Private Sub frmPru_MaxImg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_MaxImg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The title shows modstrImagen; if assigning the image fails, the box is left empty.
         Me.Text = "Sistema Entradas y Salidas - " & modstrImagen
         Try
