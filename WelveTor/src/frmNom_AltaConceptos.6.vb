@@ -283,7 +283,7 @@ Partial Public Class frmNom_AltaConceptos
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             ' The connection is closed and disposed on every path, including when a match is
             ' found.
@@ -473,7 +473,7 @@ Partial Public Class frmNom_AltaConceptos
                 davRowCdx.Item("aEspFij") = decEspFij
                 davRowCdx.EndEdit()
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             End Try
         Else  'Actualiza Cdx
             Try
@@ -507,7 +507,7 @@ Partial Public Class frmNom_AltaConceptos
                 davCdx.Item(grdCdx.CurrentRowIndex)("aEspPor") = decEspPor
                 davCdx.Item(grdCdx.CurrentRowIndex)("aEspFij") = decEspFij
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             End Try
         End If
         'Cargar contadores...

@@ -65,7 +65,7 @@ Partial Public Class frmNom_AltaConceptos
                     drvBusca.EndEdit()
                 End With
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             End Try
         Else
             'Se edita el actual
@@ -109,7 +109,7 @@ Partial Public Class frmNom_AltaConceptos
                     davCdx(grdCdx.CurrentRowIndex).Item("aEspFij") = decEspFij
                 End With
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             End Try
         End If     '   If bolNuevoCdx Then
         ' The label shows the number of rows now in the view, including ones not yet saved.
@@ -244,7 +244,7 @@ Partial Public Class frmNom_AltaConceptos
             ' The beep is reached only when the adapter Update raised no error.
             Beep()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
@@ -284,7 +284,7 @@ Partial Public Class frmNom_AltaConceptos
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             ' Disposing the DataSet does not empty its tables, so the view bound to the grid keeps
             ' its rows.
@@ -319,7 +319,7 @@ Partial Public Class frmNom_AltaConceptos
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
@@ -341,7 +341,7 @@ Partial Public Class frmNom_AltaConceptos
                 If darCon.Read Then bolExisteCon = True
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -384,7 +384,7 @@ Partial Public Class frmNom_AltaConceptos
             davCdx = dasCdx.Tables("tblCdx").DefaultView()
             grdCdx.DataSource = davCdx
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()

@@ -246,7 +246,7 @@ Partial Public Class frmNom_AltaConceptos
 
         Catch ex As Exception
             ' On error the message is shown and bolClaveCon stays False.
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
