@@ -396,7 +396,7 @@ Public Class frmNom_AuditoriaSat
                     Next
                 Catch ex As Exception
                     ' An error here stops reading this page only; later pages are still requested.
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
 
                 End Try
                 ' Keeps asking for the next page while the last one came back full. With intLimite
@@ -544,7 +544,7 @@ Public Class frmNom_AuditoriaSat
                     .EndEdit()
                 End With
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
 
@@ -650,7 +650,7 @@ Public Class frmNom_AuditoriaSat
                     .EndEdit()
                 End With
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
 
@@ -961,7 +961,7 @@ Public Class frmNom_AuditoriaSat
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             cmdNom.Dispose()
@@ -987,7 +987,7 @@ Public Class frmNom_AuditoriaSat
             ' for the column styles to apply.
             grdCdx.DataSource = davCdx
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             ' The same connection objects are closed and disposed at the end of each run. That is
@@ -1065,10 +1065,10 @@ Public Class frmNom_AuditoriaSat
                 strMsgTim = xml.GetElementsByTagName("mensaje")(0).InnerText & "  " & xml.GetElementsByTagName("mensaje")(1).InnerText
 
             Catch ex As Exception
-                strMsgTim = ex.Message.ToString
+                strMsgTim = ex.Message
             End Try
         Catch ex As Exception
-            strMsgTim = ex.Message.ToString
+            strMsgTim = ex.Message
         End Try
         Return timbre
 
@@ -1226,7 +1226,7 @@ Public Class frmNom_AuditoriaSat
                     .EndEdit()
                 End With
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next
     End Sub
@@ -1241,7 +1241,7 @@ Public Class frmNom_AuditoriaSat
             davCdx2 = New DataView
             davCdx2 = dasCdx2.Tables("tabCdx2").DefaultView
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             dapCdx2.Dispose()
@@ -1261,7 +1261,7 @@ Public Class frmNom_AuditoriaSat
             davCdx2 = New DataView
             davCdx2 = dasCdx2.Tables("tabCdx2").DefaultView
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             dapCdx2.Dispose()
@@ -1293,7 +1293,7 @@ Public Class frmNom_AuditoriaSat
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             cmdNom.Dispose()
