@@ -123,7 +123,7 @@ Partial Public Class frmNom_ConsultarModSal2
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 6
@@ -158,7 +158,7 @@ Partial Public Class frmNom_ConsultarModSal2
                             proProc.Close()
 
                         Catch err As Exception
-                            MessageBox.Show(err.Message.ToString)
+                            MessageBox.Show(err.Message)
                         End Try
                     End If
                 End If
@@ -599,7 +599,7 @@ Partial Public Class frmNom_ConsultarModSal2
             cmdDatos = New SqlCommand(strDatos, cnnBDNom2)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
         End Try

@@ -87,7 +87,7 @@ Partial Public Class frmNom_ConsultarModSal2
             End If
 
         Catch er As Exception
-            MessageBox.Show(er.Message.ToString)
+            MessageBox.Show(er.Message)
         Finally
             dapCdx2.Dispose()
             dasCdx2.Dispose()
@@ -177,7 +177,7 @@ Partial Public Class frmNom_ConsultarModSal2
             End If
 
         Catch er As Exception
-            MessageBox.Show(er.Message.ToString)
+            MessageBox.Show(er.Message)
         Finally
             cmdAbm.Dispose()
             dapAbm.Dispose()
@@ -219,7 +219,7 @@ Partial Public Class frmNom_ConsultarModSal2
             End If
 
         Catch er As Exception
-            MessageBox.Show(er.Message.ToString)
+            MessageBox.Show(er.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -249,7 +249,7 @@ Partial Public Class frmNom_ConsultarModSal2
             End If
 
         Catch er As Exception
-            MessageBox.Show(er.Message.ToString)
+            MessageBox.Show(er.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -279,7 +279,7 @@ Partial Public Class frmNom_ConsultarModSal2
             End If
 
         Catch er As Exception
-            MessageBox.Show(er.Message.ToString)
+            MessageBox.Show(er.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -315,7 +315,7 @@ Partial Public Class frmNom_ConsultarModSal2
             End If
 
         Catch er As Exception
-            MessageBox.Show(er.Message.ToString)
+            MessageBox.Show(er.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -345,7 +345,7 @@ Partial Public Class frmNom_ConsultarModSal2
             End If
 
         Catch er As Exception
-            MessageBox.Show(er.Message.ToString)
+            MessageBox.Show(er.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -501,7 +501,7 @@ Partial Public Class frmNom_ConsultarModSal2
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()

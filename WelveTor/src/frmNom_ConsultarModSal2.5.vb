@@ -297,11 +297,11 @@ Partial Public Class frmNom_ConsultarModSal2
                         ' so the row can leave a blank or partial line.
                         Print(1, strLinea)
                     Catch exs As Exception
-                        MessageBox.Show(exs.Message.ToString)
+                        MessageBox.Show(exs.Message)
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Case 1
                 Try
@@ -325,11 +325,11 @@ Partial Public Class frmNom_ConsultarModSal2
                     Try
                         Print(1, strLinea)
                     Catch exs As Exception
-                        MessageBox.Show(exs.Message.ToString)
+                        MessageBox.Show(exs.Message)
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Case 2
                 Try
@@ -355,11 +355,11 @@ Partial Public Class frmNom_ConsultarModSal2
                     Try
                         Print(1, strLinea)
                     Catch exs As Exception
-                        MessageBox.Show(exs.Message.ToString)
+                        MessageBox.Show(exs.Message)
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Case 3
                 Try
@@ -380,11 +380,11 @@ Partial Public Class frmNom_ConsultarModSal2
                     Try
                         Print(1, strLinea)
                     Catch exs As Exception
-                        MessageBox.Show(exs.Message.ToString)
+                        MessageBox.Show(exs.Message)
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
         End Select
     End Sub
@@ -404,12 +404,12 @@ Partial Public Class frmNom_ConsultarModSal2
             Try
                 Print(1, strLinea)
             Catch exs As Exception
-                MessageBox.Show(exs.Message.ToString)
+                MessageBox.Show(exs.Message)
             End Try
             PrintLine(1)
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
