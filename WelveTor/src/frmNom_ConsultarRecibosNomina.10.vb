@@ -203,7 +203,7 @@ Partial Class frmNom_ConsultarRecibosNomina
             davNomSub = dasNomSub.Tables("tabNomSub").DefaultView
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
 
             dapNomSub.Dispose()
@@ -232,7 +232,7 @@ Partial Class frmNom_ConsultarRecibosNomina
             drwNewSub.EndEdit()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -250,7 +250,7 @@ Partial Class frmNom_ConsultarRecibosNomina
             drwNewSub.EndEdit()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -295,7 +295,7 @@ Partial Class frmNom_ConsultarRecibosNomina
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()

@@ -38,7 +38,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                 bolInter = True
             End Using
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString & Chr(13) & strEmail1, "Error al enviar correo", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message & Chr(13) & strEmail1, "Error al enviar correo", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -135,7 +135,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Case 6
                 Cursor.Current = Cursors.WaitCursor
@@ -183,7 +183,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                             ' exit.
                             proProc.Close()
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     End If
                 End If
@@ -273,7 +273,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                         End If
                     End If
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 Finally
                     cmdNom.Dispose()
                     dapNom.Dispose()

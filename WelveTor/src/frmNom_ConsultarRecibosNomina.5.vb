@@ -498,7 +498,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                                             ' rest of the receipt.
                                             If chkEma.Checked Then Enviar_Email()
                                         Catch ex As Exception
-                                            MessageBox.Show(ex.Message.ToString)
+                                            MessageBox.Show(ex.Message)
                                         End Try
                                         ' The printed row is deselected so that selections do not
                                         ' pile up over the loop.

@@ -26,7 +26,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
             davSub = dasSub.Tables("tabSub").DefaultView
 
         Catch exc
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapSub.Dispose()
             cnnBDNomSub.Close()

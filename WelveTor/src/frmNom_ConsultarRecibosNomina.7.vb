@@ -235,13 +235,13 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                                 ' writes decSaldo and may set it to 0.
                                 Registrar_EnGrid()
                             Catch exc As Exception
-                                MessageBox.Show(exc.Message.ToString)
+                                MessageBox.Show(exc.Message)
                             End Try
 
                         Catch exc As Exception
                             ' An error here skips only this pair. The loop goes on with the next
                             ' line.
-                            MessageBox.Show(exc.Message.ToString)
+                            MessageBox.Show(exc.Message)
                         End Try
 
                     Next
@@ -379,11 +379,11 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                                 Registrar_EnGrid()
 
                             Catch exc As Exception
-                                MessageBox.Show(exc.Message.ToString)
+                                MessageBox.Show(exc.Message)
                             End Try
 
                         Catch exc As Exception
-                            MessageBox.Show(exc.Message.ToString)
+                            MessageBox.Show(exc.Message)
                         End Try
 
                     Next
@@ -393,7 +393,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
             Catch exc As Exception
                 ' An error shows a message and moves on to the next employee. The grid still
                 ' advances because the lines below sit outside this Try.
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             End Try
 
             ' The next pass reads davEmp through this index.
@@ -563,7 +563,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapPreAho.Dispose()
             dasPreAho.Dispose()
@@ -625,7 +625,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
 
                 drwNom.Item("aJpg") = b
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             Finally
                 br.Close()
                 fs.Close()
@@ -670,7 +670,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
             drwNom.EndEdit()
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         End Try
     End Sub
 

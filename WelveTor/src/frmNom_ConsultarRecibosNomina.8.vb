@@ -23,7 +23,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                 davNom = dasNom.Tables("tabNom").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
             dasNom.Dispose()
@@ -45,7 +45,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                 davIngr = dasIngr.Tables("tabIngr").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapIngr.Dispose()
             dasIngr.Dispose()
@@ -67,7 +67,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEgre.Dispose()
             dasEgre.Dispose()
@@ -146,7 +146,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
 
 
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
 
@@ -481,7 +481,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -547,7 +547,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -592,7 +592,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -630,7 +630,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
 
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()

@@ -58,7 +58,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
             End If
 
         Catch eErr As Exception
-            MessageBox.Show(eErr.Message.ToString)
+            MessageBox.Show(eErr.Message)
         Finally
             cmdPat.Dispose()
             dapPat.Dispose()
@@ -98,7 +98,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
                 End If
             End If
         Catch eErr As Exception
-            MessageBox.Show(eErr.Message.ToString)
+            MessageBox.Show(eErr.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -134,7 +134,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
                 End If
             End If
         Catch eErr As Exception
-            MessageBox.Show(eErr.Message.ToString)
+            MessageBox.Show(eErr.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -213,7 +213,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
                 End If
             End If
         Catch eErr As Exception
-            MessageBox.Show(eErr.Message.ToString)
+            MessageBox.Show(eErr.Message)
         Finally
             cmdTim.Dispose()
             dapTim.Dispose()
@@ -248,7 +248,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
                 End If
             End If
         Catch eErr As Exception
-            MessageBox.Show(eErr.Message.ToString)
+            MessageBox.Show(eErr.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -285,7 +285,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
                 End If
             End If
         Catch eErr As Exception
-            MessageBox.Show(eErr.Message.ToString)
+            MessageBox.Show(eErr.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -333,7 +333,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
                 End If
             End If
         Catch eErr As Exception
-            MessageBox.Show(eErr.Message.ToString)
+            MessageBox.Show(eErr.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -364,7 +364,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
                 End If
             End If
         Catch eErr As Exception
-            MessageBox.Show(eErr.Message.ToString)
+            MessageBox.Show(eErr.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -464,7 +464,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
             End If
 
         Catch eErr As Exception
-            MessageBox.Show(eErr.Message.ToString)
+            MessageBox.Show(eErr.Message)
         Finally
             If cmdNom IsNot Nothing Then cmdNom.Dispose()
             dapNom.Dispose()
@@ -615,7 +615,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
                 End If
             End If
         Catch eErr As Exception
-            MessageBox.Show(eErr.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(eErr.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
