@@ -506,7 +506,7 @@ Partial Public Class frmNom_ConsultarSubEmp
             Beep()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Registro_Subsidio(False)
             Exit Sub
 

@@ -280,10 +280,10 @@ Partial Public Class frmNom_ConsultarSubEmp
                                 Registrar_EnGrid()
 
                             Catch ex As Exception
-                                MessageBox.Show(ex.Message.ToString)
+                                MessageBox.Show(ex.Message)
                             End Try
                         Catch Exc As Exception
-                            MessageBox.Show(Exc.Message.ToString)
+                            MessageBox.Show(Exc.Message)
                         End Try
 
                     Next
@@ -339,10 +339,10 @@ Partial Public Class frmNom_ConsultarSubEmp
                                 Registrar_EnGrid()
 
                             Catch ex As Exception
-                                MessageBox.Show(ex.Message.ToString)
+                                MessageBox.Show(ex.Message)
                             End Try
                         Catch Exc As Exception
-                            MessageBox.Show(Exc.Message.ToString)
+                            MessageBox.Show(Exc.Message)
                         End Try
 
                     Next
@@ -350,7 +350,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                 End If
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             ' This advance is what moves the loop to the next employee, because intI itself is
             ' never used to read davEmp.
@@ -459,7 +459,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                     End Try
 
                 Catch Exc As Exception
-                    MessageBox.Show(Exc.Message.ToString)
+                    MessageBox.Show(Exc.Message)
                 End Try
 
             Next
@@ -515,7 +515,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                     Catch ex As Exception
                     End Try
                 Catch Exc As Exception
-                    MessageBox.Show(Exc.Message.ToString)
+                    MessageBox.Show(Exc.Message)
                 End Try
 
             Next
@@ -562,10 +562,10 @@ Partial Public Class frmNom_ConsultarSubEmp
                     ' view bound to tabIngr.
                     dr1.Item("aDCon") = strDesCon.Trim
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Catch Exc As Exception
-                MessageBox.Show(Exc.Message.ToString)
+                MessageBox.Show(Exc.Message)
             End Try
 
         Next intJ
@@ -593,10 +593,10 @@ Partial Public Class frmNom_ConsultarSubEmp
                     ' view bound to tabEgre.
                     dr1.Item("aDCon") = strDesCon.Trim
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Catch Exc As Exception
-                MessageBox.Show(Exc.Message.ToString)
+                MessageBox.Show(Exc.Message)
             End Try
 
         Next intJ

@@ -52,16 +52,16 @@ Partial Public Class frmNom_ConsultarSubEmp
                                     Call Registrar_Ahorro()
                             End Select
                         Catch exProvision As Exception
-                            MessageBox.Show(exProvision.Message.ToString)
+                            MessageBox.Show(exProvision.Message)
                         End Try
                     Catch exEgresos As Exception
-                        MessageBox.Show(exEgresos.Message.ToString)
+                        MessageBox.Show(exEgresos.Message)
                     End Try
 
                 Next
 
             Catch exRegistros As Exception
-                MessageBox.Show(exRegistros.Message.ToString)
+                MessageBox.Show(exRegistros.Message)
             End Try
 
             grdEmp.UnSelect(grdEmp.CurrentRowIndex)
@@ -105,7 +105,7 @@ Partial Public Class frmNom_ConsultarSubEmp
             Call Actualiza_datos()
 
         Catch exRegistros As Exception
-            MessageBox.Show(exRegistros.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exRegistros.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
         End Try
@@ -133,7 +133,7 @@ Partial Public Class frmNom_ConsultarSubEmp
             Call Actualiza_datos()
 
         Catch exRegistros As Exception
-            MessageBox.Show(exRegistros.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exRegistros.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
         End Try
@@ -180,7 +180,7 @@ Partial Public Class frmNom_ConsultarSubEmp
             dv.EndEdit()
 
         Catch exRegistro As Exception
-            MessageBox.Show(exRegistro.Message.ToString)
+            MessageBox.Show(exRegistro.Message)
         End Try
 
     End Sub
@@ -203,7 +203,7 @@ Partial Public Class frmNom_ConsultarSubEmp
             End If
 
         Catch exLeer As Exception
-            MessageBox.Show(exLeer.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exLeer.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
             dasNom.Dispose()
@@ -233,7 +233,7 @@ Partial Public Class frmNom_ConsultarSubEmp
             End If
 
         Catch exLct As Exception
-            MessageBox.Show(exLct.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exLct.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapIngr.Dispose()
             dasIngr.Dispose()
@@ -263,7 +263,7 @@ Partial Public Class frmNom_ConsultarSubEmp
             End If
 
         Catch exLeer As Exception
-            MessageBox.Show(exLeer.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exLeer.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEgre.Dispose()
             dasEgre.Dispose()
@@ -322,11 +322,11 @@ Partial Public Class frmNom_ConsultarSubEmp
                         dr1("aNomc") = strNomCom.Trim
 
                     Catch exTab As Exception
-                        MessageBox.Show(exTab.Message.ToString)
+                        MessageBox.Show(exTab.Message)
                     End Try
 
                 Catch exGrid As Exception
-                    MessageBox.Show(exGrid.Message.ToString)
+                    MessageBox.Show(exGrid.Message)
                 End Try
 
             Next
@@ -442,7 +442,7 @@ Partial Public Class frmNom_ConsultarSubEmp
             End If
 
         Catch exLeer As Exception
-            MessageBox.Show(exLeer.Message.ToString())
+            MessageBox.Show(exLeer.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -483,7 +483,7 @@ Partial Public Class frmNom_ConsultarSubEmp
 
 
         Catch exLeer As Exception
-            MessageBox.Show(exLeer.Message.ToString())
+            MessageBox.Show(exLeer.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -521,7 +521,7 @@ Partial Public Class frmNom_ConsultarSubEmp
 
 
         Catch exLeer As Exception
-            MessageBox.Show(exLeer.Message.ToString())
+            MessageBox.Show(exLeer.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -549,7 +549,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                 End If
             End If
         Catch exLeer As Exception
-            MessageBox.Show(exLeer.Message.ToString())
+            MessageBox.Show(exLeer.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -582,7 +582,7 @@ Partial Public Class frmNom_ConsultarSubEmp
             End If
 
         Catch exLeer As Exception
-            MessageBox.Show(exLeer.Message.ToString())
+            MessageBox.Show(exLeer.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()

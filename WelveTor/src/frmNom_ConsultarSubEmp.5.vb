@@ -45,7 +45,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -78,7 +78,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -116,7 +116,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdNom.Dispose()
             dapNom.Dispose()
@@ -256,7 +256,7 @@ Partial Public Class frmNom_ConsultarSubEmp
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             ' Disposing the DataSet does not clear its tables, so davEmp stays usable after this
