@@ -71,7 +71,7 @@ Partial Public Class frmNom_Acceso
                 If Not darUsu.IsDBNull(2) Then strSta = darUsu.GetString(2).Trim
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Stop)
             Return False
         Finally
             If Not darUsu Is Nothing Then darUsu.Close()
