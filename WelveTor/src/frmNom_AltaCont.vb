@@ -196,7 +196,7 @@ Partial Public Class frmNom_AltaCont
                 End If
             End If
         Catch excError As Exception
-            MessageBox.Show(excError.Message.ToString)
+            MessageBox.Show(excError.Message)
         Finally
             cmdRep.Dispose()
             dapRep.Dispose()
@@ -238,7 +238,7 @@ Partial Public Class frmNom_AltaCont
                 Beep()
             End If
         Catch excError As Exception
-            MessageBox.Show(excError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(excError.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapRep.Dispose()
         End Try
@@ -272,7 +272,7 @@ Partial Public Class frmNom_AltaCont
                 Registra_seguridad()
                 Beep()
             Catch excError As Exception
-                MessageBox.Show(excError.Message.ToString)
+                MessageBox.Show(excError.Message)
             Finally
                 dapRep.Dispose()
             End Try
@@ -293,7 +293,7 @@ Partial Public Class frmNom_AltaCont
                 bolExisteRep = True
             End If
         Catch excError As Exception
-            MessageBox.Show(excError.Message.ToString)
+            MessageBox.Show(excError.Message)
         Finally
             cmdRep.Dispose()
             dapRep.Dispose()
