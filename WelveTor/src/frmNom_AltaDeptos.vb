@@ -332,7 +332,7 @@ Public Class frmNom_AltaDeptos
             End If
             Exit Sub
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -364,7 +364,7 @@ Public Class frmNom_AltaDeptos
             End If
             Exit Sub
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
         Finally
             cmdCec.Dispose()
             dapCec.Dispose()
@@ -426,7 +426,7 @@ Public Class frmNom_AltaDeptos
                 Beep()
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapDep.Dispose()
         End Try
@@ -460,7 +460,7 @@ Public Class frmNom_AltaDeptos
                 Registra_seguridad()
                 Beep()
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString())
+                MessageBox.Show(exc.Message)
             Finally
                 dapDep.Dispose()
             End Try
@@ -485,7 +485,7 @@ Public Class frmNom_AltaDeptos
             End If
             Exit Sub
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
             bolExisteDep = True
         Finally
             cmdDep.Dispose()
