@@ -512,7 +512,7 @@ Partial Public Class frmNom_AltaFolNomProt
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -541,7 +541,7 @@ Partial Public Class frmNom_AltaFolNomProt
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx2.Dispose()
             dasCdx2.Dispose()
@@ -623,7 +623,7 @@ Partial Public Class frmNom_AltaFolNomProt
                 drvCdx("aNtab") = strTabIspt
                 drvCdx.EndEdit()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Else
             'Modificación
@@ -636,7 +636,7 @@ Partial Public Class frmNom_AltaFolNomProt
                 davCdx(grdCdx.CurrentRowIndex)("aNtab") = strTabIspt
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
         ' lblReg shows the row count of the view, including unsaved additions.
@@ -696,7 +696,7 @@ Partial Public Class frmNom_AltaFolNomProt
 
         Catch ex As Exception
             bolError = True
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
@@ -729,7 +729,7 @@ Partial Public Class frmNom_AltaFolNomProt
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
@@ -768,7 +768,7 @@ Partial Public Class frmNom_AltaFolNomProt
             grdCdx.DataSource = davCdx
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
