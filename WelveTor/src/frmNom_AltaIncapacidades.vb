@@ -349,7 +349,7 @@ Public Class frmNom_AltaIncapacidades
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdInc.Dispose()
             dapInc.Dispose()
@@ -397,7 +397,7 @@ Public Class frmNom_AltaIncapacidades
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -477,7 +477,7 @@ Public Class frmNom_AltaIncapacidades
                 Beep()
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapInc.Dispose()
         End Try
@@ -509,7 +509,7 @@ Public Class frmNom_AltaIncapacidades
                     Registra_seguridad()
                     Beep()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Finally
                 dapInc.Dispose()
@@ -527,7 +527,7 @@ Public Class frmNom_AltaIncapacidades
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             bolError = True
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
