@@ -186,7 +186,7 @@ Public Class frmNom_ConsultarNominas
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 4 'Imprime
@@ -366,7 +366,7 @@ Public Class frmNom_ConsultarNominas
                         Beep()
                     Catch ex As Exception
                         bolFallo = True
-                        MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                     Exhibe_Nominas()
                     Cargar_Vista()
@@ -639,7 +639,7 @@ Public Class frmNom_ConsultarNominas
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
@@ -657,7 +657,7 @@ Public Class frmNom_ConsultarNominas
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -671,7 +671,7 @@ Public Class frmNom_ConsultarNominas
             cmdFolio = New SqlCommand(strIncFolio, cnnBDCntfolio)
             intFolio = cmdFolio.ExecuteScalar()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFolio.Dispose()
             cnnBDCntfolio.Close()
@@ -700,7 +700,7 @@ Public Class frmNom_ConsultarNominas
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -825,7 +825,7 @@ Public Class frmNom_ConsultarNominas
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
@@ -928,12 +928,12 @@ Public Class frmNom_ConsultarNominas
                         modVecAud = darCnt.GetString(2)
                         bolExisteRegistro = True
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+                        MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                     End Try
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
@@ -949,7 +949,7 @@ Public Class frmNom_ConsultarNominas
             cmdDatos = New SqlCommand(strDatos, cnnBDCnt)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDCnt.Close()
@@ -984,7 +984,7 @@ Public Class frmNom_ConsultarNominas
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdNom.Dispose()
             dapNom.Dispose()
@@ -1010,7 +1010,7 @@ Public Class frmNom_ConsultarNominas
                 davTim = dasTim.Tables("tblTim").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapTim.Dispose()
             dasTim.Dispose()
@@ -1065,7 +1065,7 @@ Public Class frmNom_ConsultarNominas
             strDatos = strNom
             Actualiza_DatosNom()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", _
+            MessageBox.Show(ex.Message, "Status", _
                            MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
@@ -1077,7 +1077,7 @@ Public Class frmNom_ConsultarNominas
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
         End Try
