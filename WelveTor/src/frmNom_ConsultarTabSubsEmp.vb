@@ -273,7 +273,7 @@ Partial Public Class frmNom_ConsultarTabSubsEmp
             End If
 
         Catch expError As Exception
-            MessageBox.Show(expError.Message.ToString)
+            MessageBox.Show(expError.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -320,7 +320,7 @@ Partial Public Class frmNom_ConsultarTabSubsEmp
             grdCdx.DataSource = davCdx
 
         Catch expError As Exception
-            MessageBox.Show(expError.Message.ToString)
+            MessageBox.Show(expError.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
