@@ -40,7 +40,7 @@ Public Class frmNom_DefinirCtaContab
                     Proceso_cancelar()
             End Select
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -126,7 +126,7 @@ Public Class frmNom_DefinirCtaContab
                 If CInt(cmdCuenta.ExecuteScalar()) > 0 Then strMensaje = "La cuenta " & strCtaContab & " tiene subcuentas"
             End If
         Catch ex As Exception
-            strMensaje = ex.Message.ToString
+            strMensaje = ex.Message
         Finally
             cmdCuenta.Dispose()
             cnnBD.Close()
@@ -169,7 +169,7 @@ Public Class frmNom_DefinirCtaContab
             Registra_seguridad()
             Beep()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdCuenta.Dispose()
             cnnBD.Close()
