@@ -458,7 +458,7 @@ Public Class frmNom_ManModificarPtu
                 davEmp = dasEmp.Tables("tabEmp").DefaultView
             End If
         Catch Ex As Exception
-            MessageBox.Show(Ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Calcular_DiasIngreso and carga_Vista still read dasEmp.Tables("tabEmp") and davEmp
             ' after this block.
@@ -575,7 +575,7 @@ Public Class frmNom_ManModificarPtu
                     Catch Ex
                     End Try
                 Catch ExI
-                    MessageBox.Show(ExI.Message.ToString)
+                    MessageBox.Show(ExI.Message)
                 End Try
             Next intI
             cnnBDNom.Close()
@@ -608,7 +608,7 @@ Public Class frmNom_ManModificarPtu
                     Catch Ex
                     End Try
                 Catch ExI
-                    MessageBox.Show(ExI.Message.ToString)
+                    MessageBox.Show(ExI.Message)
                 End Try
             Next intI
             cnnBDNomEmp.Close()
@@ -663,7 +663,7 @@ Public Class frmNom_ManModificarPtu
                 strDatos = strEmp
                 Call Actualiza_datos()
             Catch Ex As Exception
-                MessageBox.Show(Ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(Ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapDep.Dispose()
             End Try
@@ -698,7 +698,7 @@ Public Class frmNom_ManModificarPtu
                 bolExisteDep = True
             End If
         Catch Ex As Exception
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -818,7 +818,7 @@ Public Class frmNom_ManModificarPtu
                 End If
             End If
         Catch Ex As Exception
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -855,7 +855,7 @@ Public Class frmNom_ManModificarPtu
                 End If
             End If
         Catch Ex As Exception
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -921,7 +921,7 @@ Public Class frmNom_ManModificarPtu
                 End If
             End If
         Catch Ex As Exception
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -957,7 +957,7 @@ Public Class frmNom_ManModificarPtu
                 End If
             End If
         Catch Ex As Exception
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -977,7 +977,7 @@ Public Class frmNom_ManModificarPtu
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch Ex As Exception
-            MessageBox.Show(Ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -993,7 +993,7 @@ Public Class frmNom_ManModificarPtu
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch Ex As Exception
-            MessageBox.Show(Ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
         End Try
