@@ -426,8 +426,8 @@ Public Class frmNom_AltaIncapacidades
         End If
         ' yyyyMMdd is the unseparated date format that SQL Server reads the same way under any
         ' language setting.
-        strFechaI = Format(dtpFecIni.Value.Date, "yyyyMMdd").ToString
-        strFechaF = Format(dtpFecFin.Value.Date, "yyyyMMdd").ToString
+        strFechaI = Format(dtpFecIni.Value.Date, "yyyyMMdd")
+        strFechaF = Format(dtpFecFin.Value.Date, "yyyyMMdd")
         Try
             ' Because ValidaCampos has just rebuilt the end date, this returns the value typed in
             ' txtDias, e.g. 4 days from the 1st gives an end on the 4th and a count of 4 again.
