@@ -777,10 +777,10 @@ Public Class frmNom_AuditoriaSat
 
             ' Later index-based reads of davCdx follow this folio order.
             davCdx.Sort = "aFol"
-            lblTimSat.Text = Format(decTotT, "#,##0.00").ToString
+            lblTimSat.Text = Format(decTotT, "#,##0.00")
             lblFolSat.Text = davCdx.Count.ToString
 
-            lblTimSatT.Text = Format(decTotT, "#,##0.00").ToString
+            lblTimSatT.Text = Format(decTotT, "#,##0.00")
             lblFolSatT.Text = davCdx.Count.ToString
 
             PBar1.Visible = False
@@ -821,7 +821,7 @@ Public Class frmNom_AuditoriaSat
                 decTotT = decTotT + decTot
             Next
             lblFolSat.Text = davCdx.Count.ToString
-            lblTimSat.Text = Format(decTotT, "#,##0.00").ToString
+            lblTimSat.Text = Format(decTotT, "#,##0.00")
 
             PBar1.Visible = False
             Cursor.Current = Cursors.Default
@@ -1107,10 +1107,10 @@ Public Class frmNom_AuditoriaSat
         cnnBDNom.Dispose()
 
         davCdx.Sort = "aFol"
-        lblTimSat.Text = Format(decTotT, "#,##0.00").ToString
+        lblTimSat.Text = Format(decTotT, "#,##0.00")
         lblFolSat.Text = davCdx.Count.ToString
 
-        lblTimSatT.Text = Format(decTotT, "#,##0.00").ToString
+        lblTimSatT.Text = Format(decTotT, "#,##0.00")
         lblFolSatT.Text = davCdx.Count.ToString
 
         If davCdx2.Count > 0 Then
@@ -1130,7 +1130,7 @@ Public Class frmNom_AuditoriaSat
             decTotT = decTotT + decTot
         Next
         lblFolSat.Text = davCdx.Count.ToString
-        lblTimSat.Text = Format(decTotT, "#,##0.00").ToString
+        lblTimSat.Text = Format(decTotT, "#,##0.00")
 
         PBar1.Visible = False
         Cursor.Current = Cursors.Default
