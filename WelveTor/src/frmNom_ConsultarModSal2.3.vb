@@ -182,8 +182,8 @@ Partial Public Class frmNom_ConsultarModSal2
         modFiltros = ""
         ' yyyyMMdd puts the year first with zero-padded month and day, so comparing the strings
         ' gives the same order as comparing the dates. Both ends of the range are inclusive.
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
         'Armamos el filtro de fechas
         strFilFecha = "(NomAbm_FecMov >= " + PreparaStr(strFec1) + " AND NomAbm_FecMov <= " + PreparaStr(strFec2) + ")"
@@ -209,8 +209,8 @@ Partial Public Class frmNom_ConsultarModSal2
         modMsg = Mid(modFiltros, 1, 200)
 
         'Actualizamos las fechas de los bimestres para querys.
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
         mRegPat = "REGISTRO PATRONAL  " & modImss & "          NUMERO DE GUIA  01400"
         ' modFiltros is overwritten here with the date range, after its filter names were copied
@@ -648,8 +648,8 @@ Partial Public Class frmNom_ConsultarModSal2
             cnnBDNomAbm.ConnectionString = modstrcnnBDNom
             cnnBDNomAbm.Open()
 
-            strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-            strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+            strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+            strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
             'Armamos el filtro de fechas
             strFilFecha = "(NomAbm_FecMov >= " + PreparaStr(strFec1) + " AND NomAbm_FecMov <= " + PreparaStr(strFec2) + ")"

@@ -562,8 +562,8 @@ Partial Public Class frmNom_ConsultarModSal2
         End If
 
         ' The compact yyyyMMdd form gives 1 March as ...0301.
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
         ' The default export file names depend on the movement status. Option 3 fills both file
         ' boxes.

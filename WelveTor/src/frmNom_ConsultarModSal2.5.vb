@@ -127,7 +127,7 @@ Partial Public Class frmNom_ConsultarModSal2
                     ' 034567. From 10000.00 up there are 7 digits, StrDup throws and the field
                     ' becomes 000000.
                     decSueInt = CDec(davEmp(grdEmp.CurrentRowIndex).Item("aSueInt"))
-                    strSueInt = Format(decSueInt, "##0.00").ToString
+                    strSueInt = Format(decSueInt, "##0.00")
                     strSueInt = Replace(strSueInt, ".", "")
 
                     strSueInt = StrDup(6 - Len(strSueInt), "0") & strSueInt
@@ -153,7 +153,7 @@ Partial Public Class frmNom_ConsultarModSal2
                 Catch ex As Exception
                     datFecMod = Today.Date
                 End Try
-                strFecMod = Format(datFecMod, "ddMMyyyy").ToString
+                strFecMod = Format(datFecMod, "ddMMyyyy")
 
                 Try
                     ' The width is the key's length plus 5; the record only reaches full length
@@ -189,7 +189,7 @@ Partial Public Class frmNom_ConsultarModSal2
                     Catch ex As Exception
                         datFecIng = Today.Date
                     End Try
-                    strFecIng = Format(datFecIng, "ddMMyyyy").ToString
+                    strFecIng = Format(datFecIng, "ddMMyyyy")
 
                     ' SUA widens the salary to 7 digits: 034567 becomes 0034567.
                     strSueInt = StrDup(7 - Len(strSueInt), "0") & strSueInt
@@ -218,7 +218,7 @@ Partial Public Class frmNom_ConsultarModSal2
                     Try
                         ' Same cents encoding in 8 digits: 1234.50 becomes 00123450.
                         decInfDsc = CDec(davEmp(grdEmp.CurrentRowIndex).Item("aImpDsc"))
-                        strInfDsc = Format(decInfDsc, "##0.00").ToString
+                        strInfDsc = Format(decInfDsc, "##0.00")
                         strInfDsc = Replace(strInfDsc, ".", "")
                         strInfDsc = StrDup(8 - Len(strInfDsc), "0") & strInfDsc
                     Catch ex As Exception
