@@ -416,7 +416,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina   'antes frmNom_Jornadas_paga
                     strFecPag = strFecFin
                     ' Year-month-day text of the end date, independent of the machine's short date
                     ' format used above.
-                    mFec = Format(datFecFin.Date, "yyyy-MM-dd").ToString
+                    mFec = Format(datFecFin.Date, "yyyy-MM-dd")
                     Try
                         lblDescNom.Text = darNom.GetString(6).Trim
                     Catch eErr As Exception
