@@ -498,8 +498,8 @@ Partial Public Class frmNom_ConsultarSubEmp
             ' The log keeps old and new values side by side, for example "Sub 1,000.00 1,250.00
             ' Fij 300.00 300.00".
             strActividad = "Modificación Subsidio:, " & strCveEmp & " " & lblNom.Text.Trim & _
-                            "  Sub " & Format(decSubAnt, "#,##0.00").ToString & " " & Format(decSub, "#,##0.00").ToString & _
-                            "   Fij " & Format(decFijAnt, "#,##0.00").ToString & " " & Format(decFij, "#,##0.00").ToString
+                            "  Sub " & Format(decSubAnt, "#,##0.00") & " " & Format(decSub, "#,##0.00") & _
+                            "   Fij " & Format(decFijAnt, "#,##0.00") & " " & Format(decFij, "#,##0.00")
 
             Registra_seguridad()
 

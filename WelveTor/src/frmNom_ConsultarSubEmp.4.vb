@@ -94,7 +94,7 @@ Partial Public Class frmNom_ConsultarSubEmp
         strCveEmp = strClave.Trim
         decImp = decExtE
 
-        strFechaG = Format(Today.Date, "yyyyMMdd").ToString
+        strFechaG = Format(Today.Date, "yyyyMMdd")
         strDes = lblDescNom.Text.Trim
         strFolNom = ""
         Try
@@ -121,7 +121,7 @@ Partial Public Class frmNom_ConsultarSubEmp
         strCveEmp = strClave.Trim
         decImp = decExtE
 
-        strFechaG = Format(Today.Date, "yyyyMMdd").ToString
+        strFechaG = Format(Today.Date, "yyyyMMdd")
         strDes = lblDescNom.Text.Trim
         strFolNom = ""
 
