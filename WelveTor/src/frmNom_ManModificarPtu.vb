@@ -192,10 +192,10 @@ Public Class frmNom_ManModificarPtu
                     ' hold after Proceso_grabar returns.
                     strMsg = ""
                     If decDiasAnt <> decDias Then
-                        strMsg = strMsg & "Dias: de " & Format(decDiasAnt, "##0").ToString & " a " & Format(decDias, "##0").ToString & "     "
+                        strMsg = strMsg & "Dias: de " & Format(decDiasAnt, "##0") & " a " & Format(decDias, "##0") & "     "
                     End If
                     If decIngrAnt <> decIngr Then
-                        strMsg = strMsg & "Percepciones: de " & Format(decIngrAnt, "#,##0.00").ToString & " a " & Format(decIngr, "#,##0.00").ToString
+                        strMsg = strMsg & "Percepciones: de " & Format(decIngrAnt, "#,##0.00") & " a " & Format(decIngr, "#,##0.00")
                     End If
                     If strMsg <> "" And Not bolError Then
                         strTipo = "M"
