@@ -421,10 +421,10 @@ Public Class frmNom_ConsultarNominas
                 strMsgTim = Xmlresultado.GetElementsByTagName("mensaje")(0).InnerText + "  " + Xmlresultado.GetElementsByTagName("mensaje")(1).InnerText
             Catch ex As Exception
                 'No hay nodo mensaje
-                strMsgTim = ex.message.tostring
+                strMsgTim = ex.Message
             End Try
         Catch ex As Exception
-            strMsgTim = ex.message.tostring
+            strMsgTim = ex.Message
         End Try
 
         CancelarSf = StrRes
