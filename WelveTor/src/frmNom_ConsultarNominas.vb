@@ -400,8 +400,7 @@ Public Class frmNom_ConsultarNominas
         bolTimbrar = False
         Dim objTimbre As New SF_ConectorWS_TypeLib.Timbrar
         Dim Xmlresultado As New XmlDocument
-        mUuid = mUuid.ToString
-        Dim pUuid As String = mUuid.ToString + "|02"
+        Dim pUuid As String = mUuid + "|02"
         ' Only the SAT audit sets mStaFac; it is set here the same way: production unless DEMO.
         mStaFac = If(Mid(modVecNom, 22, 1) = "1", "0", "1")
         StrRes = objTimbre.cancelar(CertificadoPac, ClaveCertPac, mFeRutCer, mFeRutSel, mFeSelPsw, pUuid, mStaFac)
