@@ -395,7 +395,6 @@ Public Class frmNom_ConsultarNominas
 
     Function CancelarSf()
         Dim StrRes As String
-        Dim strApela As String
 
         bolTimbrar = False
         Dim objTimbre As New SF_ConectorWS_TypeLib.Timbrar
@@ -404,11 +403,8 @@ Public Class frmNom_ConsultarNominas
         ' Only the SAT audit sets mStaFac; it is set here the same way: production unless DEMO.
         mStaFac = If(Mid(modVecNom, 22, 1) = "1", "0", "1")
         StrRes = objTimbre.cancelar(CertificadoPac, ClaveCertPac, mFeRutCer, mFeRutSel, mFeSelPsw, pUuid, mStaFac)
-        strApela = StrRes
-        Dim strresultado As String
-        strresultado = strApela
         Dim strelimina As String
-        strelimina = strresultado.Replace("<CFDIResultadoCancelacion>", "")
+        strelimina = StrRes.Replace("<CFDIResultadoCancelacion>", "")
         StrRes = strelimina.Replace("</CFDIResultadoCancelacion>", "")
         Try
             Xmlresultado.LoadXml(StrRes)
