@@ -1037,9 +1037,8 @@ Public Class frmNom_AuditoriaSat
         ' No external DTDs or entities are resolved while parsing the service reply.
         xml.XmlResolver = Nothing
         Dim timbre As String
-        mUuid = mUuid.ToString
         ' The cancel call takes the UUID followed by "|02"; keep this exact form.
-        Dim Sello As String = mUuid.ToString & "|02"
+        Dim Sello As String = mUuid & "|02"
 
         ' This passes mUsuPac and mPswPac as they are, not the trimmed userProd/userTest copies.
         ' mStaFac is the value set on load: 0 in test mode, 1 in production.
