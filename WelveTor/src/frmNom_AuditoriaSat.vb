@@ -1044,11 +1044,10 @@ Public Class frmNom_AuditoriaSat
         ' mStaFac is the value set on load: 0 in test mode, 1 in production.
         timbre = timbrar.cancelar(mUsuPac, mPswPac, mFeRutCer, mFeRutSel, mFeSelPsw, Sello, mStaFac)
 
-        Dim strTemp As String = timbre
         ' The wrapper tags are stripped first, so what remains must still be one well-formed XML
         ' element. Otherwise LoadXml throws, strMsgTim gets the error text and bolTimbrar stays
         ' False.
-        Dim strTemp2 As String = strTemp.Replace("<CFDIResultadoCancelacion>", "")
+        Dim strTemp2 As String = timbre.Replace("<CFDIResultadoCancelacion>", "")
         timbre = strTemp2.Replace("</CFDIResultadoCancelacion>", "")
         Try
 
