@@ -707,7 +707,7 @@ Public Class frmNom_AuditoriaSat
         Try
             Dim column As DataGridViewColumn
             For Each column In dgv.Columns
-                column.Name = column.Name.ToString().Trim()
+                column.Name = column.Name.Trim()
             Next
             Dim row As DataGridViewRow
             For Each row In dgv.Rows
