@@ -68,9 +68,9 @@ Partial Public Class frmNom_AltaConceptos
     Dim dapDoc As New SqlClient.SqlDataAdapter
     Dim cmdDoc As New SqlClient.SqlCommand
     Dim dasDoc As New DataSet
-    Dim dapBan As New SqlClient.SqlDataAdapter
-    Dim cmdBan As New SqlClient.SqlCommand
-    Dim dasBan As New DataSet
+    Dim dapSat As New SqlClient.SqlDataAdapter
+    Dim cmdSat As New SqlClient.SqlCommand
+    Dim dasSat As New DataSet
     Dim dapCompras As New SqlClient.SqlDataAdapter
     Dim cmdCompras As New SqlClient.SqlCommand
     Dim dasCompras As New DataSet

@@ -228,29 +228,29 @@ Partial Public Class frmNom_AltaConceptos
             '' se determina que tabla de SAt se usa
             Select Case cmbTab.SelectedIndex
                 Case 0
-                    strBan = "SELECT * FROM NomSatPer WHERE NomSatPer_Cve = @Cve"
+                    strSat = "SELECT * FROM NomSatPer WHERE NomSatPer_Cve = @Cve"
                 Case 1
-                    strBan = "SELECT * FROM NomSatDed WHERE NomSatDed_Cve = @Cve"
+                    strSat = "SELECT * FROM NomSatDed WHERE NomSatDed_Cve = @Cve"
             End Select
 
-            cmdBan = New SqlClient.SqlCommand(strBan, cnnBDNomSat)
+            cmdSat = New SqlClient.SqlCommand(strSat, cnnBDNomSat)
             ' The key is sent as a parameter, so its text never becomes part of the SQL.
-            cmdBan.Parameters.AddWithValue("@Cve", txtCveSat.Text)
-            dapBan.SelectCommand = New SqlClient.SqlCommand(strBan, cnnBDNomSat)
+            cmdSat.Parameters.AddWithValue("@Cve", txtCveSat.Text)
+            dapSat.SelectCommand = New SqlClient.SqlCommand(strSat, cnnBDNomSat)
 
-            darBan = cmdBan.ExecuteReader
+            darSat = cmdSat.ExecuteReader
             ' True needs at least one row to be read; duplicate keys still give True.
-            If darBan.HasRows Then
-                If darBan.Read Then bolClaveCon = True
+            If darSat.HasRows Then
+                If darSat.Read Then bolClaveCon = True
             End If
 
         Catch ex As Exception
             ' On error the message is shown and bolClaveCon stays False.
             MessageBox.Show(ex.Message)
         Finally
-            cmdBan.Dispose()
-            dapBan.Dispose()
-            darBan.Close()
+            cmdSat.Dispose()
+            dapSat.Dispose()
+            darSat.Close()
             cnnBDNomSat.Close()
             cnnBDNomSat.Dispose()
         End Try

@@ -46,8 +46,8 @@ Partial Public Class frmNom_AltaConceptos
     Dim darDoc As SqlDataReader
     Dim strDoc As String
 
-    Dim darBan As SqlDataReader
-    Dim strBan As String
+    Dim darSat As SqlDataReader
+    Dim strSat As String
 
     'Variables relacionadas al modulo de compras
     Dim darCompras As SqlDataReader
