@@ -170,11 +170,11 @@ Partial Public Class frmNom_AltaCont
 
     Private Sub Proceso_claveRep()
         ActivarInactivar_campos(True)
-        Leer_Grupo()
+        Leer_Contrato()
         txtDesc.Focus()
     End Sub
 
-    Private Sub Leer_Grupo()
+    Private Sub Leer_Contrato()
         Try
             ' bolExisteRep is cleared before the lookup. Proceso_grabar uses it to choose between
             ' UPDATE and INSERT.
