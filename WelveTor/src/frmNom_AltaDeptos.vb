@@ -296,11 +296,11 @@ Public Class frmNom_AltaDeptos
 
     Private Sub Proceso_claveDep()
         ActivarInactivar_campos(True)
-        Leer_Grupo()
+        Leer_Depto()
         Me.txtDesc.Focus()
     End Sub
 
-    Private Sub Leer_Grupo()
+    Private Sub Leer_Depto()
         Try
             ' Reset first so a failed or empty read leaves the save path on INSERT.
             bolExisteDep = False
