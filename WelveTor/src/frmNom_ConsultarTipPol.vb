@@ -8,10 +8,10 @@ Public Class frmNom_ConsultarTipPol
 
     Dim claExhibeLogo As New claseExhibeLogo
     Dim cnnBD As New SqlConnection
-    Dim dapGpo As New SqlDataAdapter
-    Dim dasGpo As New DataSet
-    Dim davGpo As New DataView
-    Dim strGpo As String
+    Dim dapPol As New SqlDataAdapter
+    Dim dasPol As New DataSet
+    Dim davPol As New DataView
+    Dim strPol As String
     Dim strFiltro As String
 
     Public Sub New()
@@ -66,50 +66,50 @@ Public Class frmNom_ConsultarTipPol
         If txtNombre.Text <> "" Then
             strFiltro = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         End If
-        davGpo.RowFilter = strFiltro
+        davPol.RowFilter = strFiltro
         modStrFiltro = strFiltro
-        grdGpo.DataSource = davGpo
+        grdGpo.DataSource = davPol
         ' Se revisa la vista: con Mono, CurrentRowIndex puede quedar en 0 aunque el filtro no deje renglones.
-        If davGpo.Count > 0 Then
+        If davPol.Count > 0 Then
             grdGpo.CurrentRowIndex = 0
             grdGpo.Select(0)
         End If
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davPol.Count.ToString
     End Sub
 
     Private Function Hay_Renglon() As Boolean
-        Return grdGpo.CurrentRowIndex >= 0 And grdGpo.CurrentRowIndex < davGpo.Count
+        Return grdGpo.CurrentRowIndex >= 0 And grdGpo.CurrentRowIndex < davPol.Count
     End Function
 
     Private Sub Asigna_campos()
-        modClaveTipPol = davGpo(grdGpo.CurrentRowIndex)("aCve").ToString.Trim
+        modClaveTipPol = davPol(grdGpo.CurrentRowIndex)("aCve").ToString.Trim
     End Sub
 
     Private Sub Exhibe_grid()
         Try
             cnnBD.ConnectionString = modstrcnnBDCnt
             cnnBD.Open()
-            strGpo = "SELECT * FROM CntTipPol ORDER BY CntTipPol_Clave"
-            dapGpo.SelectCommand = New SqlCommand(strGpo, cnnBD)
-            dasGpo = New DataSet()
+            strPol = "SELECT * FROM CntTipPol ORDER BY CntTipPol_Clave"
+            dapPol.SelectCommand = New SqlCommand(strPol, cnnBD)
+            dasPol = New DataSet()
             ' El nombre de la tabla debe ser el MappingName de DataGridTableStyle1.
-            dapGpo.Fill(dasGpo, "grdGpo")
+            dapPol.Fill(dasPol, "grdGpo")
             ' Las columnas se leen por posición (0 clave, 1 nombre), como en el resto del código.
-            dasGpo.Tables("grdGpo").Columns(0).ColumnName = "aCve"
-            dasGpo.Tables("grdGpo").Columns(1).ColumnName = "aDes"
-            davGpo = dasGpo.Tables("grdGpo").DefaultView
-            grdGpo.DataSource = davGpo
-            If davGpo.Count > 0 Then
+            dasPol.Tables("grdGpo").Columns(0).ColumnName = "aCve"
+            dasPol.Tables("grdGpo").Columns(1).ColumnName = "aDes"
+            davPol = dasPol.Tables("grdGpo").DefaultView
+            grdGpo.DataSource = davPol
+            If davPol.Count > 0 Then
                 grdGpo.CurrentRowIndex = 0
                 grdGpo.Select(0)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            dapGpo.Dispose()
+            dapPol.Dispose()
             cnnBD.Close()
         End Try
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davPol.Count.ToString
     End Sub
 
     Private Function PreparaStr(ByVal strValor As String) As String
