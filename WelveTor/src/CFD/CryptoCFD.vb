@@ -110,8 +110,8 @@ Public Class CryptoCFD
 
     Public Shared Function Cifrar(ByVal llaveprivada As String, ByVal password As StringBuilder, ByVal cadenaoriginal As String) As String
 
-        Dim base64enc As Byte()
-        Dim base64signed As Byte()
+        Dim abEncoded As Byte()
+        Dim abSigned As Byte()
         Dim signedStr As String = String.Empty
 
         Dim sbKey As StringBuilder
@@ -121,12 +121,12 @@ Public Class CryptoCFD
 
         Dim keySize As Integer = KeyBytes(sbKey.ToString())
 
-        base64enc = System.Text.Encoding.UTF8.GetBytes(cadenaoriginal)
-        base64enc = EncodeMsgForSignature(keySize, base64enc, HashAlgorithm.Sha1)
+        abEncoded = System.Text.Encoding.UTF8.GetBytes(cadenaoriginal)
+        abEncoded = EncodeMsgForSignature(keySize, abEncoded, HashAlgorithm.Sha1)
         ' Failures are not raised. They surface as empty byte arrays that are passed on to the
         ' next step.
-        base64signed = RawPrivate(base64enc, sbKey.ToString())
-        signedStr = Convert.ToBase64String(base64signed)
+        abSigned = RawPrivate(abEncoded, sbKey.ToString())
+        signedStr = Convert.ToBase64String(abSigned)
 
         Return signedStr
 
