@@ -112,7 +112,6 @@ Public Class CryptoCFD
 
         Dim abEncoded As Byte()
         Dim abSigned As Byte()
-        Dim signedStr As String = String.Empty
 
         Dim sbKey As StringBuilder
         ' The key must be decrypted before its size is known, and that size sets the encoded
@@ -126,9 +125,8 @@ Public Class CryptoCFD
         ' Failures are not raised. They surface as empty byte arrays that are passed on to the
         ' next step.
         abSigned = RawPrivate(abEncoded, sbKey.ToString())
-        signedStr = Convert.ToBase64String(abSigned)
 
-        Return signedStr
+        Return Convert.ToBase64String(abSigned)
 
     End Function
 End Class
