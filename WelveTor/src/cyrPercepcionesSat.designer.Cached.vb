@@ -17,10 +17,8 @@ Public Class CachedcyrPercepcionesSat
         Return report
     End Function
     Public Overridable Function GetCustomizedCacheKey(ByVal request As Global.CrystalDecisions.Shared.RequestContext) As String Implements Global.CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-
         ' Always Nothing; nothing from the request reaches the key.
-        Return key
+        Return Nothing
     End Function
     Public Overridable Property IsCacheable() As Boolean Implements Global.CrystalDecisions.ReportSource.ICachedReport.IsCacheable
         Get
