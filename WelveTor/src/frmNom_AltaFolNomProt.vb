@@ -347,7 +347,7 @@ Partial Public Class frmNom_AltaFolNomProt
     End Sub
 
     Private Sub txtCve_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCve.KeyDown
-        If e.KeyCode = 13 Or e.KeyCode = 40 Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtCve.Text) Then
                 ' Left-pads with zeros, so "7" becomes "007". The resulting three-character text
                 ' fires txtCve_TextChanged, which moves on to cmbTab. A three-digit entry gets no
@@ -403,19 +403,19 @@ Partial Public Class frmNom_AltaFolNomProt
     End Sub
 
     Private Sub cmbTab_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbTab.KeyDown
-        If e.KeyCode = 13 Or e.KeyCode = 40 Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             txtDes.Focus()
         End If
     End Sub
 
     Private Sub txtDes_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDes.KeyDown
-        If e.KeyCode = 13 Or e.KeyCode = 40 Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Proceso_Registrar()
         End If
     End Sub
 
     Private Sub txtDes_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDes.KeyUp
-        If e.KeyCode = 27 Or e.KeyCode = 38 Then
+        If e.KeyCode = Keys.Escape Or e.KeyCode = Keys.Up Then
             cmbTab.Focus()
         End If
     End Sub
