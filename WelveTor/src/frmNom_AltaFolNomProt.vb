@@ -374,11 +374,7 @@ Partial Public Class frmNom_AltaFolNomProt
 
     Private Sub cmbTab_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbTab.SelectedIndexChanged
         If cmbTab.SelectedIndex >= 0 Then
-            Dim intQue As Integer
-            Dim strQue As String
-            intQue = cmbTab.SelectedIndex
-            strQue = intQue.ToString
-            Select Case strQue
+            Select Case cmbTab.SelectedIndex.ToString
                 Case "0"
                     strTabIspt = "Semanal"
                 Case "1"
