@@ -154,10 +154,9 @@ Partial Public Class frmNom_ConsultarTabSubsEmp
 
             Cursor.Current = Cursors.WaitCursor
             modStaRei = ""
-            Dim prm = cmbTab.SelectedIndex
             ' Any index outside 0 to 3, such as -1, leaves strMsg and modMsg as they were from the
             ' previous print.
-            Select Case prm.ToString
+            Select Case cmbTab.SelectedIndex.ToString
                 Case "0"
                     strMsg = "Semanal"
                     modMsg = "SEMANAL"
