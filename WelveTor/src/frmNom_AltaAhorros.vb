@@ -174,7 +174,7 @@ Public Class frmNom_AltaAhorros
 
 #Region " Eventos "
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaAhorros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
@@ -188,7 +188,7 @@ Public Class frmNom_AltaAhorros
         txtEmp.Focus()
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaAhorros_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Dispose_Imagen()
     End Sub
 
