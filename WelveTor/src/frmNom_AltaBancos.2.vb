@@ -7,7 +7,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 Partial Public Class frmNom_AltaBancos
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmNom_AltaCenCosto_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaBancos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '
         '   *** Obtener el directorio de archivos de programa
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
@@ -45,7 +45,7 @@ Partial Public Class frmNom_AltaBancos
         txtBan.Focus()
     End Sub
 
-    Private Sub frmCnt_AltaCenCosto_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmNom_AltaBancos_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         Call Inicializar_camposTxt()
         txtBan.Focus()
     End Sub
