@@ -217,7 +217,7 @@ Partial Public Class frmNom_CalcularPtu
 
     Private claRegSeg As New claseRegistraSeguridad
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_CalcularPtu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
@@ -232,7 +232,7 @@ Partial Public Class frmNom_CalcularPtu
 
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_CalcularPtu_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
 
     End Sub
