@@ -7,7 +7,7 @@ Imports System.Security
 Partial Public Class frmNom_ConsultarAcumulados
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarAcumulados_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '--------------------
         Call claExhibeLogo.clase_ExhibeLogo()
         Me.PicLogo.Image = claExhibeLogo.clase_imgLogo
