@@ -111,7 +111,7 @@ Public Class frmNom_ConsultarConceptos
 
 #Region "Procedimientos del modulo"
 
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarConceptos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
@@ -127,7 +127,7 @@ Public Class frmNom_ConsultarConceptos
         cmbTab.SelectedIndex = 2
 
     End Sub
-    Private Sub frmCom_Compras_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_ConsultarConceptos_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
     End Sub
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
