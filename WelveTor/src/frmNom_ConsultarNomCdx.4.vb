@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 Partial Public Class frmNom_ConsultarNomCdx
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarNomCdx_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
