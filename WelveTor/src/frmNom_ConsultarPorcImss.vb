@@ -35,7 +35,7 @@ Public Class frmNom_ConsultarPorcImss
     Dim claRegSeg As New claseRegistraSeguridad
 
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarPorcImss_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'exhibe el logotipo
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
