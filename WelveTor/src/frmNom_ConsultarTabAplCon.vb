@@ -176,7 +176,7 @@ Public Class frmNom_ConsultarTabAplCon
     ''' bLoad stays True while the fields are cleared and the table loads. This keeps the
     ''' TextChanged lookups from firing on programmatic text changes.
     ''' </summary>
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarTabAplCon_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         Me.PicLogo.Image = claExhibeLogo.clase_imgLogo()
 
@@ -198,7 +198,7 @@ Public Class frmNom_ConsultarTabAplCon
 
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_ConsultarTabAplCon_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
     End Sub
 
