@@ -134,7 +134,7 @@ Public Class frmNom_ModificarIsptFavor
     Dim decSalIspt As Decimal
     Dim decSalIsptAnt As Decimal
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ModificarIsptFavor_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveDep = ""
