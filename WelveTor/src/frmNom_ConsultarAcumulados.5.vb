@@ -757,8 +757,8 @@ Partial Public Class frmNom_ConsultarAcumulados
 
     Private Sub mnuConCla_Click(sender As Object, e As EventArgs) Handles mnuConCla.Click
         Cursor.Current = Cursors.WaitCursor
-        Dim frmFoo As New frmNom_ConsultarClasif
-        frmFoo.ShowDialog()
+        Dim frmConsulta As New frmNom_ConsultarClasif
+        frmConsulta.ShowDialog()
         ' An empty key after the dialog leaves the field as it was.
         If modClaveCla = "" Then
             txtCla.Focus()
@@ -771,8 +771,8 @@ Partial Public Class frmNom_ConsultarAcumulados
 
     Private Sub mnuConDep_Click(sender As Object, e As EventArgs) Handles mnuConDep.Click
         Cursor.Current = Cursors.WaitCursor
-        Dim frmFoo As New frmNom_ConsultarDeptos
-        frmFoo.ShowDialog()
+        Dim frmConsulta As New frmNom_ConsultarDeptos
+        frmConsulta.ShowDialog()
         If modClaveDep = "" Then
             txtDep.Focus()
         Else
