@@ -198,7 +198,7 @@ Partial Public Class frmNom_AltaBancos
                 cmbTipBan.SelectedIndex = 0
             End If
         Catch Exc As Exception
-            MessageBox.Show(Exc.Message.ToString)
+            MessageBox.Show(Exc.Message)
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
@@ -233,7 +233,7 @@ Partial Public Class frmNom_AltaBancos
                 End If
             End If
         Catch Exc As Exception
-            MessageBox.Show(Exc.Message.ToString)
+            MessageBox.Show(Exc.Message)
         Finally
             cmdBanSat.Dispose()
             dapBanSat.Dispose()
@@ -449,7 +449,7 @@ Partial Public Class frmNom_AltaBancos
                 Registra_seguridad()
                 Beep()
             Catch Exc As Exception
-                MessageBox.Show(Exc.Message.ToString)
+                MessageBox.Show(Exc.Message)
             Finally
                 dapBan.Dispose()
             End Try

@@ -477,7 +477,7 @@ Partial Public Class frmNom_AltaBancos
             cmdNomCta = New SqlCommand(strNomCta, cnnBDCntNomCta)
             strCtaM123 = cmdNomCta.ExecuteScalar
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdNomCta.Dispose()
             cnnBDCntNomCta.Close()
@@ -507,7 +507,7 @@ Partial Public Class frmNom_AltaBancos
                 bolExisteCnt = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()

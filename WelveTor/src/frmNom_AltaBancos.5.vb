@@ -165,7 +165,7 @@ Partial Public Class frmNom_AltaBancos
                 bolExisteNivInf = True
             End If
         Catch ex As Exception
-            MessageBox.Show((ex.Message).ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
