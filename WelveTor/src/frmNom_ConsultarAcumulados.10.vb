@@ -98,10 +98,10 @@ Partial Public Class frmNom_ConsultarAcumulados
                             End If
                             Registrar_EnGrid2()
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                 Next intIngr
             Else
@@ -174,15 +174,15 @@ Partial Public Class frmNom_ConsultarAcumulados
                             End If
                             Registrar_EnGrid2()
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                 Next intEgre
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
 
         cnnBDNomIngr.Close()
@@ -277,7 +277,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                 davNom = dasNom.Tables("tabNom").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
             dasNom.Dispose()
@@ -305,7 +305,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                     davIngr = dasIngr.Tables("tabIngr").DefaultView
                 End If
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Finally
             dapIngr.Dispose()
@@ -330,7 +330,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                     davEgre = dasEgre.Tables("tabEgre").DefaultView
                 End If
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Finally
             dapEgre.Dispose()
@@ -351,7 +351,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                 End If
             Catch ex As Exception
                 davNume = Nothing
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Finally
             dapNume.Dispose()
@@ -386,7 +386,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             drv.EndEdit()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub Carga_ConIngr2()
@@ -400,10 +400,10 @@ Partial Public Class frmNom_ConsultarAcumulados
                     Leer_Con()
                     dr1.Item("aDCon") = strDesCon.Trim
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next intJ
     End Sub
@@ -419,10 +419,10 @@ Partial Public Class frmNom_ConsultarAcumulados
                     Leer_Con()
                     dr1.Item("aDCon") = strDesCon.Trim
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next intJ
     End Sub
@@ -512,7 +512,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             If Not cmdCon Is Nothing Then cmdCon.Dispose()
             dapCon.Dispose()
@@ -543,7 +543,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             Actualiza_datos()
             Beep()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -477,7 +477,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
             '......................................................................DEPARTAMENTOS
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapDep.Dispose()
             dasDep.Dispose()

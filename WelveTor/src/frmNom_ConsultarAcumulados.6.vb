@@ -186,7 +186,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                 davTab = dasTab.Tables("tblTab").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapTab.Dispose()
             dasTab.Dispose()
@@ -365,10 +365,10 @@ Partial Public Class frmNom_ConsultarAcumulados
                                 End If
                                 Registrar_EnGrid()
                             Catch ex As Exception
-                                MessageBox.Show(ex.Message.ToString)
+                                MessageBox.Show(ex.Message)
                             End Try
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     Next
                 Else
@@ -421,15 +421,15 @@ Partial Public Class frmNom_ConsultarAcumulados
                                 End If
                                 Registrar_EnGrid()
                             Catch ex As Exception
-                                MessageBox.Show(ex.Message.ToString)
+                                MessageBox.Show(ex.Message)
                             End Try
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     Next intEgre
                 End If
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             grdEmp.UnSelect(grdEmp.CurrentRowIndex)
             grdEmp.CurrentRowIndex = intI + 1
@@ -523,14 +523,14 @@ Partial Public Class frmNom_ConsultarAcumulados
                             decSub = 0
                             Registrar_EnGrid()
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                 Next
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             grdEmp.UnSelect(grdEmp.CurrentRowIndex)
             grdEmp.CurrentRowIndex = intI + 1

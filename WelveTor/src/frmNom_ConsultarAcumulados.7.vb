@@ -133,10 +133,10 @@ Partial Public Class frmNom_ConsultarAcumulados
                                 Registrar_EnGrid()
                                 '***** (Ver sección "ESTRUCTURA DE SUBRUTINA Registrar_EnGrid")
                             Catch ex As Exception
-                                MessageBox.Show(ex.Message.ToString)
+                                MessageBox.Show(ex.Message)
                             End Try
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     Next intIngr
                 Else '* Se verifica si el DataView(Deducciones) tiene un mayor número de registros.
@@ -196,17 +196,17 @@ Partial Public Class frmNom_ConsultarAcumulados
                                 Registrar_EnGrid()
                                 '***** (Ver sección "ESTRUCTURA DE SUBRUTINA Registrar_EnGrid")
                             Catch ex As Exception
-                                MessageBox.Show(ex.Message.ToString)
+                                MessageBox.Show(ex.Message)
                             End Try
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     Next intEgre
                 End If
             Catch ex As Exception
                 ' A failure for one department shows its message, and the loop continues with the
                 ' next department.
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             ' The grid's current row moves by one per department, however many rows
             ' Registrar_EnGrid added for it.
@@ -329,10 +329,10 @@ Partial Public Class frmNom_ConsultarAcumulados
                         Registrar_EnGrid()
                         '***** (Ver sección "ESTRUCTURA DE SUBRUTINA Registrar_EnGrid")
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next intIngr
         Else '* Se verifica si el DataView(Deducciones) tiene un mayor número de registros.
@@ -391,10 +391,10 @@ Partial Public Class frmNom_ConsultarAcumulados
                         Registrar_EnGrid()
                         '***** (Ver sección "ESTRUCTURA DE SUBRUTINA Registrar_EnGrid")
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next intEgre
         End If
@@ -464,7 +464,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             ' pending in the view.
             drvNom.EndEdit()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -492,7 +492,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                 davNom = dasNom.Tables("tabNom").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
             dasNom.Dispose()
@@ -528,7 +528,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
         Catch ex As Exception
             davIngr = New DataView(New DataTable("tabIngr"))
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' davIngr is still read by the caller after this Finally runs.
             dapIngr.Dispose()
@@ -553,7 +553,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
         Catch ex As Exception
             davIngr = New DataView(New DataTable("tabIngr"))
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapIngr.Dispose()
             dasIngr.Dispose()
@@ -582,7 +582,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                 davIngr = dasIngr.Tables("tabIngr").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapIngr.Dispose()
             dasIngr.Dispose()
@@ -608,7 +608,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
         Catch ex As Exception
             davEgre = New DataView(New DataTable("tabEgre"))
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEgre.Dispose()
             dasEgre.Dispose()
@@ -634,7 +634,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
         Catch ex As Exception
             davEgre = New DataView(New DataTable("tabEgre"))
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEgre.Dispose()
             dasEgre.Dispose()

@@ -40,7 +40,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", _
+            MessageBox.Show(ex.Message, "Error", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEgre.Dispose()
@@ -130,7 +130,7 @@ Partial Public Class frmNom_ConsultarAcumulados
 
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             cnnBDNom.Close()
@@ -282,7 +282,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -320,7 +320,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -342,10 +342,10 @@ Partial Public Class frmNom_ConsultarAcumulados
                     Leer_Con()
                     dr1("aDCon") = strDesCon.Trim
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next
     End Sub
@@ -359,10 +359,10 @@ Partial Public Class frmNom_ConsultarAcumulados
                     Leer_Con()
                     dr1("aDCon") = strDesCon.Trim
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next
     End Sub
@@ -413,7 +413,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -441,7 +441,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -468,7 +468,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -506,7 +506,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -534,7 +534,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -566,7 +566,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdClaCon.Dispose()
             dapClaCon.Dispose()

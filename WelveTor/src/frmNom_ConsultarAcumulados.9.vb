@@ -156,7 +156,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                 End If
             End If
         Catch er As Exception
-            MessageBox.Show(er.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(er.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -204,7 +204,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch er As Exception
-            MessageBox.Show(er.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(er.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp3.Dispose()
             dasEmp3.Dispose()
@@ -233,7 +233,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                 davDep = dasDep.Tables("tabDep").DefaultView
             End If
         Catch er As Exception
-            MessageBox.Show(er.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(er.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapDep.Dispose()
             dasDep.Dispose()
@@ -263,7 +263,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch er As Exception
-            MessageBox.Show(er.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(er.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapAcu.Dispose()
             dasAcu.Dispose()
@@ -505,7 +505,7 @@ Partial Public Class frmNom_ConsultarAcumulados
             End If
 
         Catch er As Exception
-            MessageBox.Show(er.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(er.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapAbm.Dispose()
             dasAbm.Dispose()
