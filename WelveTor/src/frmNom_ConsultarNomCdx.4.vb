@@ -148,7 +148,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             Call Actualiza_datos()
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapNom.Dispose()
         End Try
@@ -163,7 +163,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             Call Actualiza_datos()
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapNom.Dispose()
         End Try

@@ -305,7 +305,7 @@ Partial Public Class frmNom_ConsultarNomCdx
                 End If
             End If
         Catch XcpExcp As System.Exception
-            System.Windows.Forms.MessageBox.Show(XcpExcp.Message.ToString, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show(XcpExcp.Message, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         Finally
             ' This runs on success and on failure alike, so the connection is never left open
             ' after this method returns.
@@ -411,10 +411,10 @@ Partial Public Class frmNom_ConsultarNomCdx
 
                                 Registrar_EnGrid()
                             Catch ex As Exception
-                                System.Windows.Forms.MessageBox.Show(ex.Message.ToString)
+                                System.Windows.Forms.MessageBox.Show(ex.Message)
                             End Try
                         Catch XcpExcp As System.Exception
-                            System.Windows.Forms.MessageBox.Show(XcpExcp.Message.ToString)
+                            System.Windows.Forms.MessageBox.Show(XcpExcp.Message)
                         End Try
                     Next
                 Else
@@ -466,15 +466,15 @@ Partial Public Class frmNom_ConsultarNomCdx
 
                                 Registrar_EnGrid()
                             Catch ex As Exception
-                                System.Windows.Forms.MessageBox.Show(ex.Message.ToString)
+                                System.Windows.Forms.MessageBox.Show(ex.Message)
                             End Try
                         Catch XcpExcp As System.Exception
-                            System.Windows.Forms.MessageBox.Show(XcpExcp.Message.ToString)
+                            System.Windows.Forms.MessageBox.Show(XcpExcp.Message)
                         End Try
                     Next
                 End If
             Catch XcpExcp As System.Exception
-                System.Windows.Forms.MessageBox.Show(XcpExcp.Message.ToString)
+                System.Windows.Forms.MessageBox.Show(XcpExcp.Message)
             End Try
             ' Moving the grid's current row is what advances the reads above to the next employee.
             ' On the last pass the index is set to one past the final row.
@@ -568,10 +568,10 @@ Partial Public Class frmNom_ConsultarNomCdx
 
                         Registrar_EnGrid()
                     Catch ex As Exception
-                        System.Windows.Forms.MessageBox.Show(ex.Message.ToString)
+                        System.Windows.Forms.MessageBox.Show(ex.Message)
                     End Try
                 Catch XcpExcp As System.Exception
-                    System.Windows.Forms.MessageBox.Show(XcpExcp.Message.ToString)
+                    System.Windows.Forms.MessageBox.Show(XcpExcp.Message)
                 End Try
             Next
         Else
@@ -618,10 +618,10 @@ Partial Public Class frmNom_ConsultarNomCdx
 
                         Registrar_EnGrid()
                     Catch ex As Exception
-                        System.Windows.Forms.MessageBox.Show(ex.Message.ToString)
+                        System.Windows.Forms.MessageBox.Show(ex.Message)
                     End Try
                 Catch XcpExcp As System.Exception
-                    System.Windows.Forms.MessageBox.Show(XcpExcp.Message.ToString)
+                    System.Windows.Forms.MessageBox.Show(XcpExcp.Message)
                 End Try
             Next
         End If

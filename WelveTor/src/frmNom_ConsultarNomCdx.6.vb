@@ -35,13 +35,13 @@ Partial Public Class frmNom_ConsultarNomCdx
 
                 Catch ex As Exception
 
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
 
                 End Try
 
             Catch ex As Exception
 
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
 
             End Try
         Next
@@ -73,14 +73,14 @@ Partial Public Class frmNom_ConsultarNomCdx
 
                 Catch ex As Exception
 
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
 
                 End Try
 
             Catch ex As Exception
 
 
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
 
             End Try
         Next
@@ -276,7 +276,7 @@ Partial Public Class frmNom_ConsultarNomCdx
                 End If
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
 
             grdEmp.UnSelect(grdEmp.CurrentRowIndex)
@@ -378,14 +378,14 @@ Partial Public Class frmNom_ConsultarNomCdx
                     Catch ex As Exception
 
 
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
 
                     End Try
                 Next
 
             Catch ex As Exception
 
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
 
             End Try
 
@@ -453,7 +453,7 @@ Partial Public Class frmNom_ConsultarNomCdx
 
         Catch ex As Exception
 
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
 
@@ -493,7 +493,7 @@ Partial Public Class frmNom_ConsultarNomCdx
 
         Catch ex As Exception
 
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
 
@@ -587,7 +587,7 @@ Partial Public Class frmNom_ConsultarNomCdx
 
         Catch ex As Exception
 
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         End Try
 
@@ -631,7 +631,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
 
             dapNom.Dispose()

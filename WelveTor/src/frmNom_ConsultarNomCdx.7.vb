@@ -69,7 +69,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapIngr.Dispose()
             dasIngr.Dispose()
@@ -133,7 +133,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEgre.Dispose()
             dasEgre.Dispose()
@@ -221,7 +221,7 @@ Partial Public Class frmNom_ConsultarNomCdx
                     Catch ex As Exception
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString())
+                    MessageBox.Show(ex.Message)
                 End Try
 
             Next
@@ -353,7 +353,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -391,7 +391,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -430,7 +430,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -461,7 +461,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -493,7 +493,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -531,7 +531,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -562,7 +562,7 @@ Partial Public Class frmNom_ConsultarNomCdx
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()

@@ -35,7 +35,7 @@ Partial Public Class frmNom_ConsultarNomCdx
 
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             If Not cmdNom Is Nothing Then cmdNom.Dispose()
             dapNom.Dispose()
@@ -78,7 +78,7 @@ Partial Public Class frmNom_ConsultarNomCdx
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdTim.Dispose()
             dapTim.Dispose()
@@ -204,7 +204,7 @@ Partial Public Class frmNom_ConsultarNomCdx
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
