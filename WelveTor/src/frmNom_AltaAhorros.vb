@@ -616,7 +616,7 @@ Public Class frmNom_AltaAhorros
                         Grabar_Cdx()
                         Beep()
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Finally
                         dapDep.Dispose()
                     End Try
@@ -643,7 +643,7 @@ Public Class frmNom_AltaAhorros
                         Grabar_Cdx()
                         Beep()
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Finally
                         dapDep.Dispose()
                     End Try
@@ -667,7 +667,7 @@ Public Class frmNom_AltaAhorros
                 strDatos = strCdx
                 Actualiza_datos()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapCdx.Dispose()
             End Try
@@ -696,7 +696,7 @@ Public Class frmNom_AltaAhorros
                 strDatos = strCdx
                 Actualiza_datos()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapCdx.Dispose()
             End Try
@@ -710,7 +710,7 @@ Public Class frmNom_AltaAhorros
                 strDatos = strCdx
                 Actualiza_datos()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapCdx.Dispose()
             End Try
@@ -787,7 +787,7 @@ Public Class frmNom_AltaAhorros
             ' intFolio keeps the value left by Leer_Folio.
             intFolio = CInt(cmdFolio.ExecuteScalar())
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFolio.Dispose()
             cnnBDCntfolio.Close()
@@ -834,7 +834,7 @@ Public Class frmNom_AltaAhorros
                 Registra_seguridad()
                 Beep()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             Finally
                 dapDep.Dispose()
             End Try
@@ -859,7 +859,7 @@ Public Class frmNom_AltaAhorros
                 bolExisteDep = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose() :        darDep.Close()
@@ -954,7 +954,7 @@ Public Class frmNom_AltaAhorros
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose() :      dapEmp.Dispose()
             darEmp.Close()
@@ -1012,7 +1012,7 @@ Public Class frmNom_AltaAhorros
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose() :      dapDep.Dispose()
             darDep.Close()
@@ -1045,7 +1045,7 @@ Public Class frmNom_AltaAhorros
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose() :      dapPue.Dispose()
             darPue.Close()
@@ -1083,7 +1083,7 @@ Public Class frmNom_AltaAhorros
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose() :        dapCon.Dispose()
             darCon.Close()
@@ -1118,7 +1118,7 @@ Public Class frmNom_AltaAhorros
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFol.Dispose() :        dapFol.Dispose()
             If Not darFol Is Nothing Then darFol.Close()
@@ -1145,7 +1145,7 @@ Public Class frmNom_AltaAhorros
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCxp.Dispose() :        dapCxp.Dispose()
             darCxp.Close()
@@ -1190,7 +1190,7 @@ Public Class frmNom_AltaAhorros
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCxp.Dispose() :        dapCxp.Dispose()
             darCxp.Close()
