@@ -368,7 +368,7 @@ Partial Public Class frmNom_CalcularPtu
             End If
 
         Catch ueData As Exception
-            MessageBox.Show(ueData.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ueData.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -399,7 +399,7 @@ Partial Public Class frmNom_CalcularPtu
                     davEmp(grdEmp.CurrentRowIndex)("aRfc") = strRfc
 
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
 
@@ -442,7 +442,7 @@ Partial Public Class frmNom_CalcularPtu
             End If
 
         Catch ueData As Exception
-            MessageBox.Show(ueData.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ueData.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -585,10 +585,10 @@ Partial Public Class frmNom_CalcularPtu
 
                         Grabar_Ptu()
                     Catch ex As Exception
-                        MessageBox.Show(strClave + " " + ex.Message.ToString)
+                        MessageBox.Show(strClave + " " + ex.Message)
                     End Try
                 Catch ue As Exception
-                    MessageBox.Show(ue.Message.ToString)
+                    MessageBox.Show(ue.Message)
                 End Try
             Next
             decTotDiaX = decTotDiaX
@@ -677,10 +677,10 @@ Partial Public Class frmNom_CalcularPtu
                         Grabar_Ptu2()
 
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                 Catch ue As Exception
-                    MessageBox.Show(ue.Message.ToString)
+                    MessageBox.Show(ue.Message)
                 End Try
             Next
 
@@ -786,7 +786,7 @@ Partial Public Class frmNom_CalcularPtu
                     Catch ex As Exception
                     End Try
                 Catch ue As Exception
-                    MessageBox.Show(ue.Message.ToString)
+                    MessageBox.Show(ue.Message)
                 End Try
             Next
             cnnBDNomEmp.Close()
@@ -836,7 +836,7 @@ Partial Public Class frmNom_CalcularPtu
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -919,7 +919,7 @@ Partial Public Class frmNom_CalcularPtu
                 End If
             End If
         Catch ueDatos As Exception
-            MessageBox.Show(ueDatos.Message.ToString)
+            MessageBox.Show(ueDatos.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -957,7 +957,7 @@ Partial Public Class frmNom_CalcularPtu
                 End If
             End If
         Catch ueDatos As Exception
-            MessageBox.Show(ueDatos.Message.ToString)
+            MessageBox.Show(ueDatos.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -985,7 +985,7 @@ Partial Public Class frmNom_CalcularPtu
                 End If
             End If
         Catch ueDatos As Exception
-            MessageBox.Show(ueDatos.Message.ToString)
+            MessageBox.Show(ueDatos.Message)
         Finally
             cmdClaCon.Dispose()
             dapClaCon.Dispose()
@@ -1026,7 +1026,7 @@ Partial Public Class frmNom_CalcularPtu
                 End If
             End If
         Catch ueDatos As Exception
-            MessageBox.Show(ueDatos.Message.ToString)
+            MessageBox.Show(ueDatos.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -1053,7 +1053,7 @@ Partial Public Class frmNom_CalcularPtu
                 End If
             End If
         Catch ueDatos As Exception
-            MessageBox.Show(ueDatos.Message.ToString)
+            MessageBox.Show(ueDatos.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -1080,7 +1080,7 @@ Partial Public Class frmNom_CalcularPtu
                 End If
             End If
         Catch ueDatos As Exception
-            MessageBox.Show(ueDatos.Message.ToString)
+            MessageBox.Show(ueDatos.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -1097,7 +1097,7 @@ Partial Public Class frmNom_CalcularPtu
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch ueDatos As Exception
-            MessageBox.Show(ueDatos.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ueDatos.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -1117,7 +1117,7 @@ Partial Public Class frmNom_CalcularPtu
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch ueDatos As Exception
-            MessageBox.Show(ueDatos.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ueDatos.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
 
@@ -1135,7 +1135,7 @@ Partial Public Class frmNom_CalcularPtu
             cmdDatos = New SqlCommand(strDatos, cnnBDNom2)
             cmdDatos.ExecuteNonQuery()
         Catch ueDatos As Exception
-            MessageBox.Show(ueDatos.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ueDatos.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
 
