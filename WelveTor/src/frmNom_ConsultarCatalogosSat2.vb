@@ -56,7 +56,7 @@ Public Class frmNom_ConsultarCatalogosSat2
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6
                 Cursor.Current = Cursors.WaitCursor
@@ -88,7 +88,7 @@ Public Class frmNom_ConsultarCatalogosSat2
                     End Select
                     Registra_seguridad()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -182,7 +182,7 @@ Public Class frmNom_ConsultarCatalogosSat2
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' The connection is closed after this one load, so later filtering works only on the
             ' rows already in memory.
