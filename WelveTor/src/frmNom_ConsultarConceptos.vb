@@ -336,7 +336,7 @@ Public Class frmNom_ConsultarConceptos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -376,7 +376,7 @@ Public Class frmNom_ConsultarConceptos
             davCdx = dasCdx.Tables("tblCdx").DefaultView
             grdCdx.DataSource = davCdx
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
