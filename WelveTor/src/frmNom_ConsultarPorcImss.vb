@@ -705,7 +705,7 @@ Public Class frmNom_ConsultarPorcImss
 
         Catch exc As Exception
             ' Errors are only shown. The form still opens, with the boxes left as they were.
-            MyMsg = MessageBox.Show(exc.Message.ToString)
+            MyMsg = MessageBox.Show(exc.Message)
         Finally
             ' The reader is closed before the connection. darIms is Nothing if Open or
             ' ExecuteReader failed, hence the check.
@@ -783,7 +783,7 @@ Public Class frmNom_ConsultarPorcImss
 
             Beep()
         Catch exc As Exception
-            MyMsg = MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MyMsg = MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Only the adapter is released here. The connection is opened and closed inside
             ' Actualiza_datos.
