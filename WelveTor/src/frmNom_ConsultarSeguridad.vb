@@ -58,7 +58,7 @@ Partial Public Class frmNom_ConsultarSeguridad
             grdSeg.DataSource = davSeg
             Procesa_grid()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         Finally
             dapSeg.Dispose()
             cnnBDNom.Close()
