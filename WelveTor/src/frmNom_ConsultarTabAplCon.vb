@@ -965,7 +965,7 @@ Public Class frmNom_ConsultarTabAplCon
 
             'Mensaje 3: Hubo un error al leer la Clasificación
 
-            MessageBox.Show(excepcion.Message.ToString)
+            MessageBox.Show(excepcion.Message)
 
         Finally
 
@@ -1022,7 +1022,7 @@ Public Class frmNom_ConsultarTabAplCon
 
         Catch excepcion As Exception
 
-            MessageBox.Show(excepcion.Message.ToString)
+            MessageBox.Show(excepcion.Message)
 
         Finally
 
@@ -1080,7 +1080,7 @@ Public Class frmNom_ConsultarTabAplCon
 
         Catch excepcion As Exception
 
-            MessageBox.Show(excepcion.Message.ToString)
+            MessageBox.Show(excepcion.Message)
 
         Finally
 
@@ -1312,7 +1312,7 @@ Public Class frmNom_ConsultarTabAplCon
 
                 'Mensaje 4: Error al tratar de registrar elDataView
 
-                MessageBox.Show(excepcion.Message.ToString)
+                MessageBox.Show(excepcion.Message)
 
             End Try
 
@@ -1337,7 +1337,7 @@ Public Class frmNom_ConsultarTabAplCon
 
                 'Mensaje 5: Error al tratar de registrar elDataView
 
-                MessageBox.Show(excepcion.Message.ToString)
+                MessageBox.Show(excepcion.Message)
 
             End Try
 
@@ -1416,7 +1416,7 @@ Public Class frmNom_ConsultarTabAplCon
 
             'Mensaje 7: Error al actualizar la tabla de percepcion/deducciones
 
-            MessageBox.Show(excepcion.Message.ToString)
+            MessageBox.Show(excepcion.Message)
 
         Finally
 
@@ -1479,7 +1479,7 @@ Public Class frmNom_ConsultarTabAplCon
 
         Catch excepcion As Exception
 
-            MessageBox.Show(excepcion.Message.ToString)
+            MessageBox.Show(excepcion.Message)
 
         Finally
 
@@ -1536,7 +1536,7 @@ Public Class frmNom_ConsultarTabAplCon
 
         Catch excepcion As Exception
 
-            MessageBox.Show(excepcion.Message.ToString)
+            MessageBox.Show(excepcion.Message)
 
         Finally
 
@@ -1590,7 +1590,7 @@ Public Class frmNom_ConsultarTabAplCon
 
         Catch excepcion As Exception
 
-            MessageBox.Show(excepcion.Message.ToString)
+            MessageBox.Show(excepcion.Message)
 
         Finally
 
@@ -2219,7 +2219,7 @@ Public Class frmNom_ConsultarTabAplCon
 
             'Mensaje 21: Hubo un error al leer el nombre de la cuenta
 
-            MessageBox.Show(excepcion.Message.ToString)
+            MessageBox.Show(excepcion.Message)
 
         Finally
 
@@ -2272,7 +2272,7 @@ Public Class frmNom_ConsultarTabAplCon
 
         Catch excepcion As Exception
 
-            MessageBox.Show(excepcion.Message.ToString)
+            MessageBox.Show(excepcion.Message)
 
         Finally
 
@@ -2461,7 +2461,7 @@ Public Class frmNom_ConsultarTabAplCon
 
             ' Mensaje x: Hubo un error al leer el archivo de cuentas contables,(CNTCAT)
 
-            MessageBox.Show(excepcion.Message.ToString)
+            MessageBox.Show(excepcion.Message)
 
         Finally
 
