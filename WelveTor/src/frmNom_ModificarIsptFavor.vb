@@ -487,7 +487,7 @@ Public Class frmNom_ModificarIsptFavor
                     Catch exc As Exception
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             cnnBDNom.Close()
@@ -528,7 +528,7 @@ Public Class frmNom_ModificarIsptFavor
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -576,7 +576,7 @@ Public Class frmNom_ModificarIsptFavor
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -610,7 +610,7 @@ Public Class frmNom_ModificarIsptFavor
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -644,7 +644,7 @@ Public Class frmNom_ModificarIsptFavor
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -680,7 +680,7 @@ Public Class frmNom_ModificarIsptFavor
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -711,7 +711,7 @@ Public Class frmNom_ModificarIsptFavor
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -944,7 +944,7 @@ Public Class frmNom_ModificarIsptFavor
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
