@@ -213,7 +213,7 @@ Public Class frmNom_AltaAhorros
                 Existe_Ahorro()
                 If bolExisteDep Then
                     MessageBox.Show("No se permite la baja de este ahorro" + Chr(13) + lblFol1.Text + lblFol2.Text + "  " + lblDesc.Text.Trim + Chr(13) + _
-                    "Importe: " + CStr(txtImp.Text.Trim) + "  Pago: " + CStr(txtImp.Text.Trim) + "  Fecha: " + _
+                    "Importe: " + txtImp.Text.Trim + "  Pago: " + txtImp.Text.Trim + "  Fecha: " + _
                     dtpFec.Value.Date.ToShortDateString + Chr(13) + txtEmp.Text + " " + lblEmp.Text.Trim + Chr(13) + _
                       "Tiene ahorros en nómina. ", "Baja no permitida...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Else
@@ -599,7 +599,7 @@ Public Class frmNom_AltaAhorros
                     Try
                         ' Dates are sent as yyyyMMdd text, a form SQL Server reads the same way
                         ' whatever its language setting.
-                        strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
+                        strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
                         strDep = "INSERT INTO NomCxp VALUES (" + PreparaStr(strCveFol) + "," + PreparaStr(lblFol1.Text) + "," + _
                         PreparaStr(lblFol2.Text) + "," + PreparaStr(txtEmp.Text) + "," + PreparaStr(CStr(decImp)) + "," + _
                         PreparaStr(strFechaG) + "," + PreparaStr(CStr(modTca)) + "," + PreparaStr("1") + "," + _
@@ -609,7 +609,7 @@ Public Class frmNom_AltaAhorros
                         Actualiza_datos()
                         strTipo = "A"
                         strActividad = "Alta: Ahorro, " + strCveFol + ", " + _
-                        txtEmp.Text + ", " + lblEmp.Text.Trim + ", " + Format(decImp, "#,##0.00").ToString
+                        txtEmp.Text + ", " + lblEmp.Text.Trim + ", " + Format(decImp, "#,##0.00")
                         Registra_seguridad()
                         ' The opening movement is written only after the NomCxp row and the log
                         ' entry.
@@ -630,7 +630,7 @@ Public Class frmNom_AltaAhorros
                 Else
                     ErrorProv.SetError(lblFol1, "")
                     Try
-                        strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
+                        strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
                         strDep = "UPDATE NomCxp SET  NomCxp_Fec = " + PreparaStr(strFechaG) + " ,NomCxp_Imp = " + _
                         PreparaStr(CStr(decImp)) + " WHERE NomCxp_Cve = " + PreparaStr(modClave)
                         dapDep.InsertCommand = New SqlClient.SqlCommand(strDep, cnnBDNom)
@@ -638,7 +638,7 @@ Public Class frmNom_AltaAhorros
                         Actualiza_datos()
                         strTipo = "M"
                         strActividad = "Modificación: Ahorro, " + strCveFol + ", " + _
-                        txtEmp.Text + ", " + lblEmp.Text.Trim + ", " + Format(decImp, "#,##0.00").ToString
+                        txtEmp.Text + ", " + lblEmp.Text.Trim + ", " + Format(decImp, "#,##0.00")
                         Registra_seguridad()
                         Grabar_Cdx()
                         Beep()
@@ -655,7 +655,7 @@ Public Class frmNom_AltaAhorros
             strDes = "PAGO " + lblDesc.Text.Trim
             strCveFol = lblFol1.Text + lblFol2.Text
             strFol = Mid(strCveFol, 1, 2)   :   strFolio = Mid(strCveFol, 3)
-            strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
+            strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
             Try
                 strCdx = "INSERT INTO NomCd2 VALUES (" + PreparaStr(strCveFol) + "," + _
                 PreparaStr(strFol) + "," + PreparaStr(strFolio) + "," + _
@@ -685,7 +685,7 @@ Public Class frmNom_AltaAhorros
         ' is reset to zero.
         If bolExisteAho = False Then
             Try
-                strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
+                strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
                 strCdx = "INSERT INTO NomCd2 VALUES (" + PreparaStr(strCveFol) + "," + _
                 PreparaStr(lblFol1.Text.Trim) + "," + _
                 PreparaStr(lblFol2.Text.Trim) + "," + PreparaStr(txtEmp.Text.Trim) + "," + _
@@ -702,7 +702,7 @@ Public Class frmNom_AltaAhorros
             End Try
         Else
             Try
-                strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
+                strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
                 strCdx = "UPDATE NomCd2 SET  NomCd2_Hab = " + PreparaStr(CStr(0)) + " ,NomCd2_Fec = " + _
                 PreparaStr(strFechaG) + " WHERE NomCd2_Cve = " + PreparaStr(modClave) + _
                 " AND NomCd2_Nat = " + PreparaStr("1")
@@ -809,7 +809,7 @@ Public Class frmNom_AltaAhorros
     Private Sub Proceso_borrar()
         intMensaje = 1
         Respuesta = MessageBox.Show("Desea borrar el ahorro " + modClaveNom + " " + lblDesc.Text.Trim + Chr(13) + _
-        "Importe : " + CStr(txtImp.Text.Trim) + ",  Pago: " + CStr(txtImp.Text.Trim) + ",  Fecha: " + _
+        "Importe : " + txtImp.Text.Trim + ",  Pago: " + txtImp.Text.Trim + ",  Fecha: " + _
         dtpFec.Value.Date.ToShortDateString + Chr(13) + txtEmp.Text + " " + lblEmp.Text.Trim, "Aviso!", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
         If Respuesta = Windows.Forms.DialogResult.Yes Then
             Try
