@@ -157,8 +157,8 @@ Partial Public Class frmNom_ConsultarAcumulados
 
         ' yyyyMMdd text sorts in the same order as the dates, so the string comparison on
         ' NomNom_Fec is a true range that includes both ends.
-        strFec1 = Format(Me.dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(Me.dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(Me.dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(Me.dtpFechaFin.Value.Date, "yyyyMMdd")
         ' Built only from the two formatted dates and concatenated into the SUM query below. The
         ' other values there go in as parameters.
         strFilFec = "(NomNom_Fec >= " & PreparaStr(strFec1) & _
@@ -348,7 +348,7 @@ Partial Public Class frmNom_ConsultarAcumulados
                               " AND " & strFilFec
 
                     cmdSum = New SqlCommand(strSum, cnnBDSum)
-                    cmdSum.Parameters.AddWithValue("@Emp", CStr(Me.strCveEmp))
+                    cmdSum.Parameters.AddWithValue("@Emp", Me.strCveEmp)
                     ' The combo's index, not its text, is compared with NomNom_Tip, so the item
                     ' order must match the stored type codes. modMsg uses the same index.
                     cmdSum.Parameters.AddWithValue("@Tip", cmbTip.SelectedIndex.ToString)

@@ -376,8 +376,8 @@ Partial Public Class frmNom_ConsultarAcumulados
         End If
 
         ' For the fifth of March, the MMdd part of this text is 0305.
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
     End Sub
 
@@ -446,8 +446,8 @@ Partial Public Class frmNom_ConsultarAcumulados
 
     Private Sub Calcular_Abm()
 
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
         ' Both ends are inclusive. The dates are compared as yyyyMMdd text, whose order matches
         ' calendar order.
