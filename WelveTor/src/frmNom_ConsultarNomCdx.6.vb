@@ -431,7 +431,7 @@ Partial Public Class frmNom_ConsultarNomCdx
         decImp = decExtE
 
         ' The date is stored as text in yyyyMMdd form, for example 20240131.
-        strFechaG = Format(Today.Date, "yyyyMMdd").ToString
+        strFechaG = Format(Today.Date, "yyyyMMdd")
 
         strDes = lblDescNom.Text.Trim
 
@@ -471,7 +471,7 @@ Partial Public Class frmNom_ConsultarNomCdx
 
         decImp = decExtE
 
-        strFechaG = Format(Today.Date, "yyyyMMdd").ToString
+        strFechaG = Format(Today.Date, "yyyyMMdd")
 
         strDes = lblDescNom.Text.Trim
 
