@@ -226,7 +226,7 @@ Public Class frmNom_ModificarIsptFavor
         strTipo = "M"
         ' Records the old and new balances, for example "Se modificó Ispt Favor Emp 00012 de
         ' 1,500.00 a 1,250.00". The old value is the one captured on double click.
-        strActividad = "Se modificó Ispt Favor Emp " & lblCve.Text.Trim & " de " & Format(decSalIsptAnt, "#,##0.00").ToString & " a " & Format(decSalIspt, "#,##0.00").ToString
+        strActividad = "Se modificó Ispt Favor Emp " & lblCve.Text.Trim & " de " & Format(decSalIsptAnt, "#,##0.00") & " a " & Format(decSalIspt, "#,##0.00")
         Registra_seguridad()
         Try
             grdEmp.Select(grdEmp.CurrentRowIndex)
