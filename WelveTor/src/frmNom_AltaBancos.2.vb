@@ -88,9 +88,7 @@ Partial Public Class frmNom_AltaBancos
 
                     ' Runs only if Proceso_grabar returns normally. If it throws, the Catch skips
                     ' this and modForCheque keeps its previous value.
-                    Dim strForCheVar As String = ""
-                    strForCheVar = txtForChe.Text
-                    modForCheque = strForCheVar
+                    modForCheque = txtForChe.Text
                 Catch ex As Exception
                     ' *** El usuario rechazo el mensaje de actualizar la ventana en la bd dbSIE
                 End Try

@@ -482,9 +482,7 @@ Partial Public Class frmNom_AltaBancos
     '*- - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - - -*
     '*************************************************************************
     Private Sub txtCc1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCc1.TextChanged
-        Dim intLong As Integer
-        intLong = Len(txtCc1.Text)
-        If intLong = txtCc1.MaxLength Then
+        If Len(txtCc1.Text) = txtCc1.MaxLength Then
             strCtaContab = txtCc1.Text
             strNomCta = "EXEC sp_NomMayor " & PreparaStr(strCtaContab)
             'LLENA DATOS DE LA CUENTA  DEL CATALOGO
