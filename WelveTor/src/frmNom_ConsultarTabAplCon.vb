@@ -206,11 +206,7 @@ Public Class frmNom_ConsultarTabAplCon
 
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
 
-        Dim intControl As Integer
-
-        intControl = Me.tbaPrincipal.Buttons.IndexOf(e.Button)
-
-        Select Case intControl
+        Select Case Me.tbaPrincipal.Buttons.IndexOf(e.Button)
 
             ' Index 2 is the Imprimir button. Buttons 0 and 1 are separators.
             Case 2
