@@ -847,8 +847,8 @@ Public Class frmNom_ModificarIsptFavor
             ' in mintAnos, so both dates must be set before Calcular_Edad runs.
             mdatFecIni = datFecNac.Date
             mdatFecFin = Now
-            Dim frmCalcularEdad As New claseCalcularEdad
-            frmCalcularEdad.Calcular_Edad()
+            Dim objEdad As New claseCalcularEdad
+            objEdad.Calcular_Edad()
             intEdad = mintAnos
         Catch ex4 As Exception
             intEdad = 0
