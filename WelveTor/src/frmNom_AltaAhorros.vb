@@ -962,7 +962,7 @@ Public Class frmNom_AltaAhorros
         End Try
     End Sub
 
-#Region " Imágen del chofer "
+#Region " Imágen del empleado "
 
     Private Sub Exhibe_Imagen()
         Try
