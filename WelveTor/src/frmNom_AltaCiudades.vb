@@ -312,7 +312,7 @@ Public Class frmNom_AltaCiudades
                 End If
             End If
         Catch Excep As System.Exception
-            MessageBox.Show(Excep.Message.ToString)
+            MessageBox.Show(Excep.Message)
         Finally
             cmdCiudades.Dispose()
             dapCiudades.Dispose()
@@ -455,7 +455,7 @@ Public Class frmNom_AltaCiudades
             End If
         Catch excSQL As System.Exception
             bolExiste = True
-            MessageBox.Show(excSQL.Message.ToString)
+            MessageBox.Show(excSQL.Message)
         Finally
             cmdTrans.Dispose()
             dapTrans.Dispose()
@@ -560,7 +560,7 @@ Public Class frmNom_AltaCiudades
 				End If
 			End If
 		Catch Excep As System.Exception
-			MessageBox.Show(Excep.Message.ToString)
+			MessageBox.Show(Excep.Message)
 		Finally
 			cmdCatSat.Dispose()
 			dapCatSat.Dispose()
