@@ -42,7 +42,7 @@ Public Class frmNom_AltaCtaContab
                     Proceso_borrar()
             End Select
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -145,7 +145,7 @@ Public Class frmNom_AltaCtaContab
             End If
             darCuenta.Close()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCuenta.Dispose()
             cnnBDCnt.Close()
@@ -236,7 +236,7 @@ Public Class frmNom_AltaCtaContab
             cmdCuenta.Parameters.AddWithValue("@Cve", strCtaContab)
             Cuenta_Usada = CInt(cmdCuenta.ExecuteScalar()) > 0
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCuenta.Dispose()
             cnnBDCnt.Close()
@@ -255,7 +255,7 @@ Public Class frmNom_AltaCtaContab
             cmdCuenta.ExecuteNonQuery()
         Catch ex As Exception
             bolError = True
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdCuenta.Dispose()
             cnnBDCnt.Close()
