@@ -518,9 +518,9 @@ Public Class frmNom_AltaTabAguVac
             decAgu = davCdx.Item(grdCdx.CurrentRowIndex).Item("aAgu")
             decPri = davCdx.Item(grdCdx.CurrentRowIndex).Item("aPri")
 
-            txtLimInf.Text = Format(decVac, "#,##0.00").ToString()
-            txtLimSup.Text = Format(decAgu, "#,##0.00").ToString()
-            txtFij.Text = Format(decPri, "#,##0.0000").ToString()
+            txtLimInf.Text = Format(decVac, "#,##0.00")
+            txtLimSup.Text = Format(decAgu, "#,##0.00")
+            txtFij.Text = Format(decPri, "#,##0.0000")
 
             grdCdx.Select(grdCdx.CurrentRowIndex)
             btnBorrar.Visible = True
@@ -573,7 +573,7 @@ Public Class frmNom_AltaTabAguVac
                 objFila.Item("aPri") = decPri
                 objFila.EndEdit()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString())
+                MessageBox.Show(ex.Message)
             End Try
         Else
             Try
@@ -582,7 +582,7 @@ Public Class frmNom_AltaTabAguVac
                 davCdx.Item(grdCdx.CurrentRowIndex).Item("aAgu") = decAgu
                 davCdx.Item(grdCdx.CurrentRowIndex).Item("aPri") = decPri
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString())
+                MessageBox.Show(ex.Message)
             End Try
         End If
         ' Counts the rows visible in the view; rows marked deleted are not counted.
@@ -623,7 +623,7 @@ Public Class frmNom_AltaTabAguVac
             dapCdx.Update(dasCdx, "tblCdx")
             Beep()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
@@ -660,7 +660,7 @@ Public Class frmNom_AltaTabAguVac
 
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -686,7 +686,7 @@ Public Class frmNom_AltaTabAguVac
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
@@ -743,7 +743,7 @@ Public Class frmNom_AltaTabAguVac
             grdCdx.DataSource = davCdx
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
