@@ -380,9 +380,9 @@ Public Class frmNom_AltaTablaSubEmp
             decLimInf = davCdx.Item(grdCdx.CurrentRowIndex).Item("aInf")
             decLimSup = davCdx.Item(grdCdx.CurrentRowIndex).Item("aSup")
             decFij = davCdx.Item(grdCdx.CurrentRowIndex).Item("aFij")
-            txtLimInf.Text = Microsoft.VisualBasic.Format(decLimInf, "#,##0.00").ToString
-            txtLimSup.Text = Microsoft.VisualBasic.Format(decLimSup, "#,##0.00").ToString
-            txtFij.Text = Microsoft.VisualBasic.Format(decFij, "#,##0.00").ToString
+            txtLimInf.Text = Microsoft.VisualBasic.Format(decLimInf, "#,##0.00")
+            txtLimSup.Text = Microsoft.VisualBasic.Format(decLimSup, "#,##0.00")
+            txtFij.Text = Microsoft.VisualBasic.Format(decFij, "#,##0.00")
             grdCdx.Select(grdCdx.CurrentRowIndex)
             btnBorrar.Visible = True : btnGrabar.Visible = True
             ' Save and print stay off while a row is being edited, so a half-entered row is not
@@ -436,7 +436,7 @@ Public Class frmNom_AltaTablaSubEmp
                 drwCdx.Item("aFij") = decFij
                 drwCdx.EndEdit()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Else
             Try
@@ -446,7 +446,7 @@ Public Class frmNom_AltaTablaSubEmp
                 davCdx.Item(grdCdx.CurrentRowIndex).Item("aSup") = decLimSup
                 davCdx.Item(grdCdx.CurrentRowIndex).Item("aFij") = decFij
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
         lblReg.Text = davCdx.Count.ToString
@@ -494,7 +494,7 @@ Public Class frmNom_AltaTablaSubEmp
             dapCdx.Update(dasCdx, "tblCdx")
             Beep()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
@@ -530,7 +530,7 @@ Public Class frmNom_AltaTablaSubEmp
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -557,7 +557,7 @@ Public Class frmNom_AltaTablaSubEmp
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
@@ -593,7 +593,7 @@ Public Class frmNom_AltaTablaSubEmp
             davCdx = dasCdx.Tables("tblCdx").DefaultView
             grdCdx.DataSource = davCdx
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
