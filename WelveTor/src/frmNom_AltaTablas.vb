@@ -359,10 +359,10 @@ Public Class frmNom_AltaTablas
             decFij = davCdx.Item(grdCdx.CurrentRowIndex)("aFij")
             decPorc = davCdx.Item(grdCdx.CurrentRowIndex)("aPor")
 
-            txtLimInf.Text = Format(decLimInf, "#,##0.00").ToString()
-            txtLimSup.Text = Format(decLimSup, "#,##0.00").ToString()
-            txtFij.Text = Format(decFij, "#,##0.00").ToString()
-            txtPorc.Text = Format(decPorc, "#,##0.00").ToString()
+            txtLimInf.Text = Format(decLimInf, "#,##0.00")
+            txtLimSup.Text = Format(decLimSup, "#,##0.00")
+            txtFij.Text = Format(decFij, "#,##0.00")
+            txtPorc.Text = Format(decPorc, "#,##0.00")
             grdCdx.Select(grdCdx.CurrentRowIndex)
             btnBorrar.Visible = True
             btnGrabar.Visible = True
@@ -424,7 +424,7 @@ Public Class frmNom_AltaTablas
                 ' Si marco error con el datatable, este envia un rollback a la base de datos, 
                 ' y ya no se puede manipular el regstro (renglones) de la forma normal. 
             Catch excep As Exception
-                MessageBox.Show(excep.Message.ToString)
+                MessageBox.Show(excep.Message)
             End Try
         Else
             Try
@@ -435,7 +435,7 @@ Public Class frmNom_AltaTablas
                 davCdx.Item(grdCdx.CurrentRowIndex)("aFij") = decFij
                 davCdx.Item(grdCdx.CurrentRowIndex)("aPor") = decPorc
             Catch excep As Exception
-                MessageBox.Show(excep.Message.ToString)
+                MessageBox.Show(excep.Message)
             End Try
         End If
         lblReg.Text = davCdx.Count.ToString()
@@ -502,7 +502,7 @@ Public Class frmNom_AltaTablas
             Beep()
 
         Catch excep As Exception
-            MessageBox.Show(excep.Message.ToString)
+            MessageBox.Show(excep.Message)
         Finally
             dapCdx.Dispose()
             ' Dispose clears the connection string, so every routine sets it again before Open.
@@ -543,7 +543,7 @@ Public Class frmNom_AltaTablas
                 End If
             End If
         Catch excep As Exception
-            MessageBox.Show(excep.Message.ToString)
+            MessageBox.Show(excep.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -573,7 +573,7 @@ Public Class frmNom_AltaTablas
                 End If
             End If
         Catch excep As Exception
-            MessageBox.Show(excep.Message.ToString)
+            MessageBox.Show(excep.Message)
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
@@ -617,7 +617,7 @@ Public Class frmNom_AltaTablas
             grdCdx.DataSource = davCdx
 
         Catch excep As Exception
-            MessageBox.Show(excep.Message.ToString)
+            MessageBox.Show(excep.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
@@ -895,7 +895,7 @@ Public Class frmNom_AltaTablas
                     objStreamWriter.WriteLine(strLinea, False)
                     objStreamWriter.Close()
                 Catch excep As Exception
-                    MessageBox.Show(excep.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(excep.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     bolError = True
                     Exit For
                 End Try
@@ -1002,7 +1002,7 @@ Public Class frmNom_AltaTablas
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch excep As Exception
-            MessageBox.Show(excep.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(excep.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -1015,7 +1015,7 @@ Public Class frmNom_AltaTablas
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch excep As Exception
-            MessageBox.Show(excep.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(excep.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
         End Try
@@ -1037,7 +1037,7 @@ Public Class frmNom_AltaTablas
                 davTab = dasTab.Tables("tabTab").DefaultView
             End If
         Catch excep As Exception
-            MessageBox.Show(excep.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(excep.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapTab.Dispose()
             dasTab.Dispose()
