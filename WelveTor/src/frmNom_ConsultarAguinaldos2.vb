@@ -784,7 +784,7 @@ Public Class frmNom_ConsultarAguinaldos2
                     Catch exc As Exception
                     End Try
                 Catch exc As Exception
-                    MessageBox.Show(exc.Message.ToString)
+                    MessageBox.Show(exc.Message)
                 End Try
             Next
             cnnBDNom.Close()
@@ -812,7 +812,7 @@ Public Class frmNom_ConsultarAguinaldos2
                 davTabVac = dasTabVac.Tables("TabVac").DefaultView
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapTabVac.Dispose()
             dasTabVac.Dispose()
@@ -875,7 +875,7 @@ Public Class frmNom_ConsultarAguinaldos2
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -903,7 +903,7 @@ Public Class frmNom_ConsultarAguinaldos2
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -930,7 +930,7 @@ Public Class frmNom_ConsultarAguinaldos2
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -966,7 +966,7 @@ Public Class frmNom_ConsultarAguinaldos2
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -994,7 +994,7 @@ Public Class frmNom_ConsultarAguinaldos2
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -1264,7 +1264,7 @@ Public Class frmNom_ConsultarAguinaldos2
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
