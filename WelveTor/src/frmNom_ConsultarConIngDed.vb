@@ -98,7 +98,7 @@ Public Class frmNom_ConsultarConIngDed
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6  ' Imprime 
                 Cursor.Current = Cursors.WaitCursor
@@ -125,7 +125,7 @@ Public Class frmNom_ConsultarConIngDed
                     strActividad = "Reporte: Conceptos " & strMsg & "  "
                     Registra_seguridad()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -259,7 +259,7 @@ Public Class frmNom_ConsultarConIngDed
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapGpo.Dispose()
             dasGpo.Dispose()
@@ -301,7 +301,7 @@ Public Class frmNom_ConsultarConIngDed
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapGpo.Dispose()
             dasGpo.Dispose()
