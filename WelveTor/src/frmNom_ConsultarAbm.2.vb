@@ -73,7 +73,7 @@ Partial Public Class frmNom_ConsultarAbm
                     Asigna_campos()
                     Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Case 6
                 'Imprimir Reporte
@@ -109,8 +109,8 @@ Partial Public Class frmNom_ConsultarAbm
         modMsg = Mid(modFiltros, 1, 200)
 
         ' Eight-digit year-first strings, the format Carga_davIngr passes to sp_AcumEmp2.
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
         modRep = 38
 
@@ -583,10 +583,10 @@ Partial Public Class frmNom_ConsultarAbm
                                 'Registrar en grid
                                 Registrar_EnGrid()
                             Catch ex As Exception
-                                MessageBox.Show(ex.Message.ToString)
+                                MessageBox.Show(ex.Message)
                             End Try
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     Next
                 Else
@@ -637,10 +637,10 @@ Partial Public Class frmNom_ConsultarAbm
                                 'Registrar en grid
                                 Registrar_EnGrid()
                             Catch ex As Exception
-                                MessageBox.Show(ex.Message.ToString)
+                                MessageBox.Show(ex.Message)
                             End Try
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     Next
                 End If
@@ -648,7 +648,7 @@ Partial Public Class frmNom_ConsultarAbm
             Catch ex As Exception
                 ' A failure on one employee shows a message and the loop continues with the next
                 ' one.
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
 
             'Avanzar al siguiente empleado del grid
@@ -735,7 +735,7 @@ Partial Public Class frmNom_ConsultarAbm
             drvNom.EndEdit()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -765,7 +765,7 @@ Partial Public Class frmNom_ConsultarAbm
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
             dasNom.Dispose()
@@ -798,7 +798,7 @@ Partial Public Class frmNom_ConsultarAbm
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapIngr.Dispose()
             dasIngr.Dispose()

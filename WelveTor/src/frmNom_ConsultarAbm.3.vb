@@ -32,7 +32,7 @@ Partial Public Class frmNom_ConsultarAbm
                 davEgre = dasEgre.Tables("tabEgre").DefaultView
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEgre.Dispose()
             dasEgre.Dispose()
@@ -104,7 +104,7 @@ Partial Public Class frmNom_ConsultarAbm
                     Catch exc As Exception
                     End Try
                 Catch exc As Exception
-                    MessageBox.Show(exc.Message.ToString)
+                    MessageBox.Show(exc.Message)
                 End Try
             Next
             cnnBDNom.Close()
@@ -215,7 +215,7 @@ Partial Public Class frmNom_ConsultarAbm
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -253,7 +253,7 @@ Partial Public Class frmNom_ConsultarAbm
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -275,10 +275,10 @@ Partial Public Class frmNom_ConsultarAbm
                     Leer_Con()
                     dr1("aDCon") = strDesCon.Trim
                 Catch exc As Exception
-                    MessageBox.Show(exc.Message.ToString)
+                    MessageBox.Show(exc.Message)
                 End Try
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             End Try
         Next
     End Sub
@@ -293,10 +293,10 @@ Partial Public Class frmNom_ConsultarAbm
                     Leer_Con()
                     dr1("aDCon") = strDesCon.Trim
                 Catch exc As Exception
-                    MessageBox.Show(exc.Message.ToString)
+                    MessageBox.Show(exc.Message)
                 End Try
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             End Try
         Next
     End Sub
@@ -324,7 +324,7 @@ Partial Public Class frmNom_ConsultarAbm
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -352,7 +352,7 @@ Partial Public Class frmNom_ConsultarAbm
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -379,7 +379,7 @@ Partial Public Class frmNom_ConsultarAbm
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -413,7 +413,7 @@ Partial Public Class frmNom_ConsultarAbm
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -442,7 +442,7 @@ Partial Public Class frmNom_ConsultarAbm
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -470,7 +470,7 @@ Partial Public Class frmNom_ConsultarAbm
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdClaCon.Dispose()
             dapClaCon.Dispose()
@@ -594,7 +594,7 @@ Partial Public Class frmNom_ConsultarAbm
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -616,7 +616,7 @@ Partial Public Class frmNom_ConsultarAbm
                 davAcu = dasAcu.Tables("tblAcu").DefaultView
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapAcu.Dispose()
             dasAcu.Dispose()

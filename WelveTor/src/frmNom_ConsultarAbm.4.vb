@@ -90,8 +90,8 @@ Partial Public Class frmNom_ConsultarAbm
 
         ' These eight-digit date strings are the ones passed to the stored procedures; they are
         ' taken after the pickers are set.
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         cmbSta.SelectedIndex = 3
     End Sub
 
@@ -182,7 +182,7 @@ Partial Public Class frmNom_ConsultarAbm
                 davAbm = dasAbm.Tables("tabAbm").DefaultView()
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             davAbm = New DataView(New DataTable())
         Finally
             dapAbm.Dispose()
@@ -287,11 +287,11 @@ Partial Public Class frmNom_ConsultarAbm
                             End If
                             Registrar_EnGrid2()
                         Catch ex As System.Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
 
                     Catch ex As System.Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                 Next
             Else
@@ -356,15 +356,15 @@ Partial Public Class frmNom_ConsultarAbm
                             End If
                             Registrar_EnGrid2()
                         Catch ex As System.Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     Catch ex As System.Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                 Next
             End If
         Catch ex As System.Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         cnnBDNomIngr.Close()
         cnnBDNomIngr.Dispose()
@@ -398,7 +398,7 @@ Partial Public Class frmNom_ConsultarAbm
                 davNom = dasNom.Tables("tabNom").DefaultView()
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
             dasNom.Dispose()
@@ -426,7 +426,7 @@ Partial Public Class frmNom_ConsultarAbm
                     davIngr = dasIngr.Tables("tabIngr").DefaultView()
                 End If
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Finally
             ' davIngr holds its own reference to the table, and the pairing loop reads the rows
@@ -450,7 +450,7 @@ Partial Public Class frmNom_ConsultarAbm
                     davEgre = dasEgre.Tables("tabEgre").DefaultView()
                 End If
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Finally
             dapEgre.Dispose()
@@ -473,7 +473,7 @@ Partial Public Class frmNom_ConsultarAbm
                     davNume = dasNume.Tables("tabNume").DefaultView()
                 End If
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Finally
             dapNume.Dispose()
@@ -508,7 +508,7 @@ Partial Public Class frmNom_ConsultarAbm
             drv.EndEdit()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -526,11 +526,11 @@ Partial Public Class frmNom_ConsultarAbm
                     ' same table the pairing loop reads.
                     dr1("aDCon") = strDesCon.Trim
                 Catch ex As System.Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
 
             Catch ex As System.Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next
     End Sub
@@ -544,10 +544,10 @@ Partial Public Class frmNom_ConsultarAbm
                     Leer_Con()
                     dr1("aDCon") = strDesCon.Trim
                 Catch ex As System.Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Catch ex As System.Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next
     End Sub
