@@ -22,7 +22,7 @@ Partial Public Class frmNom_GenerarNomina
       strFolio = Mid(strCveFol, 3, 8)
       decImp = decExtE
 
-      strFechaG = Format(dtpFec.Value, "yyyyMMdd").ToString
+      strFechaG = Format(dtpFec.Value, "yyyyMMdd")
       strDes = lblDescNom.Text.Trim
 
       ' Nothing is written for a zero or negative amount.
@@ -44,7 +44,7 @@ Partial Public Class frmNom_GenerarNomina
             Actualiza_datos2()
 
          Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
          Finally
             dapCdx.Dispose()
          End Try
@@ -64,7 +64,7 @@ Partial Public Class frmNom_GenerarNomina
       strFolio = Mid(strCveFol, 3, 8)
       decImp = decExtE
 
-      strFechaG = Format(dtpFec.Value, "yyyyMMdd").ToString
+      strFechaG = Format(dtpFec.Value, "yyyyMMdd")
       strDes = lblDescNom.Text.Trim
 
       Leer_Cxp()
@@ -73,7 +73,7 @@ Partial Public Class frmNom_GenerarNomina
          ' positive amount still adds a NomCd2 movement below.
          If bolExisteCxp = False Then 'No existe cxp, insetar en depositos
             Try
-               strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
+               strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
                strDep = "INSERT INTO NomCxp VALUES (" + PreparaStr(strCveFol) + "," + _
                                                         PreparaStr(strFol) + "," + _
                                                         PreparaStr(strFolio) + "," + _
@@ -90,7 +90,7 @@ Partial Public Class frmNom_GenerarNomina
                Actualiza_datos2()
 
             Catch ex As Exception
-               MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+               MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                dapDep.Dispose()
             End Try
@@ -114,7 +114,7 @@ Partial Public Class frmNom_GenerarNomina
             Actualiza_datos2()
 
          Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
          Finally
             dapCdx.Dispose()
          End Try
@@ -150,7 +150,7 @@ Partial Public Class frmNom_GenerarNomina
          End If
 
       Catch ex As Exception
-         MessageBox.Show(ex.Message.ToString)
+         MessageBox.Show(ex.Message)
       Finally
          cmdFol.Dispose()
          dapFol.Dispose()
@@ -182,7 +182,7 @@ Partial Public Class frmNom_GenerarNomina
          End If
 
       Catch ex As Exception
-         MessageBox.Show(ex.Message.ToString)
+         MessageBox.Show(ex.Message)
       Finally
          cmdCxp.Dispose()
          dapCxp.Dispose()
@@ -220,7 +220,7 @@ Partial Public Class frmNom_GenerarNomina
          End If
 
       Catch ex As Exception
-         MessageBox.Show(ex.Message.ToString)
+         MessageBox.Show(ex.Message)
       Finally
          cmdCxp.Dispose()
          dapCxp.Dispose()
@@ -250,7 +250,7 @@ Partial Public Class frmNom_GenerarNomina
          End If
 
       Catch ex As Exception
-         MessageBox.Show(ex.Message.ToString)
+         MessageBox.Show(ex.Message)
       Finally
          cmdCxp.Dispose()
          dapCxp.Dispose()
@@ -329,7 +329,7 @@ Partial Public Class frmNom_GenerarNomina
          intFolio = cmdFolio.ExecuteScalar
 
       Catch ex As Exception
-         MessageBox.Show(ex.Message.ToString)
+         MessageBox.Show(ex.Message)
       Finally
          cmdFolio.Dispose()
          cnnBDNomFolio.Close()
@@ -423,7 +423,7 @@ Partial Public Class frmNom_GenerarNomina
             End If
 
          Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
          End Try
       Next
       ' Totals are taken here to size the bank balancing line and again at the end so the labels
@@ -475,8 +475,8 @@ Partial Public Class frmNom_GenerarNomina
       Next
 
       lblReg2.Text = davCdx2.Count.ToString
-      lblDebe.Text = Format(decDebe, "#,##0.00").ToString
-      lblHaber.Text = Format(decHaber, "#,##0.00").ToString
+      lblDebe.Text = Format(decDebe, "#,##0.00")
+      lblHaber.Text = Format(decHaber, "#,##0.00")
 
       ' Leaves the selection on the last line.
       grdCdx2.CurrentRowIndex = intReg - 1
@@ -502,7 +502,7 @@ Partial Public Class frmNom_GenerarNomina
             drwFila.EndEdit()
 
          Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
          End Try
       Else
          Try
@@ -514,7 +514,7 @@ Partial Public Class frmNom_GenerarNomina
             davCdx2(grdCdx2.CurrentRowIndex)("aRef") = strRef.Trim
 
          Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
          End Try
       End If
 
@@ -555,7 +555,7 @@ Partial Public Class frmNom_GenerarNomina
          End If
 
       Catch ex As Exception
-         MessageBox.Show(ex.Message.ToString)
+         MessageBox.Show(ex.Message)
       Finally
          cmdCta.Dispose()
          dapCta.Dispose()

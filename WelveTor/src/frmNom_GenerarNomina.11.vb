@@ -38,7 +38,7 @@ Partial Public Class frmNom_GenerarNomina
             drwNom.Item("aSalInt") = decSueInt
             drwNom.EndEdit()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub Crear_davNom()
@@ -60,7 +60,7 @@ Partial Public Class frmNom_GenerarNomina
                 davNom = dasNom.Tables("tabNom").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
             dasNom.Dispose()
@@ -86,7 +86,7 @@ Partial Public Class frmNom_GenerarNomina
                 davApc = dasApc.Tables("tabApc").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapApc.Dispose()
             dasApc.Dispose()
@@ -114,7 +114,7 @@ Partial Public Class frmNom_GenerarNomina
                 grdIng.DataSource = davIngr
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapIngr.Dispose()
             dasIngr.Dispose()
@@ -136,7 +136,7 @@ Partial Public Class frmNom_GenerarNomina
                 grdEgr.DataSource = davEgre
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEgre.Dispose()
             dasEgre.Dispose()
@@ -182,10 +182,10 @@ Partial Public Class frmNom_GenerarNomina
                         End Try
                         dr1.Item("aNomc") = strNomCom.Trim
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             cnnBDNomEmp.Close()
@@ -411,7 +411,7 @@ Partial Public Class frmNom_GenerarNomina
                     End Try
                     ' "##0.00" always keeps two decimals: 1234.5 becomes "1234.50" and 0.5 becomes
                     ' "0.50".
-                    mSalDiaIntEmp = Format(decSueInt, "##0.00").ToString
+                    mSalDiaIntEmp = Format(decSueInt, "##0.00")
 
                     ' The base only changes for "0" or "1". Any other value leaves
                     ' mSalBasCotAporEmp as it was for the previous employee. decSueDia is not read
@@ -523,7 +523,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -555,7 +555,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCatSat.Dispose()
             dapCatSat.Dispose()
@@ -591,7 +591,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdTim.Dispose()
             dapTim.Dispose()

@@ -47,7 +47,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -89,7 +89,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -117,7 +117,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -146,7 +146,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -186,7 +186,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -217,7 +217,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -345,7 +345,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdNom.Dispose()
             dapNom.Dispose()
@@ -472,7 +472,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()

@@ -92,12 +92,12 @@ Partial Public Class frmNom_GenerarNomina
                         modVecAud = darCnt.GetString(2)
                         bolExisteRegistro = True
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
@@ -125,7 +125,7 @@ Partial Public Class frmNom_GenerarNomina
             davCdx2 = dasCdx2.Tables("tblCdx2").DefaultView
             grdCdx2.DataSource = davCdx2
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx2.Dispose()
             cnnBDCnt.Close()
@@ -230,7 +230,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
@@ -277,7 +277,7 @@ Partial Public Class frmNom_GenerarNomina
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdTipo.Dispose()
             dapTipo.Dispose()
@@ -305,7 +305,7 @@ Partial Public Class frmNom_GenerarNomina
 
             ' CDate parses the picker text with the current culture. Day 5 of month 3 becomes a
             ' string ending in "0305".
-            strFechaG = Format(CDate(dtpFec.Text), "yyyyMMdd").ToString
+            strFechaG = Format(CDate(dtpFec.Text), "yyyyMMdd")
 
             ' Pads the shared modMesOpe to two digits, for example "3" becomes "03".
             ' Selecciona_strIncFolio uses Val, so it reads either form the same way.
@@ -337,7 +337,7 @@ Partial Public Class frmNom_GenerarNomina
         Catch ex As Exception
             bolErrorPol = True
             strClavePol = ""
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapPol.Dispose()
         End Try
@@ -366,7 +366,7 @@ Partial Public Class frmNom_GenerarNomina
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdTipPol.Dispose()
             dapTipPol.Dispose()
@@ -392,7 +392,7 @@ Partial Public Class frmNom_GenerarNomina
 
         Catch ex As Exception
             bolErrorPol = True
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFolio.Dispose()
             cnnBDCntfolio.Close()
@@ -408,7 +408,7 @@ Partial Public Class frmNom_GenerarNomina
             cnnBDCntCdx.ConnectionString = modstrcnnBDCnt
             cnnBDCntCdx.Open()
 
-            strFecha = Format(CDate(dtpFec.Text), "yyyyMMdd").ToString
+            strFecha = Format(CDate(dtpFec.Text), "yyyyMMdd")
 
             'Insertar
             cmmGrabar = New SqlClient.SqlCommand("Insert CntCdx (CntCdx_Clave,CntCdx_Cta,CntCdx_Nom,CntCdx_Des,CntCdx_Ref,CntCdx_Deb,CntCdx_Hab,CntCdx_Uuid,CntCdx_Rfc,CntCdx_Tc) values (@aClavePol,@aCta,@aNom,@aDes,@aRef,@aDeb,@aHab,@aUuidCdx,@aRfcCdx,@aTcCdx)")
@@ -428,7 +428,7 @@ Partial Public Class frmNom_GenerarNomina
             ' error is raised.
             dapCdx2.Update(dasCdx2, "tblCdx2")
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx2.Dispose()
             cnnBDCntCdx.Close()
@@ -583,7 +583,7 @@ Partial Public Class frmNom_GenerarNomina
             proProc.Close()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub

@@ -44,7 +44,7 @@ Partial Public Class frmNom_GenerarNomina
             ' StrDup raises an error for a negative count, so the trimmed client number must be 12
             ' characters or fewer. Nothing shortens it first.
             strNumCli = StrDup(12 - Len(strNumCli.Trim), "0") & strNumCli.Trim
-            strFec = Format(CDate(dtpFec.Text), "ddMMyy").ToString
+            strFec = Format(CDate(dtpFec.Text), "ddMMyy")
             strEmp = modNombreEmpresa.Trim
 
             ' Periods and commas become spaces before the name is cut and padded to its
@@ -103,7 +103,7 @@ Partial Public Class frmNom_GenerarNomina
                 Print(1, strLinea)
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
 
             ' Print writes the record without a line end, and PrintLine(1) ends it. That keeps
@@ -217,7 +217,7 @@ Partial Public Class frmNom_GenerarNomina
                 Print(1, strLinea)
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
 
             PrintLine(1)
@@ -330,7 +330,7 @@ Partial Public Class frmNom_GenerarNomina
                             Print(1, strLinea)
 
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
 
                         PrintLine(1)
@@ -342,7 +342,7 @@ Partial Public Class frmNom_GenerarNomina
                     End If
 
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
 
             Next
@@ -373,7 +373,7 @@ Partial Public Class frmNom_GenerarNomina
                 Print(1, strLinea)
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
 
             PrintLine(1)

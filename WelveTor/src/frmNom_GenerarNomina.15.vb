@@ -31,7 +31,7 @@ Partial Public Class frmNom_GenerarNomina
             ' "000000004567".
             strNumCli = StrDup(12 - Len(strNumCli.Trim), "0") + strNumCli.Trim
             ' Date goes out as 6 digits, year first.
-            strFec = Format(CDate(dtpFec.Text), "yyMMdd").ToString
+            strFec = Format(CDate(dtpFec.Text), "yyMMdd")
 
             strEmp = modNombreEmpresa.Trim
             ' Periods and commas in the company name become spaces before it is cut and
@@ -67,7 +67,7 @@ Partial Public Class frmNom_GenerarNomina
             Try
                 Print(1, strLinea)
             Catch exErr As Exception
-                MessageBox.Show(exErr.Message.ToString)
+                MessageBox.Show(exErr.Message)
             End Try
             PrintLine(1)
 
@@ -157,7 +157,7 @@ Partial Public Class frmNom_GenerarNomina
             Try
                 Print(1, strLinea)
             Catch exErr As Exception
-                MessageBox.Show(exErr.Message.ToString)
+                MessageBox.Show(exErr.Message)
             End Try
             PrintLine(1)
 
@@ -281,14 +281,14 @@ Partial Public Class frmNom_GenerarNomina
                         Try
                             Print(1, strLinea)
                         Catch exErr As Exception
-                            MessageBox.Show(exErr.Message.ToString)
+                            MessageBox.Show(exErr.Message)
                         End Try
                         PrintLine(1)
                     Catch ex As Exception
                     End Try
 
                 Catch exErr As Exception
-                    MessageBox.Show(exErr.Message.ToString)
+                    MessageBox.Show(exErr.Message)
                 End Try
             Next intI
             ' The count is davPag.Count whether or not every detail line was written.
@@ -313,7 +313,7 @@ Partial Public Class frmNom_GenerarNomina
             Try
                 Print(1, strLinea)
             Catch exErr As Exception
-                MessageBox.Show(exErr.Message.ToString)
+                MessageBox.Show(exErr.Message)
             End Try
             PrintLine(1)
 
@@ -412,14 +412,14 @@ Partial Public Class frmNom_GenerarNomina
                             Try
                                 Print(1, strLinea)
                             Catch exErr As Exception
-                                MessageBox.Show(exErr.Message.ToString)
+                                MessageBox.Show(exErr.Message)
                             End Try
                             PrintLine(1)
                         Catch ex As Exception
                         End Try
                     End If
                 Catch exErr As Exception
-                    MessageBox.Show(exErr.Message.ToString)
+                    MessageBox.Show(exErr.Message)
                 End Try
             Next
             FileClose(1)

@@ -43,7 +43,7 @@ Partial Public Class frmNom_GenerarNomina
             strTotEmp = StrDup(6 - Len(intTotEmp.ToString.Trim), "0") & intTotEmp.ToString.Trim
 
             'Formatear la fecha.
-            strFec = Format(Me.dtpFec.Value.Date, "yyyyMMdd").ToString
+            strFec = Format(Me.dtpFec.Value.Date, "yyyyMMdd")
 
             'Abrir la tabla que contiene el importe total
             cnnBDNom.ConnectionString = modstrcnnBDNom
@@ -208,7 +208,7 @@ Partial Public Class frmNom_GenerarNomina
             Try
                 Print(1, strLinea)
             Catch excW As Exception
-                MessageBox.Show(excW.Message.ToString)
+                MessageBox.Show(excW.Message)
             End Try
             PrintLine(1)
 
@@ -292,7 +292,7 @@ Partial Public Class frmNom_GenerarNomina
                             Try
                                 Print(1, strLinea)
                             Catch excW As Exception
-                                MessageBox.Show(excW.Message.ToString)
+                                MessageBox.Show(excW.Message)
                             End Try
                             PrintLine(1)
                         Catch excCheque As Exception
@@ -300,7 +300,7 @@ Partial Public Class frmNom_GenerarNomina
                         End Try
                     End If
                 Catch excPri As Exception
-                    MessageBox.Show(excPri.Message.ToString)
+                    MessageBox.Show(excPri.Message)
                 End Try
             Next intI
 
@@ -458,7 +458,7 @@ Partial Public Class frmNom_GenerarNomina
             Try
                 Print(1, strLinea)
             Catch excW As Exception
-                MessageBox.Show(excW.Message.ToString)
+                MessageBox.Show(excW.Message)
             End Try
             PrintLine(1)
 
@@ -537,7 +537,7 @@ Partial Public Class frmNom_GenerarNomina
                             Try
                                 Print(1, strLinea)
                             Catch excW As Exception
-                                MessageBox.Show(excW.Message.ToString)
+                                MessageBox.Show(excW.Message)
                             End Try
                             PrintLine(1)
                         Catch excCheque As Exception
@@ -545,7 +545,7 @@ Partial Public Class frmNom_GenerarNomina
                         End Try
                     End If
                 Catch excPri As Exception
-                    MessageBox.Show(excPri.Message.ToString)
+                    MessageBox.Show(excPri.Message)
                 End Try
             Next intI
 

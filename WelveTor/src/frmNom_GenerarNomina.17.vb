@@ -71,7 +71,7 @@ Partial Public Class frmNom_GenerarNomina
         cnnBDNom.Close()
         cnnBDNom.Dispose()
 
-        strFec = Format(CDate(dtpFec.Text), "yyyyMMdd").ToString
+        strFec = Format(CDate(dtpFec.Text), "yyyyMMdd")
         strCtaBanco = Replace(strCtaBanco, " ", "")
         strCtaBanco = Replace(strCtaBanco, "-", "")
         Try
@@ -129,7 +129,7 @@ Partial Public Class frmNom_GenerarNomina
         Try
             Print(1, strLinea)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         ' Print leaves the line open and PrintLine ends it, so each record is one text line.
         PrintLine(1)
@@ -190,7 +190,7 @@ Partial Public Class frmNom_GenerarNomina
                     strRfc = ""
                 End Try
                 strRfc = strRfc.Trim & StrDup(18 - Len(strRfc.Trim), " ")
-                strFec = Format(CDate(dtpFec.Text), "yyyyMMdd").ToString
+                strFec = Format(CDate(dtpFec.Text), "yyyyMMdd")
                 strDia = Mid(strFec, 7, 2)
                 strMes = Mid(strFec, 5, 2)
                 ' The detail date is ddMMyy plus a space, 7 characters, unlike the header's
@@ -222,13 +222,13 @@ Partial Public Class frmNom_GenerarNomina
                     Try
                         Print(1, strLinea)
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
                 End Try
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next
         ' A VB For loop leaves its counter one past the end value, so intI equals davPag.Count
@@ -247,7 +247,7 @@ Partial Public Class frmNom_GenerarNomina
         Try
             Print(1, strLinea)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         PrintLine(1)
 
@@ -279,7 +279,7 @@ Partial Public Class frmNom_GenerarNomina
         strLinea = strLinea & "1"
         strLinea = strLinea & StrDup(5 - Len(strConsec), "0") & strConsec
         strLinea = strLinea & "E"
-        strFec = Format(dtpFec.Value.Date, "ddMMyyyy").ToString
+        strFec = Format(dtpFec.Value.Date, "ddMMyyyy")
         strLinea = strLinea & strFec
         strCtaBanco = strCtaBanco & StrDup(16 - Len(strCtaBanco), " ")
         strLinea = strLinea & strCtaBanco
@@ -287,7 +287,7 @@ Partial Public Class frmNom_GenerarNomina
         Try
             Print(1, strLinea)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         PrintLine(1)
 
@@ -390,14 +390,14 @@ Partial Public Class frmNom_GenerarNomina
                         Try
                             Print(1, strLinea)
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                         PrintLine(1)
                     Catch ex As Exception
                     End Try
                 End If
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next
 
@@ -417,7 +417,7 @@ Partial Public Class frmNom_GenerarNomina
         Try
             Print(1, strLinea)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         PrintLine(1)
 

@@ -411,12 +411,12 @@ Partial Public Class frmNom_GenerarNomina
                         ' False.
                         bolExisteRegistro = True
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdPrm.Dispose()
             dapPrm.Dispose()
@@ -489,7 +489,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPat.Dispose()
             dapPat.Dispose()
@@ -541,7 +541,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiudades.Dispose()
             dapCiudades.Dispose()

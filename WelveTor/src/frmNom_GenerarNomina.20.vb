@@ -30,7 +30,7 @@ Partial Public Class frmNom_GenerarNomina
             ' must already contain those elements and attributes.
             NominaComplemento.Load(strComplementoBase)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         End Try
 
@@ -49,28 +49,28 @@ Partial Public Class frmNom_GenerarNomina
         atrCompNom("FechaFinalPago").Value = mFecFinPag
         ' NumDiasPagados is never written as zero, because 0 is replaced by "1.000". A non-numeric
         ' mNumDiasPagEmp makes CDec throw here.
-        If CDec(mNumDiasPagEmp) = 0 Then mNumDiasPagEmp = Format(1, "##0.000").ToString
+        If CDec(mNumDiasPagEmp) = 0 Then mNumDiasPagEmp = Format(1, "##0.000")
         atrCompNom("NumDiasPagados").Value = mNumDiasPagEmp
-        atrCompNom("TotalPercepciones").Value = Format(decPerc, "##0.00").ToString
+        atrCompNom("TotalPercepciones").Value = Format(decPerc, "##0.00")
         ' With no deductions, the template's TotalDeducciones is left as it is.
         If decDedu > 0 Then
-            atrCompNom("TotalDeducciones").Value = Format(decDedu, "##0.00").ToString
+            atrCompNom("TotalDeducciones").Value = Format(decDedu, "##0.00")
         End If
         'aqui depende del tipo pago XML(tabla nomina), si <3 se jala decOtrPag + decPrest
         If strTabNom >= "3" Then
             ' strTabNom is compared as a string, so "10" sorts before "3"; only single-character
             ' values order as numbers.
-            If decOtrPag + decPrest > 0 Then atrCompNom("TotalOtrosPagos").Value = Format(decOtrPag + decPrest, "##0.00").ToString
+            If decOtrPag + decPrest > 0 Then atrCompNom("TotalOtrosPagos").Value = Format(decOtrPag + decPrest, "##0.00")
         Else 'se jala igual que como estaba para tipos de pago 01,02 o 04
             If (decOtrPag + decPrest) > 0 Then
-                atrCompNom("TotalOtrosPagos").Value = Format(decOtrPag + decPrest, "##0.00").ToString
+                atrCompNom("TotalOtrosPagos").Value = Format(decOtrPag + decPrest, "##0.00")
             Else
                 'agregar totalotros pagos siempre cuando <= '2' y deducciones ISR=0
                 If mTotSubCau > 0 Then
                     ' The fallback writes the delivered subsidy decSubSat but is gated on the
                     ' caused subsidy mTotSubCau, so a caused subsidy with nothing delivered writes
                     ' 0.00.
-                    atrCompNom("TotalOtrosPagos").Value = Format(decSubSat, "##0.00").ToString
+                    atrCompNom("TotalOtrosPagos").Value = Format(decSubSat, "##0.00")
                     '-------------------------------------------------------------
                 End If
             End If
@@ -227,14 +227,14 @@ Partial Public Class frmNom_GenerarNomina
             decTotExe = decTotExe + decExe
         Next
         '--facturas globales
-        mTotGravado = Format(decTotGrav, "##0.00").ToString
-        mTotExento = Format(decTotExe, "##0.00").ToString
+        mTotGravado = Format(decTotGrav, "##0.00")
+        mTotExento = Format(decTotExe, "##0.00")
         '-------------------------
         atrCompNom = NominaComplemento.GetElementsByTagName("Percepciones", "http://www.sat.gob.mx/nomina12")(0).Attributes()
         ' TotalSueldos is taxable plus exempt, minus decOtrPag and minus concepts 16 and 17, which
         ' are reported under SeparacionIndemnizacion. Example: taxable 5000.00, exempt 1000.00,
         ' decOtrPag 200.00 and no severance give 5800.00.
-        atrCompNom("TotalSueldos").Value = Format((CDec(mTotGravado) - decOtrPag + CDec(mTotExento)) - (decIndemnizacion + decPrimaAntiguedad), "##0.00").ToString
+        atrCompNom("TotalSueldos").Value = Format((CDec(mTotGravado) - decOtrPag + CDec(mTotExento)) - (decIndemnizacion + decPrimaAntiguedad), "##0.00")
         atrCompNom("TotalGravado").Value = CDbl(mTotGravado) - Convert.ToDouble(decOtrPag)
         atrCompNom("TotalExento").Value = mTotExento
         '-------------------------
@@ -303,11 +303,11 @@ Partial Public Class frmNom_GenerarNomina
                     NodoXML.Attributes.Append(atrCuenta)
 
                     atrCuenta = NominaComplemento.CreateAttribute("ImporteGravado")
-                    atrCuenta.Value = Format(decImp, "##0.00").ToString
+                    atrCuenta.Value = Format(decImp, "##0.00")
                     NodoXML.Attributes.Append(atrCuenta)
 
                     atrCuenta = NominaComplemento.CreateAttribute("ImporteExento")
-                    atrCuenta.Value = Format(decExe, "##0.00").ToString
+                    atrCuenta.Value = Format(decExe, "##0.00")
                     NodoXML.Attributes.Append(atrCuenta)
 
                     rootNodoPer.AppendChild(NodoXML)
@@ -358,7 +358,7 @@ Partial Public Class frmNom_GenerarNomina
                                 atrCuenta = NominaComplemento.CreateAttribute("Dias")
                                 ' Dias is never written as 0 here; a zero count becomes 1.
                                 If intDiasHe = 0 Then intDiasHe = 1
-                                atrCuenta.Value = Format(intDiasHe, "##0").ToString
+                                atrCuenta.Value = Format(intDiasHe, "##0")
                                 NodoXML.Attributes.Append(atrCuenta)
                                 '-------------
                                 atrCuenta = NominaComplemento.CreateAttribute("TipoHoras")
@@ -372,7 +372,7 @@ Partial Public Class frmNom_GenerarNomina
                                 atrCuenta = NominaComplemento.CreateAttribute("ImportePagado")
                                 ' The row amount is shared in the ratio 18 : 3 × triple hours of the formulas here.
                                 Dim decImpDob As Decimal = Math.Round(CDec((decImp + decExe) * 18 / (18 + 3 * decCanT)), 2)
-                                atrCuenta.Value = Format(decImpDob, "##0.00").ToString
+                                atrCuenta.Value = Format(decImpDob, "##0.00")
                                 NodoXML.Attributes.Append(atrCuenta)
                                 '-------------
                                 'agrega dobles
@@ -397,7 +397,7 @@ Partial Public Class frmNom_GenerarNomina
                                 '-------------
                                 atrCuenta = NominaComplemento.CreateAttribute("Dias")
                                 If intDiasHe = 0 Then intDiasHe = 1
-                                atrCuenta.Value = Format(intDiasHe, "##0").ToString
+                                atrCuenta.Value = Format(intDiasHe, "##0")
                                 NodoXML.Attributes.Append(atrCuenta)
                                 '-------------
                                 atrCuenta = NominaComplemento.CreateAttribute("TipoHoras")
@@ -410,11 +410,11 @@ Partial Public Class frmNom_GenerarNomina
                                 ' sends halves to the even neighbour, so 2.5 becomes 2.
                                 decCanT = Math.Round(decCanT, 0)
                                 If decCanT = 0 Then decCanT = 1
-                                atrCuenta.Value = Format(decCanT, "##0").ToString
+                                atrCuenta.Value = Format(decCanT, "##0")
                                 NodoXML.Attributes.Append(atrCuenta)
                                 '-------------
                                 atrCuenta = NominaComplemento.CreateAttribute("ImportePagado")
-                                atrCuenta.Value = Format(decImp + decExe - decImpDob, "##0.00").ToString
+                                atrCuenta.Value = Format(decImp + decExe - decImpDob, "##0.00")
                                 NodoXML.Attributes.Append(atrCuenta)
                                 '-------------
                                 'AGREGA TRIPLES
@@ -438,7 +438,7 @@ Partial Public Class frmNom_GenerarNomina
                                 NodoXML = NominaComplemento.CreateElement("nomina12", "HorasExtra", "http://www.sat.gob.mx/nomina12")
 
                                 atrCuenta = NominaComplemento.CreateAttribute("Dias")
-                                atrCuenta.Value = Format(intDiasHe, "##0").ToString
+                                atrCuenta.Value = Format(intDiasHe, "##0")
                                 NodoXML.Attributes.Append(atrCuenta)
 
                                 atrCuenta = NominaComplemento.CreateAttribute("TipoHoras")
@@ -449,12 +449,12 @@ Partial Public Class frmNom_GenerarNomina
                                 ' This uses the same rounding and floor of 1 as the triple entry.
                                 decCan = Math.Round(decCan, 0)
                                 If decCan = 0 Then decCan = 1
-                                atrCuenta.Value = Format(decCan, "##0").ToString
+                                atrCuenta.Value = Format(decCan, "##0")
 
                                 NodoXML.Attributes.Append(atrCuenta)
 
                                 atrCuenta = NominaComplemento.CreateAttribute("ImportePagado")
-                                atrCuenta.Value = Format(decImp + decExe, "##0.00").ToString
+                                atrCuenta.Value = Format(decImp + decExe, "##0.00")
                                 NodoXML.Attributes.Append(atrCuenta)
 
                                 rootNodoPer.AppendChild(NodoXML)
@@ -473,7 +473,7 @@ Partial Public Class frmNom_GenerarNomina
                             NodoXML = NominaComplemento.CreateElement("nomina12", "HorasExtra", "http://www.sat.gob.mx/nomina12")
 
                             atrCuenta = NominaComplemento.CreateAttribute("Dias")
-                            atrCuenta.Value = Format(intDiasHe, "##0").ToString
+                            atrCuenta.Value = Format(intDiasHe, "##0")
                             NodoXML.Attributes.Append(atrCuenta)
 
                             atrCuenta = NominaComplemento.CreateAttribute("TipoHoras")
@@ -481,11 +481,11 @@ Partial Public Class frmNom_GenerarNomina
                             NodoXML.Attributes.Append(atrCuenta)
 
                             atrCuenta = NominaComplemento.CreateAttribute("HorasExtra")
-                            atrCuenta.Value = Format(decCan, "##0").ToString
+                            atrCuenta.Value = Format(decCan, "##0")
                             NodoXML.Attributes.Append(atrCuenta)
 
                             atrCuenta = NominaComplemento.CreateAttribute("ImportePagado")
-                            atrCuenta.Value = Format(decImp + decExe, "##0.00").ToString
+                            atrCuenta.Value = Format(decImp + decExe, "##0.00")
                             NodoXML.Attributes.Append(atrCuenta)
 
                             rootNodoPer.AppendChild(NodoXML)
@@ -512,11 +512,11 @@ Partial Public Class frmNom_GenerarNomina
             atrCompNom = NominaComplemento.GetElementsByTagName("Percepciones", "http://www.sat.gob.mx/nomina12")(0).Attributes()
             ' The severance total is concept 16 plus concept 17, the same figure written as
             ' TotalPagado below.
-            atrCompNom("TotalSeparacionIndemnizacion").Value = Format(decIndemnizacion + decPrimaAntiguedad, "##0.00").ToString
+            atrCompNom("TotalSeparacionIndemnizacion").Value = Format(decIndemnizacion + decPrimaAntiguedad, "##0.00")
             rootNodoPer = NominaComplemento.GetElementsByTagName("Percepciones", "http://www.sat.gob.mx/nomina12")(0)
             NodoXML = NominaComplemento.CreateElement("nomina12", "SeparacionIndemnizacion", "http://www.sat.gob.mx/nomina12")
             atrCuenta = NominaComplemento.CreateAttribute("TotalPagado")
-            atrCuenta.Value = Format(decIndemnizacion + decPrimaAntiguedad, "##0.00").ToString
+            atrCuenta.Value = Format(decIndemnizacion + decPrimaAntiguedad, "##0.00")
             NodoXML.Attributes.Append(atrCuenta)
             ' Days of service are counted inclusively, so the same start and end date gives 1.
             decDiasServicio = CDec(Fix(DateDiff(DateInterval.Day, CDate(datFecIng.Date), CDate(datFec2.Date), FirstDayOfWeek.Sunday, Microsoft.VisualBasic.FirstWeekOfYear.Jan1) + 1))
@@ -532,7 +532,7 @@ Partial Public Class frmNom_GenerarNomina
             ' Example: 400.00 × 30.4 = 12160.00.
             decUltSueldo = decSueDia * mdecFacDiaMes
             atrCuenta = NominaComplemento.CreateAttribute("UltimoSueldoMensOrd")
-            atrCuenta.Value = Format(decUltSueldo, "##0.00").ToString
+            atrCuenta.Value = Format(decUltSueldo, "##0.00")
             NodoXML.Attributes.Append(atrCuenta)
             Call Calcular_IngresoGravable2()
             ' IngresoAcumulable is the lower of decIngresoGravable, read right after
@@ -544,7 +544,7 @@ Partial Public Class frmNom_GenerarNomina
             End If
 
             atrCuenta = NominaComplemento.CreateAttribute("IngresoAcumulable")
-            atrCuenta.Value = Format(decIngresoAcumulable, "##0.00").ToString
+            atrCuenta.Value = Format(decIngresoAcumulable, "##0.00")
             NodoXML.Attributes.Append(atrCuenta)
             ' The exempt part is 90 UMA per year of service. Example: 5 × 90 × 100.00 = 45000.00.
             decExento = decAnosServicio * 90 * mdecUma
@@ -561,7 +561,7 @@ Partial Public Class frmNom_GenerarNomina
             End If
 
             atrCuenta = NominaComplemento.CreateAttribute("IngresoNoAcumulable")
-            atrCuenta.Value = Format(decIngresoNoAcumulable, "##0.00").ToString
+            atrCuenta.Value = Format(decIngresoNoAcumulable, "##0.00")
             NodoXML.Attributes.Append(atrCuenta)
             ' SeparacionIndemnizacion is appended after all Percepcion children, the order the
             ' nomina12 schema requires.
@@ -602,10 +602,10 @@ Partial Public Class frmNom_GenerarNomina
             atrCompNom = NominaComplemento.GetElementsByTagName("Deducciones", "http://www.sat.gob.mx/nomina12")(0).Attributes()
             ' Zero totals are not written, which leaves the template's attribute as it is.
             If decTotOtrDed > 0 Then
-                atrCompNom("TotalOtrasDeducciones").Value = Format(decTotOtrDed, "##0.00").ToString
+                atrCompNom("TotalOtrasDeducciones").Value = Format(decTotOtrDed, "##0.00")
             End If
             If decTotImpRet > 0 Then
-                atrCompNom("TotalImpuestosRetenidos").Value = Format(decTotImpRet, "##0.00").ToString
+                atrCompNom("TotalImpuestosRetenidos").Value = Format(decTotImpRet, "##0.00")
             End If
             rootNodoPer = NominaComplemento.GetElementsByTagName("Deducciones", "http://www.sat.gob.mx/nomina12")(0)
             'ahora si nodo deducciones
@@ -646,7 +646,7 @@ Partial Public Class frmNom_GenerarNomina
                     NodoXML.Attributes.Append(atrCuenta)
 
                     atrCuenta = NominaComplemento.CreateAttribute("Importe")
-                    atrCuenta.Value = Format(decImp, "##0.00").ToString
+                    atrCuenta.Value = Format(decImp, "##0.00")
                     NodoXML.Attributes.Append(atrCuenta)
 
                     rootNodoPer.AppendChild(NodoXML)
@@ -711,7 +711,7 @@ Partial Public Class frmNom_GenerarNomina
                                 atrCuenta.Value = CStr(strNomCon)
                                 NodoXML.Attributes.Append(atrCuenta)
                                 atrCuenta = NominaComplemento.CreateAttribute("Importe")
-                                atrCuenta.Value = Format(decImp, "##0.00").ToString
+                                atrCuenta.Value = Format(decImp, "##0.00")
                                 NodoXML.Attributes.Append(atrCuenta)
                                 rootNodoPer.AppendChild(NodoXML)
                             End If
@@ -752,7 +752,7 @@ Partial Public Class frmNom_GenerarNomina
                     NodoXML.Attributes.Append(atrCuenta)
 
                     atrCuenta = NominaComplemento.CreateAttribute("Importe")
-                    atrCuenta.Value = Format(decSubSat, "##0.00").ToString
+                    atrCuenta.Value = Format(decSubSat, "##0.00")
                     NodoXML.Attributes.Append(atrCuenta)
                     rootNodoPer.AppendChild(NodoXML)
 
@@ -764,7 +764,7 @@ Partial Public Class frmNom_GenerarNomina
                     NodoXML = NominaComplemento.CreateElement("nomina12", "SubsidioAlEmpleo", "http://www.sat.gob.mx/nomina12")
 
                     atrCuenta = NominaComplemento.CreateAttribute("SubsidioCausado")
-                    atrCuenta.Value = Format(mTotSubCau, "##0.00").ToString
+                    atrCuenta.Value = Format(mTotSubCau, "##0.00")
                     NodoXML.Attributes.Append(atrCuenta)
                     auxXml.AppendChild(NodoXML)
 
@@ -799,7 +799,7 @@ Partial Public Class frmNom_GenerarNomina
                 NodoXML.Attributes.Append(atrCuenta)
 
                 atrCuenta = NominaComplemento.CreateAttribute("Importe")
-                atrCuenta.Value = Format(decSubSat, "##0.00").ToString
+                atrCuenta.Value = Format(decSubSat, "##0.00")
                 NodoXML.Attributes.Append(atrCuenta)
                 rootNodoPer.AppendChild(NodoXML)
 
@@ -820,7 +820,7 @@ Partial Public Class frmNom_GenerarNomina
                 NodoXML = NominaComplemento.CreateElement("nomina12", "SubsidioAlEmpleo", "http://www.sat.gob.mx/nomina12")
 
                 atrCuenta = NominaComplemento.CreateAttribute("SubsidioCausado")
-                atrCuenta.Value = Format(mTotSubCau, "##0.00").ToString
+                atrCuenta.Value = Format(mTotSubCau, "##0.00")
                 NodoXML.Attributes.Append(atrCuenta)
                 auxXml.AppendChild(NodoXML)
 
@@ -875,7 +875,7 @@ Partial Public Class frmNom_GenerarNomina
                                         atrCuenta.Value = "Pagos distintos"
                                         NodoXML.Attributes.Append(atrCuenta)
                                         atrCuenta = NominaComplemento.CreateAttribute("Importe")
-                                        atrCuenta.Value = Format(decImp, "##0.00").ToString
+                                        atrCuenta.Value = Format(decImp, "##0.00")
                                         NodoXML.Attributes.Append(atrCuenta)
                                         rootNodoPer.AppendChild(NodoXML)
                                         auxXmlError = auxXmlError + 1
@@ -973,7 +973,7 @@ Partial Public Class frmNom_GenerarNomina
                     '-------------
                     atrCuenta = NominaComplemento.CreateAttribute("DiasIncapacidad")
                     ' Days print with no decimals.
-                    atrCuenta.Value = Format(decCanX, "##0").ToString
+                    atrCuenta.Value = Format(decCanX, "##0")
                     NodoXML.Attributes.Append(atrCuenta)
                     '-------------
                     atrCuenta = NominaComplemento.CreateAttribute("TipoIncapacidad")
@@ -981,7 +981,7 @@ Partial Public Class frmNom_GenerarNomina
                     NodoXML.Attributes.Append(atrCuenta)
                     '-------------
                     atrCuenta = NominaComplemento.CreateAttribute("ImporteMonetario")
-                    atrCuenta.Value = Format(decImpX, "##0.00").ToString
+                    atrCuenta.Value = Format(decImpX, "##0.00")
                     NodoXML.Attributes.Append(atrCuenta)
                     '-------------
                     rootNodoPer.AppendChild(NodoXML)

@@ -120,7 +120,7 @@ Partial Public Class frmNom_GenerarNomina
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
         Finally
             ' Runs even when opening or reading failed. Either way bolExisteInc stays False unless
             ' a row was read.
@@ -343,7 +343,7 @@ Partial Public Class frmNom_GenerarNomina
             End If
 
         Catch exc As System.Exception
-            strMsgTim = exc.Message.ToString & Chr(13) & "No existe XML No Timbrado"
+            strMsgTim = exc.Message & Chr(13) & "No existe XML No Timbrado"
         End Try
         Try
             ' Runs on success and on failure. Windows file names ignore case, so this deletes the
@@ -412,7 +412,7 @@ Partial Public Class frmNom_GenerarNomina
             objWriter.Write(cadena)
             objWriter.Close()
         Catch exc As System.Exception
-            strMsg = exc.Message.ToString
+            strMsg = exc.Message
         End Try
     End Sub
 
@@ -466,7 +466,7 @@ Partial Public Class frmNom_GenerarNomina
             ' File number 1 must already be open by the caller.
             Print(1, strCveEmp & " " & strNomEmp & " " & strMsgTim)
         Catch exc As System.Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         End Try
         PrintLine(1)
 
@@ -486,7 +486,7 @@ Partial Public Class frmNom_GenerarNomina
             proProc.WaitForExit()
             proProc.Close()
         Catch exc As System.Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         End Try
 
     End Sub

@@ -26,7 +26,7 @@ Partial Public Class frmNom_GenerarNomina
 #End Region
 
     Private Sub Grabar_Timbre()
-        strFechaG = Format(Now, "yyyyMMdd").ToString
+        strFechaG = Format(Now, "yyyyMMdd")
 
         ' The amount must be set before the text is built, because it is read below as
         ' CStr(mFeImp).
@@ -63,7 +63,7 @@ Partial Public Class frmNom_GenerarNomina
                 Me.Actualiza_datos3()
             End With
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
         End Try
@@ -111,7 +111,7 @@ Partial Public Class frmNom_GenerarNomina
             Inicializar_consecutivo()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
         End Try
@@ -130,7 +130,7 @@ Partial Public Class frmNom_GenerarNomina
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -147,7 +147,7 @@ Partial Public Class frmNom_GenerarNomina
             Actualiza_DatosNom()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapTabla.Dispose()
         End Try
@@ -279,7 +279,7 @@ Partial Public Class frmNom_GenerarNomina
             NominaCfdi.Save(strPathXmlTemp & "CFDINoTimbrado.xml")
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -367,7 +367,7 @@ Partial Public Class frmNom_GenerarNomina
             End If
         Catch ex As Exception
             bolTimbrado = False
-            strMsgTim = ex.Message.ToString & vbCr & "No existe XML No Timbrado"
+            strMsgTim = ex.Message & vbCr & "No existe XML No Timbrado"
         End Try
         ' The pause comes before the delete below, so the unstamped XML can still be copied while
         ' it exists.

@@ -191,7 +191,7 @@ Partial Public Class frmNom_GenerarNomina
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 End Try
 
@@ -481,7 +481,7 @@ Partial Public Class frmNom_GenerarNomina
                             proProc.Close()
                         Catch ex As Exception
                             'MUESTRA MENSAJE CUANDO HAY ERROR
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     End If
                 End If

@@ -109,7 +109,7 @@ Partial Public Class frmNom_GenerarNomina
                     ' 5257.50.
                     decSalBaseCotApor = mdecDiasTrab * decSueInt
                     'DATOS GENERALES PARA EL XML
-                    mNumDiasPagEmp = Format(mdecDiasTrab, "##0.000").ToString
+                    mNumDiasPagEmp = Format(mdecDiasTrab, "##0.000")
                     mSalBasCotAporEmp = Format(decSalBaseCotApor, "##0.00")
                     ' The receipt folio is the employee key followed by the payroll folio key, for
                     ' example "123" & "00000045" gives "12300000045".
@@ -135,13 +135,13 @@ Partial Public Class frmNom_GenerarNomina
                         " AND NOT (aPos = " & PreparaStr(24) & ")"
                     Calcular_PercepDeduc()
                     decTotPerc = decSum
-                    mSubtotal = Format(decSum, "##0.00").ToString
+                    mSubtotal = Format(decSum, "##0.00")
                     strSum = "SELECT SUM(aExt) FROM vwNom WHERE aFolNom = " & PreparaStr(strCveFol) & _
                         " AND aEmp = " & PreparaStr(strCveEmp) & " AND aTip = " & PreparaStr("0") & _
                         " AND (aPos = " & PreparaStr(91) & " OR aPos = " & PreparaStr(92) & " OR aPos = " & PreparaStr(93) & " OR aPos = " & PreparaStr(94) & ")"
                     Calcular_PercepDeduc()
                     decOtrPag = decSum
-                    mSubtotal = Format(decSum, "##0.00").ToString
+                    mSubtotal = Format(decSum, "##0.00")
                     ' Other payments (positions 91-94) are removed from the earnings total and
                     ' added back separately in the net. Earnings of 10000 with 500 of other
                     ' payments give decPerc = 9500.
@@ -150,46 +150,46 @@ Partial Public Class frmNom_GenerarNomina
                         " AND aEmp = " & PreparaStr(strCveEmp) & " AND aTip = " & PreparaStr("1")
                     Calcular_PercepDeduc()
                     decDedu = decSum
-                    mDescuento = Format(decSum, "##0.00").ToString
+                    mDescuento = Format(decSum, "##0.00")
                     strSum = "SELECT SUM(aExt) FROM vwNom WHERE aFolNom = " & PreparaStr(strCveFol) & _
                         " and aEmp = " & PreparaStr(strCveEmp) & " AND aTip = " & PreparaStr("0") & _
                         " AND NOT (aPos = " & PreparaStr(24) & ") AND NOT (aPos = " & PreparaStr(94) & ")"
                     Calcular_PercepDeduc()
-                    mTotGravado = Format(decSum, "##0.00").ToString
+                    mTotGravado = Format(decSum, "##0.00")
                     strSum = "SELECT SUM(aExe) FROM vwNom WHERE aFolNom = " & PreparaStr(strCveFol) & _
                         " AND aEmp = " & PreparaStr(strCveEmp) & " AND aTip = " & PreparaStr("0") & _
                         " AND NOT (aPos = " & PreparaStr(24) & ") AND NOT (aPos = " & PreparaStr(94) & ")"
                     Calcular_PercepDeduc()
-                    mTotExento = Format(decSum, "##0.00").ToString
+                    mTotExento = Format(decSum, "##0.00")
                     strSum = "SELECT SUM(aExt) FROM vwNom WHERE aFolNom = " & PreparaStr(strCveFol) & _
                         " AND aEmp = " & PreparaStr(strCveEmp) & " AND aTip = " & PreparaStr("1")
                     Calcular_PercepDeduc()
-                    mTotGravadoDed = Format(decSum, "##0.00").ToString
+                    mTotGravadoDed = Format(decSum, "##0.00")
                     strSum = "SELECT SUM(aExe) FROM vwNom WHERE aFolNom = " & PreparaStr(strCveFol) & _
                         " AND aEmp = " & PreparaStr(strCveEmp) & " AND aTip = " & PreparaStr("1")
                     Calcular_PercepDeduc()
-                    mTotExentoDed = Format(decSum, "##0.00").ToString
+                    mTotExentoDed = Format(decSum, "##0.00")
                     strSum = "SELECT SUM(aSub) FROM vwNom WHERE aFolNom = " & PreparaStr(strCveFol) & _
                         " AND aEmp = " & PreparaStr(strCveEmp) & " AND aPos = " & PreparaStr("01") & " AND aTip = " & PreparaStr("1")
                     Calcular_PercepDeduc()
-                    mTotSubEmp = Format(decSum, "##0.00").ToString
+                    mTotSubEmp = Format(decSum, "##0.00")
                     strSum = "SELECT SUM(aFij) FROM vwNom WHERE aFolNom = " & PreparaStr(strCveFol) & _
                         " AND aEmp = " & PreparaStr(strCveEmp) & " AND aPos = " & PreparaStr("01") & " AND aTip = " & PreparaStr("1")
                     Calcular_PercepDeduc()
-                    mTotSubCau = Format(decSum, "##0.00").ToString
+                    mTotSubCau = Format(decSum, "##0.00")
                     If mTotSubCau < 0 Then
                         mTotSubCau = 0
                     End If
                     strSum = "SELECT SUM(aExt) FROM vwNom WHERE aFolNom = " & PreparaStr(strCveFol) & _
                         " AND aEmp = " & PreparaStr(strCveEmp) & " AND aPos = " & PreparaStr("01") & " AND aTip = " & PreparaStr("1")
                     Calcular_PercepDeduc()
-                    mTotIsptSal = Format(decSum, "##0.00").ToString
+                    mTotIsptSal = Format(decSum, "##0.00")
 
 
                     strSum = "SELECT SUM(aExt) FROM vwNom WHERE aFolNom = " & PreparaStr(strCveFol) & _
                         " AND aEmp = " & PreparaStr(strCveEmp) & " AND aPos = " & PreparaStr("01") & " AND aTip = " & PreparaStr("1")
                     Calcular_PercepDeduc()
-                    mTotImpRet = Format(decSum, "##0.00").ToString
+                    mTotImpRet = Format(decSum, "##0.00")
                     '------------------------------------------------------------------
                     'CALCULAMOS EL NETO 
                     '------------------------------------------------------------------
@@ -365,7 +365,7 @@ Partial Public Class frmNom_GenerarNomina
                 strDatos = strNom
                 Actualiza_datos()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             Finally
                 dapNom.Dispose()
             End Try

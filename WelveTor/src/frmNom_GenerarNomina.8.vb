@@ -344,7 +344,7 @@ Partial Public Class frmNom_GenerarNomina
                 davCon = dasCon.Tables("tabCon").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCon.Dispose()
             dasCon.Dispose()
@@ -357,7 +357,7 @@ Partial Public Class frmNom_GenerarNomina
 
         ' The date is formatted as two-digit day, two-digit month and four-digit year, e.g. "Bmx"
         ' followed by those eight digits.
-        strFec = Format(CDate(dtpFec.Text), "ddMMyyyy").ToString
+        strFec = Format(CDate(dtpFec.Text), "ddMMyyyy")
 
         ' A bank type not listed here leaves strArch with its previous value.
         Select Case strTipBan
@@ -537,10 +537,10 @@ Partial Public Class frmNom_GenerarNomina
 
                     dr1.Item("aImp") = decTotal
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next
         PBar1.Visible = False
@@ -577,7 +577,7 @@ Partial Public Class frmNom_GenerarNomina
                 davPag = dasPag.Tables("tabPag").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPag.Dispose()
             dasPag.Dispose()
@@ -609,7 +609,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdIngEgr.Dispose()
             dapIngEgr.Dispose()
@@ -640,7 +640,7 @@ Partial Public Class frmNom_GenerarNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdIngEgr.Dispose()
             dapIngEgr.Dispose()

@@ -17,7 +17,7 @@ Partial Public Class frmNom_GenerarNomina
         strArch = modPathBan & txtArch.Text.Trim & ".txt" 'Nombre del archivo de transferencia.
 
         ' This is an eight-character year-month-day string, stored in both NomPno and NomNom.
-        strFecG = Format(dtpFec.Value, "yyyyMMdd").ToString
+        strFecG = Format(dtpFec.Value, "yyyyMMdd")
 
         Crear_ArchivoTransf()
 
@@ -31,7 +31,7 @@ Partial Public Class frmNom_GenerarNomina
             Actualiza_datos()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
 
         Finally
             dapNom.Dispose()
@@ -110,7 +110,7 @@ Partial Public Class frmNom_GenerarNomina
             Actualiza_datos()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
 
         Finally
             dapNom.Dispose()
@@ -347,7 +347,7 @@ Partial Public Class frmNom_GenerarNomina
 
                             End Try
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString())
+                            MessageBox.Show(ex.Message)
                         End Try
                     Next
                 Else 'Egresos 
@@ -383,13 +383,13 @@ Partial Public Class frmNom_GenerarNomina
 
                             End Try
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString())
+                            MessageBox.Show(ex.Message)
                         End Try
                     Next
                 End If
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString())
+                MessageBox.Show(ex.Message)
             End Try
             grdEmp.UnSelect(grdEmp.CurrentRowIndex)
             grdEmp.CurrentRowIndex = intI + 1
@@ -531,11 +531,11 @@ Partial Public Class frmNom_GenerarNomina
 
                         End Try
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString())
+                        MessageBox.Show(ex.Message)
                     End Try
                 Next
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString())
+                MessageBox.Show(ex.Message)
             End Try
             grdEmp.UnSelect(grdEmp.CurrentRowIndex)
             grdEmp.CurrentRowIndex = intI + 1
