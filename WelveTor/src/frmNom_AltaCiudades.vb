@@ -49,7 +49,7 @@ Public Class frmNom_AltaCiudades
     ''' <summary>
     ''' Msg_Error must run before any validation, because the validators read MsgErr.
     ''' </summary>
-    Private Sub FrmCom_AltaCiudades_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaCiudades_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveCiudad = ""
@@ -58,7 +58,7 @@ Public Class frmNom_AltaCiudades
         ActivarInactivar_controles(False)
         txtClaveCiudad.Focus()
     End Sub
-	Private Sub FrmCom_AltaCiudades_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+	Private Sub frmNom_AltaCiudades_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 		Inicializar_camposTxt()
 		txtClaveCiudad.Focus()
 	End Sub
