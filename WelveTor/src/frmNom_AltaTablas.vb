@@ -96,7 +96,7 @@ Public Class frmNom_AltaTablas
 
 #End Region
 
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaTablas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
@@ -126,7 +126,7 @@ Public Class frmNom_AltaTablas
         txtRen.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaTablas_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
 
 
