@@ -201,7 +201,7 @@ Public Class frmNom_AltaTablaSubEmp
     ''' The order matters: the fields are cleared and disabled before the grid is bound to its empty
     ''' layout.
     ''' </summary>
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaTablaSubEmp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveIns = ""
@@ -214,7 +214,7 @@ Public Class frmNom_AltaTablaSubEmp
         txtRen.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaTablaSubEmp_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
 
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
