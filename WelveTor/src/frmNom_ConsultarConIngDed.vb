@@ -37,7 +37,7 @@ Public Class frmNom_ConsultarConIngDed
 
 #Region "  ----------  Eventos del Formulario  ----------  "
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarConIngDed_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modCvePos = ""
