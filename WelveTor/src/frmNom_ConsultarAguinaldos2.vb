@@ -122,7 +122,7 @@ Public Class frmNom_ConsultarAguinaldos2
     Private br As BinaryReader
 #End Region
 #Region "Form"
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarAguinaldos2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveDep = ""
