@@ -13,7 +13,7 @@ Partial Public Class frmNom_GenerarNomina
 
     'DECLARACION DE VARIABLES
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_GenerarNomina_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'MUESTRA PANTALLA DE INGRESO
         claExhibeLogo.clase_ExhibeLogo()
