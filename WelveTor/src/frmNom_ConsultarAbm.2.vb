@@ -8,7 +8,7 @@ Partial Public Class frmNom_ConsultarAbm
 
 #Region "Consulta de Empleados"
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarAbm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Exhibe logo del cliente o de la empresa
 
         claExhibeLogo.clase_ExhibeLogo()
