@@ -134,8 +134,8 @@ Public Class frmNom_AltaCiudades
     End Sub
 
     Private Sub Proceso_consultarCiudades()
-        Dim forClientes As New WelveTor.frmNom_ConsultarCiudades
-        forClientes.ShowDialog()
+        Dim forCiudades As New WelveTor.frmNom_ConsultarCiudades
+        forCiudades.ShowDialog()
 
         If modClaveCiudad = "" Then
             txtClaveCiudad.Focus()
@@ -466,10 +466,10 @@ Public Class frmNom_AltaCiudades
     End Sub
 
     Private Sub ConsultarEstadosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConsultarEstadosToolStripMenuItem.Click
-        Dim forClientes As New WelveTor.frmNom_ConsultarCatalogosSat2
+        Dim forEstados As New WelveTor.frmNom_ConsultarCatalogosSat2
         ' 2 matches the NomSatEntFed case in Asignar_strCatSat.
         mSelCatSat = 2
-        forClientes.ShowDialog()
+        forEstados.ShowDialog()
 
         If mCveCatSat = "" Then
             cstrNombreEstado.Focus()
