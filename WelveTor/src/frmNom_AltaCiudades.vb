@@ -490,7 +490,7 @@ Public Class frmNom_AltaCiudades
 	''' those, only digits and control keys such as Backspace reach the box.
 	''' </summary>
 	Private Sub cstrNombreEstado_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cstrNombreEstado.KeyPress
-		If e.KeyChar = Chr(Keys.Enter) Or e.KeyChar = Chr(Keys.Tab) Or e.KeyChar = Chr(27) Then
+		If e.KeyChar = Chr(Keys.Enter) Or e.KeyChar = Chr(Keys.Tab) Or e.KeyChar = Chr(Keys.Escape) Then
 			e.Handled = True
 		Else
 			If (Char.IsNumber(e.KeyChar)) Or (Char.IsControl(e.KeyChar)) Then
