@@ -384,7 +384,7 @@ Public Class frmNom_AltaTabAguVac
     Private Sub txtRen_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRen.KeyPress
         ' Enter, Tab and Esc are swallowed so they insert nothing; Enter is acted on in KeyDown.
         ' Only digits and control keys reach the box.
-        If e.KeyChar = Chr(13) Or e.KeyChar = Chr(Keys.Tab) Or e.KeyChar = Chr(27) Then
+        If e.KeyChar = Chr(Keys.Enter) Or e.KeyChar = Chr(Keys.Tab) Or e.KeyChar = Chr(Keys.Escape) Then
             e.Handled = True
         ElseIf Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
         Else
@@ -430,7 +430,7 @@ Public Class frmNom_AltaTabAguVac
     End Sub
     Private Sub txtFij_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFij.KeyPress
         ' Also lets through "." and "-" for decimal and negative rates.
-        If e.KeyChar = Chr(13) Or e.KeyChar = Chr(Keys.Tab) Or e.KeyChar = Chr(27) Then
+        If e.KeyChar = Chr(Keys.Enter) Or e.KeyChar = Chr(Keys.Tab) Or e.KeyChar = Chr(Keys.Escape) Then
             e.Handled = True
         ElseIf Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = "." Or e.KeyChar = "-" Then
         Else
