@@ -204,7 +204,7 @@ Public Class frmNom_AltaTabAguVac
         btnGrabar.Visible = False
 
         lblNomMes.Text = modNomMes
-        Exhibe_TablaIspt()
+        Exhibe_TablaVacAgu()
         Verifica_Botones()
 
         txtRen.Focus()
@@ -551,7 +551,7 @@ Public Class frmNom_AltaTabAguVac
         ActivarInactivar_Grabar(True)
         txtRen.Focus()
     End Sub
-    Private Sub Exhibe_TablaIspt()
+    Private Sub Exhibe_TablaVacAgu()
         Inicializar_Tabla()
         Exhibe_Cdx()
         txtRen.Focus()
