@@ -56,9 +56,8 @@ Partial Public Class frmNom_ConsultarAbm
     End Sub
 
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
-        Dim ButtonClicked As Integer = tbaPrincipal.Buttons.IndexOf(e.Button)
 
-        Select Case ButtonClicked
+        Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
             Case 2
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
