@@ -9,10 +9,10 @@ Public Class frmNom_ConsultarCatalogosSat
 
     Dim claExhibeLogo As New claseExhibeLogo
     Dim cnnBD As New SqlConnection
-    Dim dapGpo As New SqlDataAdapter
-    Dim dasGpo As New DataSet
-    Dim davGpo As New DataView
-    Dim strGpo As String
+    Dim dapCatSat As New SqlDataAdapter
+    Dim dasCatSat As New DataSet
+    Dim davCatSat As New DataView
+    Dim strCatSat As String
     Dim strFiltro As String
 
     Public Sub New()
@@ -57,7 +57,7 @@ Public Class frmNom_ConsultarCatalogosSat
                             mTitulo = "TIPO DE REGIMEN"
                     End Select
                     modRep = 72
-                    modDataView = davGpo
+                    modDataView = davCatSat
                     Dim frmImp As New frmNom_ImpReportes
                     frmImp.ShowDialog()
                     strTipo = "R"
@@ -90,23 +90,23 @@ Public Class frmNom_ConsultarCatalogosSat
         If txtNombre.Text <> "" Then
             strFiltro = "(aDes LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         End If
-        davGpo.RowFilter = strFiltro
+        davCatSat.RowFilter = strFiltro
         modStrFiltro = strFiltro
-        grdGpo.DataSource = davGpo
+        grdGpo.DataSource = davCatSat
         ' Se revisa la vista: con Mono, CurrentRowIndex puede quedar en 0 aunque el filtro no deje renglones.
-        If davGpo.Count > 0 Then
+        If davCatSat.Count > 0 Then
             grdGpo.CurrentRowIndex = 0
             grdGpo.Select(0)
         End If
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davCatSat.Count.ToString
     End Sub
 
     Private Function Hay_Renglon() As Boolean
-        Return grdGpo.CurrentRowIndex >= 0 And grdGpo.CurrentRowIndex < davGpo.Count
+        Return grdGpo.CurrentRowIndex >= 0 And grdGpo.CurrentRowIndex < davCatSat.Count
     End Function
 
     Private Sub Asigna_campos()
-        mCveCatSat = davGpo(grdGpo.CurrentRowIndex)("aCve").ToString.Trim
+        mCveCatSat = davCatSat(grdGpo.CurrentRowIndex)("aCve").ToString.Trim
     End Sub
 
     Private Sub Exhibe_grid()
@@ -115,31 +115,31 @@ Public Class frmNom_ConsultarCatalogosSat
             cnnBD.Open()
             Select Case mSelCatSat
                 Case 2
-                    strGpo = "SELECT * FROM vwNomSatEntFed ORDER BY aOrd"
+                    strCatSat = "SELECT * FROM vwNomSatEntFed ORDER BY aOrd"
                 Case 3
-                    strGpo = "SELECT * FROM vwNomSatRegFis "
+                    strCatSat = "SELECT * FROM vwNomSatRegFis "
                 Case 4
-                    strGpo = "SELECT * FROM vwNomSatTipCto "
+                    strCatSat = "SELECT * FROM vwNomSatTipCto "
                 Case Else
-                    strGpo = "SELECT * FROM vwNomSatTipReg "
+                    strCatSat = "SELECT * FROM vwNomSatTipReg "
             End Select
-            dapGpo.SelectCommand = New SqlCommand(strGpo, cnnBD)
-            dasGpo = New DataSet()
+            dapCatSat.SelectCommand = New SqlCommand(strCatSat, cnnBD)
+            dasCatSat = New DataSet()
             ' El nombre de la tabla debe ser el MappingName de DataGridTableStyle1.
-            dapGpo.Fill(dasGpo, "grdGpo")
-            davGpo = dasGpo.Tables("grdGpo").DefaultView
-            grdGpo.DataSource = davGpo
-            If davGpo.Count > 0 Then
+            dapCatSat.Fill(dasCatSat, "grdGpo")
+            davCatSat = dasCatSat.Tables("grdGpo").DefaultView
+            grdGpo.DataSource = davCatSat
+            If davCatSat.Count > 0 Then
                 grdGpo.CurrentRowIndex = 0
                 grdGpo.Select(0)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            dapGpo.Dispose()
+            dapCatSat.Dispose()
             cnnBD.Close()
         End Try
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davCatSat.Count.ToString
     End Sub
 
     Private Function PreparaStr(ByVal strValor As String) As String
