@@ -3,12 +3,12 @@ Public Class frmNom_ConsultarConIngDed
 
     Dim claExhibeLogo As New claseExhibeLogo
     Dim cnnBDNom As New SqlClient.SqlConnection
-    Dim dapGpo As New SqlClient.SqlDataAdapter
-    Dim dasGpo As New DataSet
-    Dim cmdGpo As New SqlClient.SqlCommand
-    Dim strGpo As String
-    Dim davGpo As New DataView
-    Dim datGpo As New DataTable
+    Dim dapCon As New SqlClient.SqlDataAdapter
+    Dim dasCon As New DataSet
+    Dim cmdCon As New SqlClient.SqlCommand
+    Dim strCon As String
+    Dim davCon As New DataView
+    Dim datCon As New DataTable
     Dim frmImp As New frmNom_ImpReportes
     Dim davCdx As New DataView
     Dim dapCdx As New SqlClient.SqlDataAdapter
@@ -117,7 +117,7 @@ Public Class frmNom_ConsultarConIngDed
                     modRep = 12
                     ' The report receives the filtered view, so it prints exactly the rows the
                     ' grid shows.
-                    modDataView = davGpo
+                    modDataView = davCon
                     frmImp.ShowDialog()
                     ' The security log is written only after the report dialog closes without an
                     ' exception.
@@ -167,7 +167,7 @@ Public Class frmNom_ConsultarConIngDed
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
 
-        grdGpo.DataSource = davGpo
+        grdGpo.DataSource = davCon
 
         ' After each filter the first row becomes current, so double-click and insert act on row 0
         ' until the user moves.
@@ -176,7 +176,7 @@ Public Class frmNom_ConsultarConIngDed
             grdGpo.Select(0)
         End If
 
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davCon.Count.ToString
     End Sub
 
     Private Sub Ejecuta_Proceso()
@@ -203,7 +203,7 @@ Public Class frmNom_ConsultarConIngDed
             End If
         End If
 
-        davGpo.RowFilter = strFiltro
+        davCon.RowFilter = strFiltro
         modStrFiltro = strFiltro
 
     End Sub
@@ -218,10 +218,10 @@ Public Class frmNom_ConsultarConIngDed
         ' CurrentRowIndex indexes the DataView, so filtering and column sorting still return the
         ' row that is shown. The values reach the caller through module variables. With no current
         ' row this throws before Me.Close, so the form stays open.
-        modCveCon = davGpo.Item(grdGpo.CurrentRowIndex).Item("aCve").ToString.Trim
-        modCvePos = davGpo.Item(grdGpo.CurrentRowIndex).Item("aPos").ToString.Trim
-        modUni = davGpo.Item(grdGpo.CurrentRowIndex).Item("aUni").ToString.Trim()
-        modHab = davGpo.Item(grdGpo.CurrentRowIndex).Item("aHab").ToString.Trim
+        modCveCon = davCon.Item(grdGpo.CurrentRowIndex).Item("aCve").ToString.Trim
+        modCvePos = davCon.Item(grdGpo.CurrentRowIndex).Item("aPos").ToString.Trim
+        modUni = davCon.Item(grdGpo.CurrentRowIndex).Item("aUni").ToString.Trim()
+        modHab = davCon.Item(grdGpo.CurrentRowIndex).Item("aHab").ToString.Trim
     End Sub
 
     Private Sub Tool_tips()
@@ -237,21 +237,21 @@ Public Class frmNom_ConsultarConIngDed
                 Case 1
                     ' aTip 1 is Préstamo and 2 is Ahorro, matching modStaPre 1 (loans) and 2
                     ' (savings).
-                    strGpo = "SELECT * FROM vwCon WHERE aTip = " & PreparaStr(1) & " ORDER BY aCve, aPos "
+                    strCon = "SELECT * FROM vwCon WHERE aTip = " & PreparaStr(1) & " ORDER BY aCve, aPos "
                 Case 2
-                    strGpo = "SELECT * FROM vwCon WHERE aTip = " & PreparaStr(2) & " ORDER BY aCve, aPos "
+                    strCon = "SELECT * FROM vwCon WHERE aTip = " & PreparaStr(2) & " ORDER BY aCve, aPos "
                 Case Else
-                    strGpo = "SELECT * FROM vwCon ORDER BY aCve, aPos"
+                    strCon = "SELECT * FROM vwCon ORDER BY aCve, aPos"
             End Select
-            dapGpo.SelectCommand = New SqlClient.SqlCommand(strGpo, cnnBDNom)
-            dasGpo = New DataSet
-            dapGpo.Fill(dasGpo, "grdGpo")
-            datGpo = dasGpo.Tables("grdGpo")
+            dapCon.SelectCommand = New SqlClient.SqlCommand(strCon, cnnBDNom)
+            dasCon = New DataSet
+            dapCon.Fill(dasCon, "grdGpo")
+            datCon = dasCon.Tables("grdGpo")
 
-            If Not dasGpo Is Nothing Then
-                davGpo = New DataView
-                davGpo = dasGpo.Tables("grdGpo").DefaultView
-                grdGpo.DataSource = davGpo
+            If Not dasCon Is Nothing Then
+                davCon = New DataView
+                davCon = dasCon.Tables("grdGpo").DefaultView
+                grdGpo.DataSource = davCon
 
                 If grdGpo.CurrentRowIndex <> -1 Then
                     grdGpo.CurrentRowIndex = 0
@@ -261,12 +261,12 @@ Public Class frmNom_ConsultarConIngDed
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            dapGpo.Dispose()
-            dasGpo.Dispose()
+            dapCon.Dispose()
+            dasCon.Dispose()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davCon.Count.ToString
     End Sub
 
     Private Sub Exhibe_grid2()
@@ -279,21 +279,21 @@ Public Class frmNom_ConsultarConIngDed
                 Case 1
                     ' Unlike Exhibe_grid, this narrows by aCve: modStaPre 1 gives percepciones and
                     ' 2 gives deducciones.
-                    strGpo = "SELECT * FROM vwCon WHERE aCve = " & PreparaStr(0) & " ORDER BY aCve, aPos "
+                    strCon = "SELECT * FROM vwCon WHERE aCve = " & PreparaStr(0) & " ORDER BY aCve, aPos "
                 Case 2
-                    strGpo = "SELECT * FROM vwCon WHERE aCve = " & PreparaStr(1) & " ORDER BY aCve, aPos "
+                    strCon = "SELECT * FROM vwCon WHERE aCve = " & PreparaStr(1) & " ORDER BY aCve, aPos "
                 Case Else
-                    strGpo = "SELECT * FROM vwCon ORDER BY aCve, aPos"
+                    strCon = "SELECT * FROM vwCon ORDER BY aCve, aPos"
             End Select
-            dapGpo.SelectCommand = New SqlClient.SqlCommand(strGpo, cnnBDNom)
-            dasGpo = New DataSet
-            dapGpo.Fill(dasGpo, "grdGpo")
-            datGpo = dasGpo.Tables("grdGpo")
+            dapCon.SelectCommand = New SqlClient.SqlCommand(strCon, cnnBDNom)
+            dasCon = New DataSet
+            dapCon.Fill(dasCon, "grdGpo")
+            datCon = dasCon.Tables("grdGpo")
 
-            If Not dasGpo Is Nothing Then
-                davGpo = New DataView
-                davGpo = dasGpo.Tables("grdGpo").DefaultView
-                grdGpo.DataSource = davGpo
+            If Not dasCon Is Nothing Then
+                davCon = New DataView
+                davCon = dasCon.Tables("grdGpo").DefaultView
+                grdGpo.DataSource = davCon
 
                 If grdGpo.CurrentRowIndex <> -1 Then
                     grdGpo.CurrentRowIndex = 0
@@ -303,12 +303,12 @@ Public Class frmNom_ConsultarConIngDed
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            dapGpo.Dispose()
-            dasGpo.Dispose()
+            dapCon.Dispose()
+            dasCon.Dispose()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davCon.Count.ToString
     End Sub
 
     ''' <summary>
@@ -318,10 +318,10 @@ Public Class frmNom_ConsultarConIngDed
     ''' table, so it is only called right after a load, before any RowFilter is set on the new view.
     ''' </summary>
     Private Sub carga_Vista()
-        If davGpo.Count > 0 Then
-            For intI = 0 To davGpo.Count - 1 Step 1
+        If davCon.Count > 0 Then
+            For intI = 0 To davCon.Count - 1 Step 1
                 Try
-                    dr1 = dasGpo.Tables("grdGpo").Rows(intI)
+                    dr1 = dasCon.Tables("grdGpo").Rows(intI)
                     strUniC = dr1.Item("aUni")
                     Select Case strUniC
                         Case "0"
