@@ -208,7 +208,7 @@ Partial Public Class frmNom_GenerarNomina
 #Region "Leer"
     Private Sub Leer_Emp()
         Try
-            Dim IntEdad As Integer
+            Dim intSemanas As Integer
             mNombreReceptor = Space(80)
             bolExisteEmp = False
             strNom = ""
@@ -439,9 +439,9 @@ Partial Public Class frmNom_GenerarNomina
                     ' Seniority counts the hire day itself, so the day span is the difference plus
                     ' one. Worked number: a 14-day difference gives 15 days, 15 / 7 = 2.14, and
                     ' Fix gives 2, so the text is "P2W".
-                    IntEdad = CInt(Fix((DateDiff(DateInterval.Day, datFecIng.Date, datFec2.Date) + 1) / 7))
+                    intSemanas = CInt(Fix((DateDiff(DateInterval.Day, datFecIng.Date, datFec2.Date) + 1) / 7))
 
-                    If IntEdad > 0 Then
+                    If intSemanas > 0 Then
                         mAntigEmp = Fix((DateDiff(DateInterval.Day, datFecIng.Date, datFec2.Date) + 1) / 7).ToString
                         strAntigEmp = "P" & mAntigEmp & "W"
                     Else
