@@ -392,15 +392,15 @@ Partial Public Class frmNom_GenerarNomina
         Dim certcadena As String
         Dim comprobanteComoString As String
         Dim selloEnBase64 As String
-        Dim noInvalido As Short
+        Dim intCar As Short
         Dim writer As XmlTextWriter
 
         ' GetSerialNumberString gives two hex digits per byte, and this keeps only the characters
         ' at odd indexes (the second digit of each pair). For example, "3330" becomes "30". The
         ' length is even, so the last index, Length, is even and is never read.
-        For noInvalido = 1 To noCertificadoCSD.Length Step 1
-            If noInvalido Mod 2 = 1 Then
-                noCertificado += noCertificadoCSD.Chars(noInvalido)
+        For intCar = 1 To noCertificadoCSD.Length Step 1
+            If intCar Mod 2 = 1 Then
+                noCertificado += noCertificadoCSD.Chars(intCar)
             End If
         Next
 
@@ -465,7 +465,7 @@ Partial Public Class frmNom_GenerarNomina
         Dim noCertificado As String
         Dim certificadoCSD As X509Certificate2
         Dim certcadena As String
-        Dim noInvalido As Short
+        Dim intCar As Short
         Dim noCertificadoCSD As String
         Dim atributos As XmlAttributeCollection
         Dim stream As New MemoryStream()
@@ -497,9 +497,9 @@ Partial Public Class frmNom_GenerarNomina
         noCertificado = ""
         noCertificadoCSD = certificadoCSD.GetSerialNumberString()
 
-        For noInvalido = 1 To noCertificadoCSD.Length Step 1
-            If noInvalido Mod 2 = 1 Then
-                noCertificado += noCertificadoCSD.Chars(noInvalido)
+        For intCar = 1 To noCertificadoCSD.Length Step 1
+            If intCar Mod 2 = 1 Then
+                noCertificado += noCertificadoCSD.Chars(intCar)
             End If
         Next
         ' The serial number is derived the same way as in FirmaNom40, so the two must stay in
