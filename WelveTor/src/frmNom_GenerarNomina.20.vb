@@ -295,11 +295,11 @@ Partial Public Class frmNom_GenerarNomina
                     atrCuenta = NominaComplemento.CreateAttribute("Clave")
                     ' Clave is the prefix plus the position, so "0" and "03" give "003";
                     ' deductions use prefix "1", so "94" becomes "194".
-                    atrCuenta.Value = CStr(strCveCon + strPosCon)
+                    atrCuenta.Value = strCveCon + strPosCon
                     NodoXML.Attributes.Append(atrCuenta)
 
                     atrCuenta = NominaComplemento.CreateAttribute("Concepto")
-                    atrCuenta.Value = CStr(strNomCon)
+                    atrCuenta.Value = strNomCon
                     NodoXML.Attributes.Append(atrCuenta)
 
                     atrCuenta = NominaComplemento.CreateAttribute("ImporteGravado")
@@ -371,7 +371,7 @@ Partial Public Class frmNom_GenerarNomina
                                 '-------------
                                 atrCuenta = NominaComplemento.CreateAttribute("ImportePagado")
                                 ' The row amount is shared in the ratio 18 : 3 × triple hours of the formulas here.
-                                Dim decImpDob As Decimal = Math.Round(CDec((decImp + decExe) * 18 / (18 + 3 * decCanT)), 2)
+                                Dim decImpDob As Decimal = Math.Round((decImp + decExe) * 18 / (18 + 3 * decCanT), 2)
                                 atrCuenta.Value = Format(decImpDob, "##0.00")
                                 NodoXML.Attributes.Append(atrCuenta)
                                 '-------------
@@ -519,7 +519,7 @@ Partial Public Class frmNom_GenerarNomina
             atrCuenta.Value = Format(decIndemnizacion + decPrimaAntiguedad, "##0.00")
             NodoXML.Attributes.Append(atrCuenta)
             ' Days of service are counted inclusively, so the same start and end date gives 1.
-            decDiasServicio = CDec(Fix(DateDiff(DateInterval.Day, CDate(datFecIng.Date), CDate(datFec2.Date), FirstDayOfWeek.Sunday, Microsoft.VisualBasic.FirstWeekOfYear.Jan1) + 1))
+            decDiasServicio = CDec(Fix(DateDiff(DateInterval.Day, datFecIng.Date, datFec2.Date, FirstDayOfWeek.Sunday, Microsoft.VisualBasic.FirstWeekOfYear.Jan1) + 1))
             decAnosServicio = decDiasServicio / 365
             ' Years round to the nearest whole number. Example: 548 days are 1.5014 years and
             ' become 2, while 547 days are 1.4986 and become 1. An exact .5 cannot occur with
@@ -638,11 +638,11 @@ Partial Public Class frmNom_GenerarNomina
                     NodoXML.Attributes.Append(atrCuenta)
 
                     atrCuenta = NominaComplemento.CreateAttribute("Clave")
-                    atrCuenta.Value = CStr(strCveCon + strPosCon)
+                    atrCuenta.Value = strCveCon + strPosCon
                     NodoXML.Attributes.Append(atrCuenta)
 
                     atrCuenta = NominaComplemento.CreateAttribute("Concepto")
-                    atrCuenta.Value = CStr(strNomCon)
+                    atrCuenta.Value = strNomCon
                     NodoXML.Attributes.Append(atrCuenta)
 
                     atrCuenta = NominaComplemento.CreateAttribute("Importe")
@@ -702,13 +702,13 @@ Partial Public Class frmNom_GenerarNomina
                             If decImp > 0 Then
                                 NodoXML = NominaComplemento.CreateElement("nomina12", "OtroPago", "http://www.sat.gob.mx/nomina12")
                                 atrCuenta = NominaComplemento.CreateAttribute("TipoOtroPago")
-                                atrCuenta.Value = CStr(strTipPerDed)
+                                atrCuenta.Value = strTipPerDed
                                 NodoXML.Attributes.Append(atrCuenta)
                                 atrCuenta = NominaComplemento.CreateAttribute("Clave")
-                                atrCuenta.Value = CStr(strCveTip)
+                                atrCuenta.Value = strCveTip
                                 NodoXML.Attributes.Append(atrCuenta)
                                 atrCuenta = NominaComplemento.CreateAttribute("Concepto")
-                                atrCuenta.Value = CStr(strNomCon)
+                                atrCuenta.Value = strNomCon
                                 NodoXML.Attributes.Append(atrCuenta)
                                 atrCuenta = NominaComplemento.CreateAttribute("Importe")
                                 atrCuenta.Value = Format(decImp, "##0.00")

@@ -489,11 +489,11 @@ Partial Public Class frmNom_GenerarNomina
                     Call Leer_IngEgr()
                     ' decTot is reset by every Leer_IngEgr call, so the income must be copied into
                     ' decTotal before the second call reads the deductions.
-                    decTotal = CDec(decTot)
+                    decTotal = decTot
 
                     strCveTip = "1"
                     Call Leer_IngEgr()
-                    decTotal = CDec(decTotal) - CDec(decTot)
+                    decTotal = decTotal - decTot
                     ' Each employee's amount is income minus deductions, e.g. income 10,000 minus
                     ' deductions 2,500 gives 7,500. When the debit step below runs and finds 300,
                     ' aImp becomes 7,200.
