@@ -464,7 +464,7 @@ Partial Public Class frmNom_GenerarNomina
       decDebe = 0
       decHaber = 0
 
-      intReg = davCdx2.Count.ToString
+      intReg = davCdx2.Count
       grdCdx2.CurrentRowIndex = 0
       ' Moves the grid's current row through every record: each pass reads the row at the current
       ' index and then moves to intI, so rows 0 to intReg - 1 are summed.

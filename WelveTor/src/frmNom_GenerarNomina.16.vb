@@ -75,13 +75,12 @@ Partial Public Class frmNom_GenerarNomina
             'SI EL PARÁMETRO DE DESCUENTOS ST = 1
             If Mid(modVecNom, 24, 1) = "1" Then
                 Select Case mMetCal
-                    ' The string converts to the integer 2, so this case matches mMetCal = 2.
-                    Case CType("2", Integer)
+                    Case 2
                         ' If mMetCal is neither 2 nor 4, strFiltro keeps whatever value the field
                         ' already held.
                         strFiltro = "(aPos = " & PreparaStr("08") & " OR " & "aPos = " & PreparaStr("26") & " OR " & "aPos = " & PreparaStr(28) & ")"
 
-                    Case CType("4", Integer)
+                    Case 4
                         Me.strFiltro = "(aPos = " & PreparaStr(28) & ")"
                 End Select
 

@@ -82,7 +82,7 @@ Partial Public Class frmNom_GenerarNomina
                         Try
                             modTca = darPrm.GetDecimal(6)
                         Catch ex As Exception
-                            modTca = CDec("1")
+                            modTca = 1
                         End Try
 
                         If modTca = 0 Then
