@@ -1,8 +1,8 @@
 #Region "Imports"
-Imports ClaseTextBoxEnteros.ControlTextBoxEntero
-Imports ClaseTextBoxString.ControlTextBoxString
-Imports ClaseStringsNuP.ControlTextBoxStringNup
-Imports ClaseTextBoxDecimal.ControlTextBoxDecimal
+Imports ControlTextBoxEntero
+Imports ControlTextBoxString
+Imports ControlTextBoxStringNup
+Imports ControlTextBoxDecimal
 Imports CrystalDecisions.CrystalReports.Engine
 Imports System.IO
 Imports System.Xml
