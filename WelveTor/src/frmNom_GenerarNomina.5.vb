@@ -1,6 +1,5 @@
 Imports VB = Microsoft.VisualBasic
 Imports Label = System.Windows.Forms.Label
-Imports LabelTempo = System.Windows.Forms.Label
 Imports TextBox = System.Windows.Forms.TextBox
 
 Imports System.Windows.Forms.Control
