@@ -1,4 +1,0 @@
-Partial Public Class frmNom_GenerarNomina
-    Inherits System.Windows.Forms.Form
-
-End Class
