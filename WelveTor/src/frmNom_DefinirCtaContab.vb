@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 
 ''' <summary>
 ''' Define la cuenta contable de Subsidio para el Empleo que usa la póliza de nómina
-''' (frmNom_GenerarNomina.10.vb la exige cuando hay subsidio). Se guarda en NomPrm, columnas 35 y 36
+''' (frmNom_GenerarNomina.PolizaContable.vb la exige cuando hay subsidio). Se guarda en NomPrm, columnas 35 y 36
 ''' (cuenta y nombre), que Leer_Parametros lee en modCtaSub y modNomCtaSub y que ninguna otra
 ''' pantalla escribe. La cuenta debe existir en CntCat (BDCnt) y no tener subcuentas.
 ''' </summary>
