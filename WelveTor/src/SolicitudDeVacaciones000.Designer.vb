@@ -233,10 +233,8 @@ Public Class CachedSolicitudDeVacaciones000
     End Function
 
     Overridable Function GetCustomizedCacheKey(ByVal request As Global.CrystalDecisions.Shared.RequestContext) As String Implements Global.CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-
         'The key will be automatically generated at runtime.
 
-        Return key
+        Return Nothing
     End Function
 End Class
