@@ -70,7 +70,7 @@ Public Class frmNom_AltaConcCont2
     Dim ctrlMenu(6) As MenuItem
     Dim claRegSeg As New claseRegistraSeguridad
 
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaConcCont2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveIns = ""
@@ -88,7 +88,7 @@ Public Class frmNom_AltaConcCont2
 
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaConcCont2_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Exit Sub
 
     End Sub
