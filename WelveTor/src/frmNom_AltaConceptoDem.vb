@@ -297,7 +297,7 @@ Partial Public Class frmNom_AltaConceptoDem
 
 #End Region
 
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaConceptoDem_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '*******************************************
         '*          Linea de exhibición del Logo
         '*******************************************
@@ -328,7 +328,7 @@ Partial Public Class frmNom_AltaConceptoDem
         txtRen.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaConceptoDem_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
 
