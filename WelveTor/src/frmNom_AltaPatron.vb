@@ -41,7 +41,7 @@ Public Class frmNom_AltaPatron
 
     Dim claRegSeg As New claseRegistraSeguridad
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaPatron_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         ' An empty modClavePat after the lookup dialog means nothing was chosen.
@@ -61,7 +61,7 @@ Public Class frmNom_AltaPatron
         txtCve.Focus()
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaPatron_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Inicializar_camposTxt()
         txtCve.Focus()
     End Sub
