@@ -338,7 +338,7 @@ Public Class frmNom_ConsultarDecAnual
     ''' </summary>
     Dim decCon(100), decDem(100) As Decimal
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarDecAnual_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Exhibe el logotipo
         claExhibeLogo.clase_ExhibeLogo()                                'Inicializa la clase
         PicLogo.Image = claExhibeLogo.clase_imgLogo                     'Asigna la imagen del logotipo
