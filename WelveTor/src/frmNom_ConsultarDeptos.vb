@@ -28,7 +28,7 @@ Public Class frmNom_ConsultarDeptos
     Dim decTotIng, decTotDed, decSubEmp, decTotal As Decimal
     Dim dr1, dr2 As DataRow
     '
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As Object, _
+    Private Sub frmNom_ConsultarDeptos_Load(ByVal sender As Object, _
                       ByVal e As System.EventArgs) _
                        Handles MyBase.Load
         '
