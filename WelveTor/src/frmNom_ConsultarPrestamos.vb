@@ -182,7 +182,7 @@ Public Class frmNom_ConsultarPrestamos
     ''' <summary>
     ''' Sets up the empty filters, loads the summary, fills names and focuses the name search.
     ''' </summary>
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarPrestamos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveGpo = ""
@@ -201,7 +201,7 @@ Public Class frmNom_ConsultarPrestamos
         txtNombre.Focus()
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_ConsultarPrestamos_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
     End Sub
 
