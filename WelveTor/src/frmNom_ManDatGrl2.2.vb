@@ -4,7 +4,7 @@ Imports System.Security.Cryptography.X509Certificates
 Partial Public Class frmNom_ManDatGrl2
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmCnt_DatGrl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ManDatGrl2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Proceso que exhibe el logotipo de la empresa
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
