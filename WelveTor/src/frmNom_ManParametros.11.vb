@@ -349,7 +349,7 @@ Partial Public Class frmNom_ManParametros
         End Select
     End Sub
 
-    Private Sub txtDiasGra_LostFocus(sender As Object, e As System.EventArgs) Handles txtDiaGra.LostFocus
+    Private Sub txtDiaGra_LostFocus(sender As Object, e As System.EventArgs) Handles txtDiaGra.LostFocus
         Try
             ' CDec accepts decimal text and CInt rounds half to even, so "2.5" gives 2 and "3.5"
             ' gives 4. Empty or non-numeric text gives 0.
