@@ -409,7 +409,7 @@ Public Class frmNom_AltaConcCont2
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCto.Dispose()
             dapCto.Dispose()
@@ -438,7 +438,7 @@ Public Class frmNom_AltaConcCont2
                     .EndEdit()
                 End With
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Else
             Try
@@ -447,7 +447,7 @@ Public Class frmNom_AltaConcCont2
                 davCdx(grdCdx.CurrentRowIndex).Item("aNom") = txtNom.Text.Trim
                 davCdx(grdCdx.CurrentRowIndex).Item("aDes") = txtDes.Text.Trim
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
         lblReg.Text = davCdx.Count.ToString
@@ -494,7 +494,7 @@ Public Class frmNom_AltaConcCont2
             Beep()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             dapCdx.Dispose()
@@ -537,7 +537,7 @@ Public Class frmNom_AltaConcCont2
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -571,7 +571,7 @@ Public Class frmNom_AltaConcCont2
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCt2.Dispose()
             dapCt2.Dispose()
@@ -618,7 +618,7 @@ Public Class frmNom_AltaConcCont2
             grdCdx.DataSource = davCdx
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
