@@ -902,7 +902,7 @@ Partial Public Class frmNom_AltaConceptoDem
                 dr.EndEdit()
 
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             End Try
         Else
             '*************************************************************
@@ -939,7 +939,7 @@ Partial Public Class frmNom_AltaConceptoDem
                 davCdx.Item(grdCdx.CurrentRowIndex).Item("aEspPor") = decEspPor
                 davCdx.Item(grdCdx.CurrentRowIndex).Item("aEspFij") = decEspFij
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             End Try
         End If
         lblReg.Text = davCdx.Count.ToString
@@ -998,7 +998,7 @@ Partial Public Class frmNom_AltaConceptoDem
                 dr.EndEdit()
 
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             End Try
         Else
             '*************************************************************
@@ -1035,7 +1035,7 @@ Partial Public Class frmNom_AltaConceptoDem
                 davCdx.Item(grdCdx.CurrentRowIndex).Item("aEspFij") = decEspFij
 
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             End Try
         End If
         lblReg.Text = davCdx.Count.ToString
@@ -1135,7 +1135,7 @@ Partial Public Class frmNom_AltaConceptoDem
             Beep()
             Exhibe_Conceptos()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
@@ -1176,7 +1176,7 @@ Partial Public Class frmNom_AltaConceptoDem
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -1205,7 +1205,7 @@ Partial Public Class frmNom_AltaConceptoDem
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
@@ -1253,7 +1253,7 @@ Partial Public Class frmNom_AltaConceptoDem
             grdCdx.DataSource = davCdx 'Definir el DataGrid con la tabla
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx.Dispose()
 
