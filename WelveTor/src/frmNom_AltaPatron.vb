@@ -288,7 +288,7 @@ Public Class frmNom_AltaPatron
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdPat.Dispose()
             dapPat.Dispose()
@@ -364,7 +364,7 @@ Public Class frmNom_AltaPatron
                 Beep()
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPat.Dispose()
         End Try
@@ -404,7 +404,7 @@ Public Class frmNom_AltaPatron
                 Registra_seguridad()
                 Beep()
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             Finally
                 dapPat.Dispose()
             End Try
