@@ -101,7 +101,7 @@ Partial Public Class frmNom_AltaRepPer
                 bolExisteRep = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             If Not darRep Is Nothing Then darRep.Close()
             cmdRep.Dispose()
@@ -160,7 +160,7 @@ Partial Public Class frmNom_AltaRepPer
             cmdRep.ExecuteNonQuery()
             Return True
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         Finally
             cmdRep.Dispose()
@@ -179,7 +179,7 @@ Partial Public Class frmNom_AltaRepPer
             davRep = dasRep.Tables("grdRep").DefaultView
             grdRep.DataSource = davRep
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         Finally
             dapRep.Dispose()
             cnnBDNom.Close()
