@@ -79,7 +79,7 @@ Public Class frmNom_ConsultarCartas
                     Asigna_campos()
                     Me.Close()
                 Catch expAsi As Exception
-                    MessageBox.Show(expAsi.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(expAsi.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6 'Imprimir
                 Cursor.Current = Cursors.WaitCursor
@@ -224,7 +224,7 @@ Public Class frmNom_ConsultarCartas
                 End If
             End If
         Catch expcon As Exception
-            MessageBox.Show(expcon.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(expcon.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapGpo.Dispose()
             dasGpo.Dispose()
