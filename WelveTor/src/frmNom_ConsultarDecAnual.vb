@@ -418,7 +418,7 @@ Public Class frmNom_ConsultarDecAnual
                     proProc.WaitForExit()
                     proProc.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString())
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
         End If
@@ -515,7 +515,7 @@ Public Class frmNom_ConsultarDecAnual
                     Catch ex As Exception
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString())
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             cnnBDNomEmp.Close()
@@ -550,7 +550,7 @@ Public Class frmNom_ConsultarDecAnual
                 davConX = dasConX.Tables("tabConX").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapConX.Dispose()
             dasConX.Dispose()
@@ -815,7 +815,7 @@ Public Class frmNom_ConsultarDecAnual
             ' exactly one line.
             Print(1, strLinea)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         End Try
         PrintLine(1)
     End Sub
@@ -881,7 +881,7 @@ Public Class frmNom_ConsultarDecAnual
                 davEmp = dasEmp.Tables("tabEmp").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -909,7 +909,7 @@ Public Class frmNom_ConsultarDecAnual
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdIngEgr.Dispose()
             dapIngEgr.Dispose()
@@ -998,7 +998,7 @@ Public Class frmNom_ConsultarDecAnual
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -1033,7 +1033,7 @@ Public Class frmNom_ConsultarDecAnual
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -1101,7 +1101,7 @@ Public Class frmNom_ConsultarDecAnual
                 davTab = dasTab.Tables("tblTab").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             dapTab.Dispose()
             dasTab.Dispose()
@@ -1127,7 +1127,7 @@ Public Class frmNom_ConsultarDecAnual
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdNom.Dispose()
             dapNom.Dispose()
@@ -1170,7 +1170,7 @@ Public Class frmNom_ConsultarDecAnual
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
