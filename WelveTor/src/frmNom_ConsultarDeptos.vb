@@ -70,7 +70,7 @@ Public Class frmNom_ConsultarDeptos
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6
                 Cursor.Current = Cursors.WaitCursor
@@ -96,7 +96,7 @@ Public Class frmNom_ConsultarDeptos
                         strActividad = "Reporte: Empleados por Departamento."
                         Registra_seguridad()
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString, "Error", _
+                        MessageBox.Show(ex.Message, "Error", _
                          MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 Else
@@ -371,7 +371,7 @@ Public Class frmNom_ConsultarDeptos
                 davEmp = dasEmp.Tables("tabEmp").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", _
+            MessageBox.Show(ex.Message, "Error", _
              MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
@@ -446,7 +446,7 @@ Public Class frmNom_ConsultarDeptos
                 '
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", _
+            MessageBox.Show(ex.Message, "Error", _
              MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapGpo.Dispose()
