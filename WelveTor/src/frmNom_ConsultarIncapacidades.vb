@@ -69,7 +69,7 @@ Public Class frmNom_ConsultarIncapacidades
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                    System.Windows.Forms.MessageBox.Show(ex.Message, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
                 End Try
             Case 6
                 Cursor.Current = Cursors.WaitCursor
@@ -83,7 +83,7 @@ Public Class frmNom_ConsultarIncapacidades
                     strActividad = "Reporte: Incapacidades."
                     Registra_seguridad()
                 Catch GenEx As Exception
-                    System.Windows.Forms.MessageBox.Show(GenEx.Message.ToString, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                    System.Windows.Forms.MessageBox.Show(GenEx.Message, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -202,7 +202,7 @@ Public Class frmNom_ConsultarIncapacidades
                 End If
             End If
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         Finally
             dapGpo.Dispose()
             dasGpo.Dispose()
@@ -238,7 +238,7 @@ Public Class frmNom_ConsultarIncapacidades
                     Catch ex As Exception
                     End Try
                 Catch exGnr As Exception
-                    MessageBox.Show(exGnr.Message.ToString)
+                    MessageBox.Show(exGnr.Message)
                 End Try
             Next intI
             cnnBDNomEmp.Close()
@@ -280,7 +280,7 @@ Public Class frmNom_ConsultarIncapacidades
                 End If
             End If
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString)
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
