@@ -888,7 +888,7 @@ Public Class frmNom_ConsultarPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -933,7 +933,7 @@ Public Class frmNom_ConsultarPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -964,7 +964,7 @@ Public Class frmNom_ConsultarPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -995,7 +995,7 @@ Public Class frmNom_ConsultarPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -1027,7 +1027,7 @@ Public Class frmNom_ConsultarPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -1059,7 +1059,7 @@ Public Class frmNom_ConsultarPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -1190,7 +1190,7 @@ Public Class frmNom_ConsultarPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
@@ -1211,7 +1211,7 @@ Public Class frmNom_ConsultarPrestamos
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -1230,7 +1230,7 @@ Public Class frmNom_ConsultarPrestamos
             cmdFolio = New SqlCommand(strIncFolio, cnnBDCntfolio)
             intFolio = cmdFolio.ExecuteScalar
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFolio.Dispose()
             cnnBDCntfolio.Close()
@@ -1262,7 +1262,7 @@ Public Class frmNom_ConsultarPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -1288,7 +1288,7 @@ Public Class frmNom_ConsultarPrestamos
                 davCdx2 = dasCdx2.Tables("tblCdx2").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx2.Dispose()
             dasCdx2.Dispose()
