@@ -121,7 +121,7 @@ Partial Public Class frmNom_ConsultarModSal
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 6
@@ -152,7 +152,7 @@ Partial Public Class frmNom_ConsultarModSal
                             proProc.WaitForExit()
                             proProc.Close()
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     End If
                 End If
@@ -607,7 +607,7 @@ Partial Public Class frmNom_ConsultarModSal
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             cmdDatos.Dispose()

@@ -92,7 +92,7 @@ Partial Public Class frmNom_ConsultarModSal
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx2.Dispose() : dasCdx2.Dispose() : darCdx2.Close()
         End Try
@@ -151,7 +151,7 @@ Partial Public Class frmNom_ConsultarModSal
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdAbm.Dispose() : dapAbm.Dispose()
         End Try
@@ -178,7 +178,7 @@ Partial Public Class frmNom_ConsultarModSal
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCiu.Dispose() : dapCiu.Dispose() : darCiu.Close()
         End Try
@@ -201,7 +201,7 @@ Partial Public Class frmNom_ConsultarModSal
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdDep.Dispose() : dapDep.Dispose() : darDep.Close()
         End Try
@@ -225,7 +225,7 @@ Partial Public Class frmNom_ConsultarModSal
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCla.Dispose() : dapCla.Dispose() : darCla.Close()
         End Try
@@ -251,7 +251,7 @@ Partial Public Class frmNom_ConsultarModSal
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdPue.Dispose() : dapPue.Dispose() : darPue.Close()
         End Try
@@ -274,7 +274,7 @@ Partial Public Class frmNom_ConsultarModSal
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdGpo.Dispose() : dapGpo.Dispose() : darGpo.Close()
         End Try
@@ -361,7 +361,7 @@ Partial Public Class frmNom_ConsultarModSal
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose() : dasEmp.Dispose() : cnnBDNom.Close() : cnnBDNom.Dispose()
         End Try
@@ -391,7 +391,7 @@ Partial Public Class frmNom_ConsultarModSal
                 davInc = New DataView : davInc = dasInc.Tables("tabInc").DefaultView
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapInc.Dispose() : dasInc.Dispose() : cnnBDNomInc.Close() : cnnBDNomInc.Dispose()
         End Try
@@ -462,7 +462,7 @@ Partial Public Class frmNom_ConsultarModSal
             drwNewRow("aSta") = "3"
             drwNewRow.EndEdit()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         End Try
     End Sub
 

@@ -189,7 +189,7 @@ Partial Public Class frmNom_ConsultarModSal
                 End If
             End If
         Catch Mexc As Exception
-            MessageBox.Show(Mexc.Message.ToString)
+            MessageBox.Show(Mexc.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()

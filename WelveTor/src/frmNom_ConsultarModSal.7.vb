@@ -349,13 +349,13 @@ Partial Public Class frmNom_ConsultarModSal
                     Try
                         Print(1, strLinea)
                     Catch ex As Exception
-                        MessageBox.Show((ex.Message.ToString))
+                        MessageBox.Show((ex.Message))
                     End Try
                     ' Print writes the fields without a line break, and PrintLine ends the line.
                     ' It still runs when Print failed, so an empty line can be written.
                     PrintLine(1)
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
 
             Case 1  'Baja
@@ -387,11 +387,11 @@ Partial Public Class frmNom_ConsultarModSal
                     Try
                         Print(1, strLinea)
                     Catch ex As Exception
-                        MessageBox.Show((ex.Message.ToString))
+                        MessageBox.Show((ex.Message))
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
 
             Case 2  'Modificacion Salario
@@ -424,11 +424,11 @@ Partial Public Class frmNom_ConsultarModSal
                     Try
                         Print(1, strLinea)
                     Catch ex As Exception
-                        MessageBox.Show((ex.Message.ToString))
+                        MessageBox.Show((ex.Message))
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
 
             Case "3"

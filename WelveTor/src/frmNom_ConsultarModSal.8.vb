@@ -41,13 +41,13 @@ Partial Public Class frmNom_ConsultarModSal
                 Print(1, strLinea2)
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
 
             PrintLine(1)
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         End Try
 
@@ -72,13 +72,13 @@ Partial Public Class frmNom_ConsultarModSal
                 Print(1, strLinea)
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
 
             PrintLine(1)
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         End Try
 
