@@ -388,12 +388,12 @@ Partial Public Class frmNom_ManDatGrl2
                         ' on the shared values being filled from this row.
                         bolExisteRegistro = True
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' The connection is disposed here, so the next database call sets its connection
             ' string again before opening.

@@ -121,7 +121,7 @@ Partial Public Class frmNom_ManDatGrl2
         Catch ex As Exception
             ' The exception is shown and rethrown, so the caller neither logs nor closes after a
             ' failed save.
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Throw
         Finally
             ' The adapter is disposed whether the update succeeded or failed.
@@ -221,7 +221,7 @@ Partial Public Class frmNom_ManDatGrl2
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiudades.Dispose()
             dapCiudades.Dispose()
@@ -343,7 +343,7 @@ Partial Public Class frmNom_ManDatGrl2
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCatSat.Dispose()
             dapCatSat.Dispose()
