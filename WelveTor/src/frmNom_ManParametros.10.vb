@@ -84,13 +84,13 @@ Partial Public Class frmNom_ManParametros
 						
 						bolExisteRegistro = True
 					Catch excep As Exception
-						MessageBox.Show(excep.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+						MessageBox.Show(excep.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 						
 					End Try
 				End If
 			End If
 		Catch Excepcion As Exception
-			MessageBox.Show(Excepcion.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			MessageBox.Show(Excepcion.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
 			
 		Finally
 			cmdCnt.Dispose()
@@ -120,7 +120,7 @@ Partial Public Class frmNom_ManParametros
 				End If
 			End If
 		Catch Excepcion As Exception
-			MessageBox.Show(Excepcion.Message.ToString)
+			MessageBox.Show(Excepcion.Message)
 		Finally
 			cmdTipPol.Dispose()
 			dapTipPol.Dispose()
@@ -617,7 +617,7 @@ Partial Public Class frmNom_ManParametros
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch excep As Exception
-            MessageBox.Show(excep.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(excep.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
         End Try
     End Sub
@@ -637,7 +637,7 @@ Partial Public Class frmNom_ManParametros
             End If
 
         Catch excep As Exception
-            MessageBox.Show(excep.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(excep.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -650,7 +650,7 @@ Partial Public Class frmNom_ManParametros
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch excep As Exception
-            MessageBox.Show(excep.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(excep.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
         End Try

@@ -70,7 +70,7 @@ Partial Public Class frmNom_ManParametros
                     ' throws, the form stays open and the error message is shown.
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Case 4
                 Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -96,7 +96,7 @@ Partial Public Class frmNom_ManParametros
                     ' regsvr32 reports success or failure in its own window.
                     proProc.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
                 Cursor.Current = System.Windows.Forms.Cursors.Default
             Case 8

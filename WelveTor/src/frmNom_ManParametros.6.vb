@@ -495,7 +495,7 @@ Partial Public Class frmNom_ManParametros
                 End Try
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
@@ -538,7 +538,7 @@ Partial Public Class frmNom_ManParametros
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()

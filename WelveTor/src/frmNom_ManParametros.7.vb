@@ -396,7 +396,7 @@ Partial Public Class frmNom_ManParametros
         Catch ex As Exception
             ' Any error outside the per-column Try blocks is only shown to the user. No exception
             ' leaves this method.
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Finally runs on every path, so the connection is closed and disposed whether the
             ' read worked, found nothing or failed.
