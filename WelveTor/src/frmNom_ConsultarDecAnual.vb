@@ -427,7 +427,7 @@ Public Class frmNom_ConsultarDecAnual
     Private Sub Nombre_Arch()
         ' The file is named after the picked date as day, month and four-digit year with no
         ' separators, e.g. the 5th of March of year yyyy gives "0503yyyy".
-        strFec = Format(CDate(dtpFec.Text), "ddMMyyyy").ToString
+        strFec = Format(CDate(dtpFec.Text), "ddMMyyyy")
         strArch = strFec
     End Sub
 
