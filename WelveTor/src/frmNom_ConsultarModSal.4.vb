@@ -180,8 +180,8 @@ Partial Public Class frmNom_ConsultarModSal
         strMsg = ""
         modFiltros = ""
 
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         ' Dates are formatted as eight digits, year then month then day, so the comparison orders
         ' chronologically. Both ends of the range are included.
         strFilFecha = "(NomAbm_FecMov >= " & PreparaStr(strFec1) & " AND NomAbm_FecMov <= " & PreparaStr(strFec2) & ")"
@@ -201,8 +201,8 @@ Partial Public Class frmNom_ConsultarModSal
         'Si filtros excede tamaño de etiqueta -> truncar
         modMsg = Mid(modFiltros, 1, 200)
 
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         ' modFiltros is overwritten here with the date range, so the filter text built above
         ' survives only in modMsg.
         mRegPat = "REGISTRO PATRONAL  " & modImss & "          NUMERO DE GUIA  " & "01400"
@@ -658,8 +658,8 @@ Partial Public Class frmNom_ConsultarModSal
             cnnBDNomAbm.ConnectionString = modstrcnnBDNom
             cnnBDNomAbm.Open()
 
-            strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-            strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+            strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+            strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
             strFilFecha = "(NomAbm_FecMov >= " & PreparaStr(strFec1) & " AND NomAbm_FecMov <= " & PreparaStr(strFec2) & ")"
 
             'OjO reset index del grid cuando vista cambia 

@@ -30,7 +30,7 @@ Partial Public Class frmNom_ConsultarModSal
                     strInfNum = Mid(strInfNum, 1, 10)
                     'Fecha de descuento
                     Try
-                        strInfFec = Format(darCdx2.GetDateTime(7), "ddMMyyyy").ToString
+                        strInfFec = Format(darCdx2.GetDateTime(7), "ddMMyyyy")
                     Catch ex As Exception
                         strInfFec = StrDup(8, " ")
                     End Try

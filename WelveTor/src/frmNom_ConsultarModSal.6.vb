@@ -173,7 +173,7 @@ Partial Public Class frmNom_ConsultarModSal
                     Catch ex As Exception
                         datFecIng = CDate(Today.ToShortDateString)
                     End Try
-                    strFecIng = Format(datFecIng, "ddMMyyyy").ToString
+                    strFecIng = Format(datFecIng, "ddMMyyyy")
                     davEmp.Item(grdEmp.CurrentRowIndex).Item("aFecIng") = datFecIng
 
                     'ALMACENA LA CLAVE DE LA LINEA DE USUARIO
@@ -265,8 +265,8 @@ Partial Public Class frmNom_ConsultarModSal
         End If
         ' These yyyyMMdd strings are taken from the pickers now, so later changes to the pickers
         ' are not reflected until they are built again.
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
         ' mStaOpc picks the default file names. Only option 3 fills txtArch2, and values outside 0
         ' to 3 leave both boxes unchanged.

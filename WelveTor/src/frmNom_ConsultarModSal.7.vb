@@ -114,7 +114,7 @@ Partial Public Class frmNom_ConsultarModSal
                 decSueInt = 0
                 Try
                     decSueInt = davEmp(grdEmp.CurrentRowIndex)("aSueInt")
-                    strSueInt = Format(decSueInt, "##0.00").ToString
+                    strSueInt = Format(decSueInt, "##0.00")
                     strSueInt = Replace(strSueInt, ".", "")
                     ' The salary is shown without its decimal point and padded to six digits with
                     ' leading zeros. For example, 345.60 gives "034560". A salary of 10000.00 or
@@ -145,7 +145,7 @@ Partial Public Class frmNom_ConsultarModSal
                 End Try
 
                 ' Dates are written as day, month and four-digit year, always eight characters.
-                strFecMod = Format(datFecMod, "ddMMyyyy").ToString
+                strFecMod = Format(datFecMod, "ddMMyyyy")
 
                 Try
                     strCveEmp = davEmp(grdEmp.CurrentRowIndex)("aEmp").ToString
@@ -181,7 +181,7 @@ Partial Public Class frmNom_ConsultarModSal
                         datFecIng = Today.Date
                     End Try
 
-                    strFecIng = Format(datFecIng, "ddMMyyyy").ToString
+                    strFecIng = Format(datFecIng, "ddMMyyyy")
 
                     Try
                         strInfNum = davEmp(grdEmp.CurrentRowIndex)("aCreInf").Trim
@@ -300,7 +300,7 @@ Partial Public Class frmNom_ConsultarModSal
             ' In option 3 this replaces whatever salary the movement-type switch set, so every
             ' line in the second file carries the real salary in seven digits. For example, 345.60
             ' becomes "34560" and then "0034560".
-            strSueInt = Format(decSueInt, "##0.00").ToString
+            strSueInt = Format(decSueInt, "##0.00")
             strSueInt = Replace(strSueInt, ".", "")
             strSueInt = StrDup(7 - Len(strSueInt), "0") & strSueInt
 
