@@ -271,7 +271,7 @@ Partial Public Class frmNom_ManParametros
         End If
         ' The time of day is dropped, and the date is stored as an eight-digit year, month, day
         ' string.
-        strFechaG = Format(dtpFecSalMin.Value.Date, "yyyyMMdd").ToString
+        strFechaG = Format(dtpFecSalMin.Value.Date, "yyyyMMdd")
         mdecFacDiaMes = txtFacDiaMes.Text
         modCveBan = txtBan.Text.Trim
         modTipPol = txtTp.Text
