@@ -49,14 +49,14 @@ Partial Public Class frmNom_ManParametros
                     ' Amounts are compared with the values held before editing and logged with
                     ' their new value. For example, 1234.5 is written as "1,234.50" and a
                     ' percentage of 12.34 as "12.3".
-                    If decPtuImpAnt <> modDecPtuImp Then strMsg = strMsg + ", PtuImp:" + Format$(CDec(modDecPtuImp), "#,##0.00").ToString
-                    If decPorcDiaAnt <> modDecPorcDia Then strMsg = strMsg + ", PtuDia%:" + Format$(CDec(modDecPorcDia), "##0.0").ToString
-                    If decPtuPorcImpAnt <> modDecPorcImp Then strMsg = strMsg + ", PtuIng%:" + Format$(CDec(modDecPorcImp), "##0.0").ToString
-                    If decPtuTopAnt <> modDecPtuTop Then strMsg = strMsg + ", PtuTop:" + Format$(CDec(modDecPtuTop), "#,##0.00").ToString
-                    If decPtuPorTopAnt <> modDecPtuPorTop Then strMsg = strMsg + ", PtuTop%:" + Format$(CDec(modDecPtuPorTop), "##0.0").ToString
-                    If decPtuDiasPant <> modDecDiasPptu Then strMsg = strMsg + ", DiasMin:" + Format$(CDec(modDecDiasPptu), "##0").ToString
-                    If decPtuDiasCant <> modDecDiasCPtu Then strMsg = strMsg + ", DiasCom:" + Format$(CDec(modDecDiasCPtu), "##0").ToString
-                    If decModSalAnt <> mDecModSal Then strMsg = strMsg + ", ModSal:" + Format$(CDec(mDecModSal), "##0.00").ToString
+                    If decPtuImpAnt <> modDecPtuImp Then strMsg = strMsg + ", PtuImp:" + Format$(modDecPtuImp, "#,##0.00")
+                    If decPorcDiaAnt <> modDecPorcDia Then strMsg = strMsg + ", PtuDia%:" + Format$(modDecPorcDia, "##0.0")
+                    If decPtuPorcImpAnt <> modDecPorcImp Then strMsg = strMsg + ", PtuIng%:" + Format$(modDecPorcImp, "##0.0")
+                    If decPtuTopAnt <> modDecPtuTop Then strMsg = strMsg + ", PtuTop:" + Format$(modDecPtuTop, "#,##0.00")
+                    If decPtuPorTopAnt <> modDecPtuPorTop Then strMsg = strMsg + ", PtuTop%:" + Format$(modDecPtuPorTop, "##0.0")
+                    If decPtuDiasPant <> modDecDiasPptu Then strMsg = strMsg + ", DiasMin:" + Format$(modDecDiasPptu, "##0")
+                    If decPtuDiasCant <> modDecDiasCPtu Then strMsg = strMsg + ", DiasCom:" + Format$(modDecDiasCPtu, "##0")
+                    If decModSalAnt <> mDecModSal Then strMsg = strMsg + ", ModSal:" + Format$(mDecModSal, "##0.00")
                     strTipo = "M"
                     strActividad = "Modificación: Parámetros " + strMsg
                     ' The log text is cut to its first 200 characters. The length test uses the
