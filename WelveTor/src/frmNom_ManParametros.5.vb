@@ -3,11 +3,11 @@ Partial Public Class frmNom_ManParametros
     Private Sub frmNom_ManParametros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This reads the architecture of the running process. When it is AMD64 the programs folder
         ' comes from the x86 Program Files variable, otherwise from the plain one.
-        strPF = CType(Environment.GetEnvironmentVariable("processor_architecture"), String)
+        strPF = Environment.GetEnvironmentVariable("processor_architecture")
         If strPF = "AMD64" Then
-            strPF = CType(Environment.GetEnvironmentVariable("programfiles(x86)"), String)
+            strPF = Environment.GetEnvironmentVariable("programfiles(x86)")
         Else
-            strPF = CType(Environment.GetEnvironmentVariable("programfiles"), String)
+            strPF = Environment.GetEnvironmentVariable("programfiles")
         End If
         strProgFile = strPF
         claExhibeLogo.clase_ExhibeLogo()
