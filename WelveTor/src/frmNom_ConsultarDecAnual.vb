@@ -948,32 +948,32 @@ Public Class frmNom_ConsultarDecAnual
                     ' strSin and 55 decIsptFav. GetString throws on NULL, and each Catch stores an
                     ' empty string instead.
                     Try
-                        strRfc = CStr(darEmp.GetString(1).Trim)
+                        strRfc = darEmp.GetString(1).Trim
                     Catch ex As Exception
                         strRfc = ""
                     End Try
                     Try
-                        strCur = CStr(darEmp.GetString(16).Trim)
+                        strCur = darEmp.GetString(16).Trim
                     Catch ex As Exception
                         strCur = ""
                     End Try
                     Try
-                        strPat = CStr(darEmp.GetString(4).Trim)
+                        strPat = darEmp.GetString(4).Trim
                     Catch ex As Exception
                         strPat = ""
                     End Try
                     Try
-                        strMat = CStr(darEmp.GetString(5).Trim)
+                        strMat = darEmp.GetString(5).Trim
                     Catch ex As Exception
                         strMat = ""
                     End Try
                     Try
-                        strNom = CStr(darEmp.GetString(3).Trim)
+                        strNom = darEmp.GetString(3).Trim
                     Catch ex As Exception
                         strNom = ""
                     End Try
                     Try
-                        strSin = CStr(darEmp.GetString(23).Trim)
+                        strSin = darEmp.GetString(23).Trim
                     Catch ex As Exception
                         strSin = "0"
                     End Try
@@ -1020,12 +1020,12 @@ Public Class frmNom_ConsultarDecAnual
             If darCiu.HasRows Then
                 If darCiu.Read Then
                     Try
-                        strNomCiu = CStr(darCiu.GetString(1).Trim)
+                        strNomCiu = darCiu.GetString(1).Trim
                     Catch ex As Exception
                         strNomCiu = ""
                     End Try
                     Try
-                        strNomEdo = CStr(darCiu.GetString(2).Trim)
+                        strNomEdo = darCiu.GetString(2).Trim
                     Catch ex As Exception
                         strNomEdo = ""
                     End Try
