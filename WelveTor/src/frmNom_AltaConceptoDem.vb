@@ -968,7 +968,7 @@ Partial Public Class frmNom_AltaConceptoDem
                 dr.BeginEdit()
                 dr("aCve") = strConcepto                           'Asignar clave de concepto
                 dr("aPos") = strRen
-                dr("aCid") = CStr(strConcepto + strRen)
+                dr("aCid") = strConcepto + strRen
                 dr("aDes") = strDesc            'Asigna dato obtenido
                 dr("aUni") = strUni             'Asigna dato obtenido
                 dr("aDuni") = strDuni           'Asigna descripción de dato 
@@ -1047,7 +1047,7 @@ Partial Public Class frmNom_AltaConceptoDem
         'Proceso de grabación de datos en la tabla 
         'de acuerdo al tipo de alta/actualización SQL
         '*********************************************
-        strClaveTab = CStr(strConcepto + txtRen.Text)  '05/08
+        strClaveTab = strConcepto + txtRen.Text  '05/08
         'Grabar Renglones del cuerpo de la tabla
         Try
             cnnBDNomCdx.ConnectionString = modstrcnnBDNom
