@@ -354,9 +354,7 @@ Public Class frmNom_ConsultarIncapacidades
         If strValor.Trim = "" Then
             Return "NULL"
         Else
-            Dim strTmp As String
-            strTmp = Replace(strValor, "'", "''")
-            Return "'" & strTmp.Trim & "'"
+            Return "'" & Replace(strValor, "'", "''").Trim & "'"
         End If
     End Function
 End Class
