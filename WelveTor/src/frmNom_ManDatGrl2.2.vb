@@ -54,13 +54,10 @@ Partial Public Class frmNom_ManDatGrl2
     End Sub
 
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
-        Dim ind As Integer
-
         'Se obtiene el indice del boton
-        ind = Me.tbaPrincipal.Buttons.IndexOf(e.Button)
         ' Buttons are told apart by their position in the toolbar, so reordering the buttons
         ' changes which case runs.
-        Select Case ind
+        Select Case Me.tbaPrincipal.Buttons.IndexOf(e.Button)
 
             Case 2
                 Try
