@@ -64,7 +64,7 @@ Partial Public Class ClaActBDNom
     ''' <summary>
     ''' VB bounds are inclusive, so 92 gives 93 slots, 0 to 92, matching intMaxBan.
     ''' </summary>
-    Private strCveBS(92), strdesBS(92) As String
+    Private strCveBS(92), strDesBS(92) As String
     Private intMaxBan As Integer = 92
     Private strCvePerS(28), strDesPerS(28) As String
     Private intMaxPer As Integer = 28
