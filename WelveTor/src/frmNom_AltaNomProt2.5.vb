@@ -7,7 +7,7 @@ Imports ClaseLogo
 
 Partial Public Class frmNom_AltaNomProt2
 
-    Private Sub frmCom_Compras_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaNomProt2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         clase_ExhibeLogo()
         PicLogo.Image = clase_imgLogo
         modClaveIns = ""
@@ -28,7 +28,7 @@ Partial Public Class frmNom_AltaNomProt2
         txtCve.Focus()
     End Sub
 
-    Private Sub frmCom_Compras_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmNom_AltaNomProt2_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 
     End Sub
 
