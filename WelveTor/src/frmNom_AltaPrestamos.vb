@@ -115,7 +115,7 @@ Public Class frmNom_AltaPrestamos
     ''' bLoad stays True while Inicializar_camposTxt clears txtEmp and txtCve. This keeps their
     ''' TextChanged handlers from running lookups on the designer's sample text.
     ''' </summary>
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaPrestamos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveDep = ""
@@ -128,7 +128,7 @@ Public Class frmNom_AltaPrestamos
         txtEmp.Enabled = True
         txtEmp.Focus()
     End Sub
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaPrestamos_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Dispose_Imagen()
     End Sub
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
