@@ -37,7 +37,7 @@ Public Class frmNom_AltaPuestos
     Dim claRegSeg As New claseRegistraSeguridad
 
 #Region "Diseño"
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_AltaPuestos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '-----------------------------------------------------------------------------------------
         '   Evento        : Load
         '-----------------------------------------------------------------------------------------
@@ -53,7 +53,7 @@ Public Class frmNom_AltaPuestos
         txtCve.Focus()
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_AltaPuestos_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Inicializar_camposTxt()
         txtCve.Focus()
     End Sub
