@@ -74,7 +74,7 @@ Partial Public Class frmNom_ConceptosEsp
     ''' Failing to load the logo is ignored so the form still opens. Msg_Error must run before any
     ''' validation that reads MsgErr.
     ''' </summary>
-    Private Sub frmAnv_ManAltaSalones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConceptosEsp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             PicLogo.Image = System.Drawing.Image.FromFile(modPathImag & "\sierra1x.png")
         Catch ex As Exception
@@ -91,7 +91,7 @@ Partial Public Class frmNom_ConceptosEsp
 
     End Sub
 
-    Private Sub frmCnr_AltaSalones_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_ConceptosEsp_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Inicializar_camposTxt()
         ActivarInactivar_controles(False)
         txtClave.Enabled = False
