@@ -54,7 +54,7 @@ Public Class frmNom_ConsultarFolios
 
     Dim intI As Integer
 
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarFolios_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '' Inhibe control de logo y muestra logo de la empresa
         claExhibeLogo.clase_ExhibeLogo()
