@@ -139,7 +139,7 @@ Public Class frmNom_ConsultarPrest
     Dim strFilNombre As String
     Dim claRegSeg As New claseRegistraSeguridad
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarPrest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Carga la imagen del logotipo
         claExhibeLogo.clase_ExhibeLogo()
@@ -167,7 +167,7 @@ Public Class frmNom_ConsultarPrest
 
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmNom_ConsultarPrest_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
     End Sub
 
