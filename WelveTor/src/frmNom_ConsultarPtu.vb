@@ -324,7 +324,7 @@ Partial Public Class frmNom_ConsultarPtu
     ''' Order matters. Filters are cleared with bLoad set, Exhibe_grid fills davEmp, carga_Vista
     ''' needs that data, and Procesa_grid applies the filter last.
     ''' </summary>
-    Private Sub frmCnt_ConsultaGpo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ConsultarPtu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         ' mnuConDep_Click reads modClaveDep after its dialog closes. Clearing it here stops an old
