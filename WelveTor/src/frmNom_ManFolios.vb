@@ -79,7 +79,7 @@ Partial Public Class frmNom_ManFolios
     Private proProc As New System.Diagnostics.Process
 #End Region
 
-    Private Sub frmNom_ManParametros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ManFolios_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' This variable gives the architecture of the running process. A 32-bit process on 64-bit
         ' Windows gets x86 and takes the Else branch, where programfiles already points to the x86
