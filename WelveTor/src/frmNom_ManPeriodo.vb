@@ -35,7 +35,7 @@ Partial Public Class frmNom_ManPeriodo
     ''' Months must be loaded before the settings are read, because reading them fills the labels
     ''' from strMes.
     ''' </summary>
-    Private Sub frmCom_ManPeriodo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_ManPeriodo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
