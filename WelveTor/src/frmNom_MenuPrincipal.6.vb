@@ -8,7 +8,7 @@ Partial Public Class frmNom_MenuPrincipal
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub frmCom_MenuPrincipal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNom_MenuPrincipal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim lngNumProc As Long
         Dim strNomProc As String
@@ -449,7 +449,7 @@ Partial Public Class frmNom_MenuPrincipal
 
     End Sub
 
-    Private Sub frmCom_MenuPrincipal_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmNom_MenuPrincipal_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         If modAccesoAutorizado = True Then
             'escribe a bitacora
             strTipo = "S"
