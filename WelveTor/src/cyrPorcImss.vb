@@ -475,11 +475,9 @@ Public Class CachedcyrPorcImss
         'by default, the ReportSource object will compute the cache key, 
         'but you can customize it by returning the string to use as a 
         'cache key prefix
-        Dim key As String
         ' Always Nothing, and request is never read, so the cache key is left entirely to the
         ' default computation described above.
-        key = Nothing
-        Return key
+        Return Nothing
     End Function
 
 End Class
