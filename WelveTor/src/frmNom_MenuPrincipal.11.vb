@@ -295,7 +295,7 @@ Partial Public Class frmNom_MenuPrincipal
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCatSat.Dispose()
             dapCatSat.Dispose()
@@ -402,7 +402,7 @@ Partial Public Class frmNom_MenuPrincipal
                 davEmp = dasEmp.Tables("tabEmp").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -428,7 +428,7 @@ Partial Public Class frmNom_MenuPrincipal
                     Catch ex As Exception
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             cnnBDNomEmp.Close()

@@ -57,7 +57,7 @@ Partial Public Class frmNom_MenuPrincipal
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -149,7 +149,7 @@ Partial Public Class frmNom_MenuPrincipal
         Try
             Print(1, strLinea)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         PrintLine(1)
     End Sub

@@ -213,7 +213,7 @@ Partial Public Class frmNom_MenuPrincipal
             strActividad = "Reporte: Reportes personalizados."
             Registra_seguridad()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
         Cursor.Current = Cursors.Default
     End Sub

@@ -491,7 +491,7 @@ Partial Public Class frmNom_MenuPrincipal
                 Try
                     Process.Start(strPathCalc)
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 8
                 Grabar_IntSel()
@@ -505,7 +505,7 @@ Partial Public Class frmNom_MenuPrincipal
                     proProc.Close()
 
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString & vbCr & "Aplicación no instalada ", "Status", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show(ex.Message & vbCr & "Aplicación no instalada ", "Status", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End Try
 
             Case 10

@@ -439,7 +439,7 @@ Partial Public Class frmNom_MenuPrincipal
 				intOpc = 0
 			End If
 		Catch ex As Exception
-			MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		Finally
 			cmdDatos.Dispose()
 			darTemp.Close()

@@ -768,7 +768,7 @@ Partial Public Class frmNom_MenuPrincipal
             ' Reached by failures outside the per-column Try blocks, such as Open, ExecuteReader,
             ' Leer_Ciudad, Leer_Banco or a bad combo index. Settings assigned before the failure
             ' keep their new values, and later ones keep their old values.
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Runs on both success and failure, so the connection is closed and released on every
             ' call.

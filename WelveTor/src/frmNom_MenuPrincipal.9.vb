@@ -40,7 +40,7 @@ Partial Public Class frmNom_MenuPrincipal
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()
@@ -538,7 +538,7 @@ Partial Public Class frmNom_MenuPrincipal
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiudades.Dispose()
             dapCiudades.Dispose()
