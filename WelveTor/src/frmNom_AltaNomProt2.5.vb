@@ -144,7 +144,7 @@ Partial Public Class frmNom_AltaNomProt2
                 Catch expError As Exception
                     ' Any error stops the loop where it is. Employees already registered stay in
                     ' the grid, and the buttons are still refreshed below.
-                    MessageBox.Show(expError.Message.ToString)
+                    MessageBox.Show(expError.Message)
                 End Try
                 Botones_ImprimeModifica()
         End Select

@@ -276,7 +276,7 @@ Partial Public Class frmNom_AltaNomProt2
 
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -314,7 +314,7 @@ Partial Public Class frmNom_AltaNomProt2
 
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             cnnBDNom.Close()
@@ -380,7 +380,7 @@ Partial Public Class frmNom_AltaNomProt2
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -419,7 +419,7 @@ Partial Public Class frmNom_AltaNomProt2
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -470,7 +470,7 @@ Partial Public Class frmNom_AltaNomProt2
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -512,7 +512,7 @@ Partial Public Class frmNom_AltaNomProt2
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()

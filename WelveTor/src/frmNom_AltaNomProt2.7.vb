@@ -65,7 +65,7 @@ Partial Public Class frmNom_AltaNomProt2
                 aDRV.EndEdit()
             Catch ex As Exception
                 ' Capturamos el mensaje de error
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Else
             Try
@@ -99,7 +99,7 @@ Partial Public Class frmNom_AltaNomProt2
                 davCdx(grdCdx.CurrentRowIndex).Item("aCan9") = 0
             Catch ex As Exception
                 ' Capturamos el mensaje de error
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
 
@@ -232,7 +232,7 @@ Partial Public Class frmNom_AltaNomProt2
 
         Catch ex As Exception
             ' Capturamos el mensaje de error
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             ' Liberamos el objeto
             dapCdx.Dispose()
@@ -331,7 +331,7 @@ Partial Public Class frmNom_AltaNomProt2
             'Alimenta al grid
             grdCdx.DataSource = davCdx
         Catch excError As Exception
-            MessageBox.Show(excError.Message.ToString)
+            MessageBox.Show(excError.Message)
         Finally
             ' Liberamos el objeto
             dapCdx.Dispose()
@@ -373,7 +373,7 @@ Partial Public Class frmNom_AltaNomProt2
             'Alimenta al grid
             grdEmp.DataSource = davEmp
         Catch excError As Exception
-            MessageBox.Show(excError.Message.ToString)
+            MessageBox.Show(excError.Message)
         Finally
             ' Liberamos el objeto
             dapEmp.Dispose()
@@ -656,7 +656,7 @@ Partial Public Class frmNom_AltaNomProt2
 
         Catch ex As Exception
             ' Capturamos el mensaje de error
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             ' Liberamos el objeto
             cmdEmp.Dispose()
