@@ -578,7 +578,7 @@ Public Class frmNom_AltaPrestamos
                 Grabar_Cdx()
                 Beep()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapDep.Dispose()
             End Try
@@ -605,7 +605,7 @@ Public Class frmNom_AltaPrestamos
                 Grabar_Cdx()
                 Beep()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapDep.Dispose()
             End Try
@@ -629,7 +629,7 @@ Public Class frmNom_AltaPrestamos
                 strDatos = strCdx
                 Actualiza_datos()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapCdx.Dispose()
             End Try
@@ -644,7 +644,7 @@ Public Class frmNom_AltaPrestamos
                 strDatos = strCdx
                 Actualiza_datos()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapCdx.Dispose()
             End Try
@@ -723,7 +723,7 @@ Public Class frmNom_AltaPrestamos
             cmdFolio = New SqlClient.SqlCommand(strIncFolio, cnnBDCntfolio)
             intFolio = cmdFolio.ExecuteScalar
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFolio.Dispose()
             cnnBDCntfolio.Close()
@@ -765,7 +765,7 @@ Public Class frmNom_AltaPrestamos
                 Registra_seguridad()
                 Beep()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             Finally
                 dapDep.Dispose()
             End Try
@@ -788,7 +788,7 @@ Public Class frmNom_AltaPrestamos
                 bolExisteDep = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -892,7 +892,7 @@ Public Class frmNom_AltaPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -951,7 +951,7 @@ Public Class frmNom_AltaPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -987,7 +987,7 @@ Public Class frmNom_AltaPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -1034,7 +1034,7 @@ Public Class frmNom_AltaPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -1070,7 +1070,7 @@ Public Class frmNom_AltaPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
@@ -1095,7 +1095,7 @@ Public Class frmNom_AltaPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCxc.Dispose()
             dapCxc.Dispose()
@@ -1175,7 +1175,7 @@ Public Class frmNom_AltaPrestamos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCxc.Dispose()
             dapCxc.Dispose()
@@ -1195,7 +1195,7 @@ Public Class frmNom_AltaPrestamos
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
