@@ -317,7 +317,7 @@ Public Class frmNom_AltaPuestos
                 End If
             End If
         Catch errExistePue As Exception
-            MessageBox.Show(errExistePue.Message.ToString)
+            MessageBox.Show(errExistePue.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -376,7 +376,7 @@ Public Class frmNom_AltaPuestos
                 Beep()
             End If
         Catch errManto As Exception
-            MessageBox.Show(errManto.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(errManto.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPue.Dispose()
         End Try
@@ -410,7 +410,7 @@ Public Class frmNom_AltaPuestos
                 If Not bolError Then Registra_seguridad()
                 Beep()
             Catch errMant As Exception
-                MessageBox.Show(errMant.Message.ToString)
+                MessageBox.Show(errMant.Message)
             Finally
                 dapPue.Dispose()
             End Try
@@ -432,7 +432,7 @@ Public Class frmNom_AltaPuestos
                 bolExistePue = True
             End If
         Catch errExistePue As Exception
-            MessageBox.Show(errExistePue.Message.ToString)
+            MessageBox.Show(errExistePue.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -457,7 +457,7 @@ Public Class frmNom_AltaPuestos
             cmdDatos.ExecuteNonQuery()
         Catch errManto As Exception
             bolError = True
-            MessageBox.Show(errManto.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(errManto.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
