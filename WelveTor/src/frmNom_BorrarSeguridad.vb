@@ -56,7 +56,7 @@ Partial Public Class frmNom_BorrarSeguridad
             lblReg.Text = CStr(cmdSeg.ExecuteScalar())
         Catch ex As Exception
             lblReg.Text = "0"
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         Finally
             cmdSeg.Dispose()
             cnnBDNom.Close()
