@@ -351,7 +351,7 @@ Partial Public Class frmNom_ConceptosEsp
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             dapCdx.Dispose()
@@ -430,7 +430,7 @@ Partial Public Class frmNom_ConceptosEsp
                     Call Registra_seguridad()
                 End If
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapCdx.Dispose()
                 Beep()
@@ -453,7 +453,7 @@ Partial Public Class frmNom_ConceptosEsp
                 strActividad = "Alta concepto especial " & txtClave.Text.Trim & " " & txtDes.Text.Trim
                 Call Registra_seguridad()
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapCdx.Dispose()
                 Beep()
@@ -532,7 +532,7 @@ Partial Public Class frmNom_ConceptosEsp
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCdx.Dispose()
             dapCdx.Dispose()
@@ -564,7 +564,7 @@ Partial Public Class frmNom_ConceptosEsp
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCdx.Dispose()
             dapCdx.Dispose()
@@ -771,7 +771,7 @@ Partial Public Class frmNom_ConceptosEsp
             grdCdx2.DataSource = davCdx2
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
 
         Finally
             dapCdx2.Dispose()
