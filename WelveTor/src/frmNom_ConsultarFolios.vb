@@ -132,7 +132,7 @@ Public Class frmNom_ConsultarFolios
                     ' printing throws, the catch skips the log.
                     Registra_seguridad()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
 
@@ -159,7 +159,7 @@ Public Class frmNom_ConsultarFolios
                     strActividad = "Reporte: Todas las Nóminas Prototipo " + strMsg
                     Registra_seguridad()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
 
@@ -208,7 +208,7 @@ Public Class frmNom_ConsultarFolios
             modSta = 1
             Me.Close()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -254,7 +254,7 @@ Public Class frmNom_ConsultarFolios
                     End Try
 
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
 
@@ -351,7 +351,7 @@ Public Class frmNom_ConsultarFolios
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapGpo.Dispose()
             dasGpo.Dispose()
@@ -384,7 +384,7 @@ Public Class frmNom_ConsultarFolios
             davCdx = dasCdx.Tables("tblCdx").DefaultView
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
@@ -418,7 +418,7 @@ Public Class frmNom_ConsultarFolios
                     End Try
 
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
 
@@ -460,7 +460,7 @@ Public Class frmNom_ConsultarFolios
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
