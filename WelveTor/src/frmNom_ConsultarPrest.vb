@@ -189,7 +189,7 @@ Public Class frmNom_ConsultarPrest
                     Asigna_campos()
                     Me.Close()
                 Catch Ex As Exception
-                    MessageBox.Show(Ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(Ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 6 ' Imprimir
@@ -847,7 +847,7 @@ Public Class frmNom_ConsultarPrest
 
         Catch Ex As Exception
 
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
 
         Finally
 
@@ -911,7 +911,7 @@ Public Class frmNom_ConsultarPrest
 
         Catch Ex As Exception
 
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
 
         Finally
 
@@ -958,7 +958,7 @@ Public Class frmNom_ConsultarPrest
 
         Catch Ex As Exception
 
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
 
         Finally
 
@@ -999,7 +999,7 @@ Public Class frmNom_ConsultarPrest
 
         Catch Ex As Exception
 
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
 
         Finally
 
@@ -1041,7 +1041,7 @@ Public Class frmNom_ConsultarPrest
 
         Catch Ex As Exception
 
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
 
         Finally
 
@@ -1082,7 +1082,7 @@ Public Class frmNom_ConsultarPrest
 
         Catch Ex As Exception
 
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
 
         Finally
 
@@ -1212,7 +1212,7 @@ Public Class frmNom_ConsultarPrest
 
         Catch Ex As Exception
 
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
 
         Finally
 
@@ -1236,7 +1236,7 @@ Public Class frmNom_ConsultarPrest
             cmdDatos.ExecuteNonQuery()
 
         Catch Ex As Exception
-            MessageBox.Show(Ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             cmdDatos.Dispose()
@@ -1257,7 +1257,7 @@ Public Class frmNom_ConsultarPrest
             intFolio = cmdFolio.ExecuteScalar()
 
         Catch Ex As Exception
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
         Finally
             cmdFolio.Dispose()
             cnnBDCntfolio.Close()
@@ -1303,7 +1303,7 @@ Public Class frmNom_ConsultarPrest
 
         Catch Ex As Exception
 
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
 
         Finally
 
@@ -1346,7 +1346,7 @@ Public Class frmNom_ConsultarPrest
 
         Catch Ex As Exception
 
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
 
         Finally
 
