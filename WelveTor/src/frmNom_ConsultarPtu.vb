@@ -830,7 +830,7 @@ Partial Public Class frmNom_ConsultarPtu
                 davEmp(grdEmp.CurrentRowIndex)("aPtuTot") = decPtuNeto
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
                 ' An error on one row is shown and skipped. The jump lands on the step that
                 ' advances the grid row, so the loop stays in step with intEmp.
                 GoTo Sig
@@ -1036,7 +1036,7 @@ Sig:        grdEmp.UnSelect(grdEmp.CurrentRowIndex())
                 davTab = dasTab.Tables("tblTab").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapTab.Dispose()
             dasTab.Dispose()
@@ -1079,7 +1079,7 @@ Sig:        grdEmp.UnSelect(grdEmp.CurrentRowIndex())
                 .EndEdit()
             End With
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -1103,7 +1103,7 @@ Sig:        grdEmp.UnSelect(grdEmp.CurrentRowIndex())
                 davNom = dasNom.Tables("tabNom").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
             dasNom.Dispose()
@@ -1130,7 +1130,7 @@ Sig:        grdEmp.UnSelect(grdEmp.CurrentRowIndex())
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         Finally
             dapIngr.Dispose()
@@ -1152,7 +1152,7 @@ Sig:        grdEmp.UnSelect(grdEmp.CurrentRowIndex())
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         Finally
             dapEgre.Dispose()
@@ -1220,7 +1220,7 @@ Sig:        grdEmp.UnSelect(grdEmp.CurrentRowIndex())
                     End Try
 
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString())
+                    MessageBox.Show(ex.Message)
                     GoTo Sig
                 End Try
 Sig:            ' Continua
@@ -1341,7 +1341,7 @@ Sig:            ' Continua
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             cmdEmp.Dispose()
@@ -1375,7 +1375,7 @@ Sig:            ' Continua
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             cmdCiu.Dispose()
@@ -1396,12 +1396,12 @@ Sig:            ' Continua
                     Leer_Con()
                     dr1("aDCon") = strDesCon.Trim
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString())
+                    MessageBox.Show(ex.Message)
                     GoTo SigCon
                 End Try
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString())
+                MessageBox.Show(ex.Message)
                 GoTo SigCon
             End Try
 SigCon:     ' Continua
@@ -1420,12 +1420,12 @@ SigCon:     ' Continua
                     Leer_Con()
                     dr1("aDCon") = strDesCon.Trim
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString())
+                    MessageBox.Show(ex.Message)
                     GoTo SigCon
                 End Try
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString())
+                MessageBox.Show(ex.Message)
                 GoTo SigCon
             End Try
 SigCon:     ' Continua
@@ -1455,7 +1455,7 @@ SigCon:     ' Continua
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             cmdCon.Dispose()
@@ -1489,7 +1489,7 @@ SigCon:     ' Continua
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             cmdDep.Dispose()
@@ -1518,7 +1518,7 @@ SigCon:     ' Continua
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             cmdCla.Dispose()
@@ -1555,7 +1555,7 @@ SigCon:     ' Continua
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             cmdPue.Dispose()
@@ -1585,7 +1585,7 @@ SigCon:     ' Continua
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             cmdGpo.Dispose()
@@ -1618,7 +1618,7 @@ SigCon:     ' Continua
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             cmdClaCon.Dispose()
@@ -1736,7 +1736,7 @@ SigCon:     ' Continua
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -1758,7 +1758,7 @@ SigCon:     ' Continua
                 davAcu = dasAcu.Tables("tblAcu").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         Finally
             dapAcu.Dispose()
