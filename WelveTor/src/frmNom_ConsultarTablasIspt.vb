@@ -206,7 +206,7 @@ Public Class frmNom_ConsultarTablasIspt
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -232,7 +232,7 @@ Public Class frmNom_ConsultarTablasIspt
             davCdx = dasCdx.Tables("tblCdx").DefaultView
             grdCdx.DataSource = davCdx
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
