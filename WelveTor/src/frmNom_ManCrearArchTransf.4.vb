@@ -80,10 +80,10 @@ Partial Public Class frmNom_ManCrearArchTransf
                     End If
                     dr1("aImp") = decTotal
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next
 
@@ -125,7 +125,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 davPag = dasPag.Tables("tabPag").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPag.Dispose()
             dasPag.Dispose()
@@ -158,7 +158,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdIngEgr.Dispose()
             dapIngEgr.Dispose()
@@ -281,10 +281,10 @@ Partial Public Class frmNom_ManCrearArchTransf
                         End Try
                         dr1("aNomc") = strNomCom.Trim
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             cnnBDNom.Close()
@@ -388,7 +388,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -418,7 +418,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -445,7 +445,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -470,7 +470,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -502,7 +502,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -536,7 +536,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdNom.Dispose()
             dapNom.Dispose()
@@ -578,7 +578,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()

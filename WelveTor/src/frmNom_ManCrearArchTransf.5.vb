@@ -194,13 +194,13 @@ Partial Public Class frmNom_ManCrearArchTransf
                         modVecAud = darCnt.GetString(2)
                         bolExisteRegistro = True
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 End If
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
@@ -297,7 +297,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdBan.Dispose()
             dapBan.Dispose()

@@ -83,7 +83,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 ' is only shown, and the file keeps going.
                 Print(1, strLinea)
             Catch ex4
-                MessageBox.Show(ex4.Message.ToString)
+                MessageBox.Show(ex4.Message)
             End Try
             PrintLine(1)
             cnnBDNom.ConnectionString = modstrcnnBDNom
@@ -165,7 +165,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             Try
                 Print(1, strLinea)
             Catch ex11
-                MessageBox.Show(ex11.Message.ToString)
+                MessageBox.Show(ex11.Message)
             End Try
             PrintLine(1)
             ' The view's count only bounds the loop. Rows are read by position straight from table
@@ -249,14 +249,14 @@ Partial Public Class frmNom_ManCrearArchTransf
                         Try
                             Print(1, strLinea)
                         Catch ex18
-                            MessageBox.Show(ex18.Message.ToString)
+                            MessageBox.Show(ex18.Message)
                         End Try
                         PrintLine(1)
                     Catch
                     End Try
                     End If
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             ' The count covers every row in the view but those skipped for lacking an account,
@@ -277,7 +277,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             Try
                 Print(1, strLinea)
             Catch ex19
-                MessageBox.Show(ex19.Message.ToString)
+                MessageBox.Show(ex19.Message)
             End Try
             PrintLine(1)
             Finally

@@ -75,7 +75,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             Try
                 Print(1, strLinea)
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             ' Print writes no line end. PrintLine with no output list ends the record, even when
             ' Print failed.
@@ -177,7 +177,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             Try
                 Print(1, strLinea)
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             PrintLine(1)
 
@@ -312,7 +312,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                         Try
                             Print(1, strLinea)
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                         PrintLine(1)
                     Catch ex As Exception
@@ -321,7 +321,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 Catch ex As Exception
                     ' An error on one employee shows its message, and the loop goes on with the
                     ' next one.
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
 
@@ -350,7 +350,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             Try
                 Print(1, strLinea)
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             PrintLine(1)
 
@@ -462,14 +462,14 @@ Partial Public Class frmNom_ManCrearArchTransf
                             Try
                                 Print(1, strLinea)
                             Catch ex As Exception
-                                MessageBox.Show(ex.Message.ToString)
+                                MessageBox.Show(ex.Message)
                             End Try
                             PrintLine(1)
                         Catch ex As Exception
                         End Try
                     End If
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
 

@@ -144,7 +144,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 Print(1, strLinea)
             Catch e As Exception
 
-                MessageBox.Show(e.Message.ToString)
+                MessageBox.Show(e.Message)
 
             End Try
             ' Print writes no line end, so PrintLine is what closes each record.
@@ -200,7 +200,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                                 Print(1, strLinea)
                             Catch e As Exception
 
-                                MessageBox.Show(e.Message.ToString)
+                                MessageBox.Show(e.Message)
 
                             End Try
                             PrintLine(1)
@@ -212,7 +212,7 @@ Partial Public Class frmNom_ManCrearArchTransf
 
                 Catch e As Exception
 
-                    MessageBox.Show(e.Message.ToString)
+                    MessageBox.Show(e.Message)
 
                 End Try
             Next
@@ -316,7 +316,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 Print(1, strLinea)
             Catch e As Exception
 
-                MessageBox.Show(e.Message.ToString)
+                MessageBox.Show(e.Message)
 
             End Try
             PrintLine(1)
@@ -374,7 +374,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                                 Print(1, strLinea)
                             Catch e As Exception
 
-                                MessageBox.Show(e.Message.ToString)
+                                MessageBox.Show(e.Message)
 
                             End Try
                             PrintLine(1)
@@ -385,7 +385,7 @@ Partial Public Class frmNom_ManCrearArchTransf
 
                 Catch e As Exception
 
-                    MessageBox.Show(e.Message.ToString)
+                    MessageBox.Show(e.Message)
 
                 End Try
             Next
