@@ -157,7 +157,7 @@ Partial Public Class frmNom_ManFolios
             End If
             Exit Sub
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         Finally
             cnnBDNom.Close()
@@ -220,7 +220,7 @@ Partial Public Class frmNom_ManFolios
                 Actualiza_datos()
                 Beep()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Throw
             End Try
         Finally
