@@ -149,7 +149,7 @@ Partial Public Class frmNom_ManPeriodo
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK,
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK,
                   MessageBoxIcon.Stop)
         Finally
             cmdNom.Dispose()
@@ -225,7 +225,7 @@ Partial Public Class frmNom_ManPeriodo
             modMesOpe = StrDup(2 - Len(modMesOpe.Trim), "0") & modMesOpe.Trim
             Beep()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Stop)
             Throw
         Finally
             dapNom.Dispose()
