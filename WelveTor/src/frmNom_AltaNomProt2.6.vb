@@ -190,7 +190,7 @@ Partial Public Class frmNom_AltaNomProt2
                 End If
                 ' Format "#0.00" prints two decimals without group separators, e.g. 1500.5 shows
                 ' as 1500.50.
-                MessageBox.Show("Reemplazo " + Me.nudCon.Value.ToString + ",  " + Me.txtConX.Text.Trim + ",  " + Format(CDec(Me.txtCanX.Text), "#0.00").ToString + ",  APLICADO...", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("Reemplazo " + Me.nudCon.Value.ToString + ",  " + Me.txtConX.Text.Trim + ",  " + Format(CDec(Me.txtCanX.Text), "#0.00") + ",  APLICADO...", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Me.lblConcepto.Text = ""
                 Me.lblUni.Text = ""
                 Me.txtConX.Text = ""
