@@ -183,7 +183,7 @@ Public Class frmNom_AltaPrestamos
                     ' or below goes on to Proceso_borrar.
                     If decSal > 0 Then
                         MessageBox.Show("No se permite la baja de este préstamo" & Chr(13) & lblFol1.Text & lblFol2.Text & "  " & lblDesc.Text.Trim & Chr(13) & "Importe: " & txtImp.Text.Trim & "  Pago: " & txtPag.Text.Trim & "  Fecha: " & dtpFec.Value.Date.ToShortDateString & Chr(13) & txtEmp.Text & " " & lblEmp.Text.Trim & Chr(13) & _
-                        "Tiene saldo de " & Format(decSal, "#,##0.00").ToString & " por pagar.", "Baja no autorizada...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        "Tiene saldo de " & Format(decSal, "#,##0.00") & " por pagar.", "Baja no autorizada...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Else
                         Try
                             Proceso_borrar()
@@ -557,7 +557,7 @@ Public Class frmNom_AltaPrestamos
             End If
             'Alta del prestamo
             Try
-                strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString()
+                strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
                 ' VALUES is positional and must follow the NomCxc column order. Leer_Cxc2 reads
                 ' the same row by ordinal: 4 importe, 5 pago, 6 fecha, 8 tipo, 9 concepto, 10
                 ' descripción, 11 pago fijo. The date goes in as yyyyMMdd text.
@@ -572,7 +572,7 @@ Public Class frmNom_AltaPrestamos
                 Actualiza_datos()
                 ' The activity texts pair A with alta, M with modificación and B with baja.
                 strTipo = "A"
-                strActividad = "Alta: Prestamo, " & strCveFol & ", " & txtEmp.Text & ", " & lblEmp.Text.Trim & ", " & Format(decImp, "#,##0.00").ToString & ", " & Format(decPag, "#,##0.00").ToString
+                strActividad = "Alta: Prestamo, " & strCveFol & ", " & txtEmp.Text & ", " & lblEmp.Text.Trim & ", " & Format(decImp, "#,##0.00") & ", " & Format(decPag, "#,##0.00")
                 Registra_seguridad()
                 'Graba el cdx
                 Grabar_Cdx()
@@ -592,14 +592,14 @@ Public Class frmNom_AltaPrestamos
                 Me.ErrorProv.SetError(lblFol1, "")
             End If
             Try
-                strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString()
+                strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
                 strDep = "UPDATE NomCxc SET  NomCxc_Imp = " & PreparaStr(decImp) & " ,NomCxc_Pag = " & PreparaStr(decPag) & " ,NomCxc_Fec = " & PreparaStr(strFechaG) & " ,NomCxc_Des = " & PreparaStr(txtDesc.Text.Trim) & " ,NomCxc_StaFij = " & PreparaStr(strStaFij) & _
                 " WHERE NomCxc_Cve = " & PreparaStr(modClaveNom)
                 dapDep.InsertCommand = New SqlClient.SqlCommand(strDep, cnnBDNom)
                 strDatos = strDep
                 Actualiza_datos()
                 strTipo = "M"
-                strActividad = "Modificación: Prestamo, " & strCveFol & ", " & txtEmp.Text & ", " & lblEmp.Text.Trim & ", " & Format(decImp, "#,##0.00").ToString & ", " & Format(decPag, "#,##0.00").ToString
+                strActividad = "Modificación: Prestamo, " & strCveFol & ", " & txtEmp.Text & ", " & lblEmp.Text.Trim & ", " & Format(decImp, "#,##0.00") & ", " & Format(decPag, "#,##0.00")
                 Registra_seguridad()
                 'Modifica cdx
                 Grabar_Cdx()
@@ -621,7 +621,7 @@ Public Class frmNom_AltaPrestamos
         strFolNom = ""
         If bolExistePre = False Then
             Try
-                strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString()
+                strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
                 strCdx = "INSERT INTO NomCdx VALUES (" & PreparaStr(strCveFol) & "," & PreparaStr(lblFol1.Text.Trim) & "," & PreparaStr(lblFol2.Text.Trim) & _
                 "," & PreparaStr(txtEmp.Text.Trim) & "," & PreparaStr("0") & "," & PreparaStr(decImp) & "," & PreparaStr(0) & "," & PreparaStr(strFechaG) & _
                 "," & PreparaStr(txtDesc.Text.Trim) & "," & PreparaStr(strFolNom) & ")"
@@ -637,7 +637,7 @@ Public Class frmNom_AltaPrestamos
             Try
                 ' The edit path writes only amount, date and description to the charge row. The
                 ' key and the employee stay as first inserted.
-                strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString()
+                strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
                 strCdx = "UPDATE NomCdx SET  NomCdx_Deb = " & PreparaStr(decImp) & " ,NomCdx_Fec = " & PreparaStr(strFechaG) & " ,NomCdx_Des = " & PreparaStr(txtDesc.Text.Trim) & _
                 " WHERE NomCdx_Cve = " & PreparaStr(modClaveNom) & " AND NomCdx_Nat = " & PreparaStr("0")
                 dapCdx.InsertCommand = New SqlClient.SqlCommand(strCdx, cnnBDNom)
