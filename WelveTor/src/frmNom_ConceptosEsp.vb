@@ -239,7 +239,7 @@ Partial Public Class frmNom_ConceptosEsp
             End If
             ' The "00.00" format keeps the text at 5 characters (8 becomes "08.00") so saving
             ' writes a whole slot.
-            txtH1.Text = Format(decH1, "00.00").ToString.Trim
+            txtH1.Text = Format(decH1, "00.00").Trim
             'H2-1
 
             Try
@@ -250,7 +250,7 @@ Partial Public Class frmNom_ConceptosEsp
             If decH2 > 99.99 Then
                 decH2 = 0
             End If
-            txtH2.Text = Format(decH2, "00.00").ToString.Trim
+            txtH2.Text = Format(decH2, "00.00").Trim
             'H3-1
             Try
                 decH3 = CDec(Mid(strVecHrs, 11, 5))
@@ -261,7 +261,7 @@ Partial Public Class frmNom_ConceptosEsp
                 decH3 = 0
             End If
 
-            txtH3.Text = Format(decH3, "00.00").ToString.Trim
+            txtH3.Text = Format(decH3, "00.00").Trim
             '-- Factores
             Try
                 strVecFac = davCdx.Item(grdCdx.CurrentRowIndex)("aVecFac")
@@ -280,7 +280,7 @@ Partial Public Class frmNom_ConceptosEsp
                 decF1 = 0
             End If
 
-            txtF1.Text = Format(decF1, "0.00").ToString.Trim
+            txtF1.Text = Format(decF1, "0.00").Trim
 
 
             'F2-1
@@ -294,7 +294,7 @@ Partial Public Class frmNom_ConceptosEsp
             End If
 
 
-            txtF2.Text = Format(decF2, "0.00").ToString.Trim
+            txtF2.Text = Format(decF2, "0.00").Trim
 
             'F3-1
             Try
@@ -305,7 +305,7 @@ Partial Public Class frmNom_ConceptosEsp
             If decF3 > 9.99 Then
                 decF3 = 0
             End If
-            txtF3.Text = Format(decF3, "0.00").ToString.Trim
+            txtF3.Text = Format(decF3, "0.00").Trim
 
             'premio
             Try
