@@ -428,8 +428,8 @@ Partial Public Class frmNom_ConsultarPtu
         ' The filter summary is cut to 200 characters.
         modMsg = Mid(modFiltros, 1, 200)
 
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
 
         ' Calcular_Ptu writes the PTU columns into davEmp, and report 41 reads them through
         ' modDataView. The calculation must finish before ShowDialog.
@@ -1850,8 +1850,8 @@ Sig:        ' Continua
             dtpFechaFin.Value = Today.Date
         End If
         ' The yyyyMMdd strings are the date arguments passed to sp_AcumEmp2.
-        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd").ToString
-        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd").ToString
+        strFec1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
+        strFec2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
     End Sub
 
 #End Region
