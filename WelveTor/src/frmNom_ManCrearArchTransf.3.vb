@@ -541,7 +541,7 @@ Partial Public Class frmNom_ManCrearArchTransf
     Private Sub Nombre_Arch()
         ' ddMMyyyy gives eight digits: two for the day, two for the month, then the four-digit
         ' year. CDate reads the picker text with the current culture.
-        strFec = Format(CDate(dtpFec.Text), "ddMMyyyy").ToString
+        strFec = Format(CDate(dtpFec.Text), "ddMMyyyy")
 
         ' An unrecognized strTipBan leaves strArch with its previous value.
         Select Case strTipBan

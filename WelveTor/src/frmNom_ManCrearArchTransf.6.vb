@@ -40,7 +40,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             ' Zero-pads the client number to 12 digits. StrDup throws on a negative count, so the
             ' trimmed value must be at most 12 characters.
             strNumCli = StrDup(12 - Len(strNumCli.Trim()), "0") & strNumCli.Trim
-            strFec = Format(CDate(dtpFec.Text), "ddMMyy").ToString
+            strFec = Format(CDate(dtpFec.Text), "ddMMyy")
             strEmp = modNombreEmpresa.Trim
             ' Periods and commas become spaces, then the name is cut or space-padded to exactly 36
             ' characters.

@@ -35,7 +35,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             ' This left-pads with zeros to 12, e.g. "1234" becomes "000000001234".
             strNumCli = StrDup(12 - Len(strNumCli.Trim), "0") + strNumCli.Trim
 
-            strFec = Format(CDate(dtpFec.Text), "yyMMdd").ToString
+            strFec = Format(CDate(dtpFec.Text), "yyMMdd")
             strEmp = modNombreEmpresa.Trim
             ' Dots and commas become spaces before the name is cut and padded to 36.
             strEmp = Replace(strEmp, ".", " ")

@@ -31,7 +31,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             ' The count is zero-filled to 6 digits. StrDup rejects a negative count, so more than
             ' 999999 employees raises an error.
             strTotEmp = StrDup((6 - Len(intTotEmp.ToString.Trim)), "0") & intTotEmp.ToString.Trim
-            strFec = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
+            strFec = Format(dtpFec.Value.Date, "yyyyMMdd")
 
             cnnBDNom.ConnectionString = modstrcnnBDNom
             cnnBDNom.Open()
