@@ -291,7 +291,7 @@ Partial Public Class frmNom_MenuPrincipal
         Try
             cnnBDSEG.ConnectionString = modstrCnnBDSEG
             cnnBDSEG.Open()
-            strAnos = "SELECT * FROM SegAnos WHERE SegAnos_Clave = " & PreparaStr(strClaveAnos.ToString)
+            strAnos = "SELECT * FROM SegAnos WHERE SegAnos_Clave = " & PreparaStr(strClaveAnos)
             cmdDatos = New System.Data.SqlClient.SqlCommand(strAnos, cnnBDSEG)
             darTemp = cmdDatos.ExecuteReader()
             If (darTemp.HasRows) Then
@@ -418,7 +418,7 @@ Partial Public Class frmNom_MenuPrincipal
 		Try
 			cnnBDSEG.ConnectionString = modstrCnnBDSEG
 			cnnBDSEG.Open()
-			strOpciones = "SELECT * FROM SegOpciones WHERE SegOpciones_ClaveUsuarioSistema = " & PreparaStr(strUsuarioSistema.ToString)
+			strOpciones = "SELECT * FROM SegOpciones WHERE SegOpciones_ClaveUsuarioSistema = " & PreparaStr(strUsuarioSistema)
 			cmdDatos = New System.Data.SqlClient.SqlCommand(strOpciones, cnnBDSEG)
 			darTemp = cmdDatos.ExecuteReader()
 			If (darTemp.HasRows) Then

@@ -616,7 +616,7 @@ Partial Public Class frmNom_MenuPrincipal
                     ' An out-of-range stored index falls back to item 0, so the remaining
                     ' fields are still read.
                     Try
-                        cmbCondPago.SelectedIndex = CInt(mintCondPago)
+                        cmbCondPago.SelectedIndex = mintCondPago
                     Catch ex As Exception
                         cmbCondPago.SelectedIndex = 0
                     End Try

@@ -77,7 +77,7 @@ Partial Public Class frmNom_MenuPrincipal
 
         ' Base size based on image size
         i_snTemp = bmFuente.Width
-        i_snSrcCtrX = CSng(i_snTemp)
+        i_snSrcCtrX = i_snTemp
         i_snSrcCtrY = bmFuente.Height
 
         ' Asigna los puntos destino.  Recordar que el brinco X es i_snSrcCtrX que es
