@@ -9,10 +9,10 @@ Public Class frmNom_ConsultarConSat
 
     Dim claExhibeLogo As New claseExhibeLogo
     Dim cnnBD As New SqlConnection
-    Dim dapGpo As New SqlDataAdapter
-    Dim dasGpo As New DataSet
-    Dim davGpo As New DataView
-    Dim strGpo As String
+    Dim dapSat As New SqlDataAdapter
+    Dim dasSat As New DataSet
+    Dim davSat As New DataView
+    Dim strSat As String
     Dim strFiltro As String
 
     Public Sub New()
@@ -49,7 +49,7 @@ Public Class frmNom_ConsultarConSat
                 Try
                     ' mTipRep (2 o 3) elige el reporte de percepciones o deducciones.
                     modRep = 30
-                    modDataView = davGpo
+                    modDataView = davSat
                     Dim frmImp As New frmNom_ImpReportes
                     frmImp.ShowDialog()
                     strTipo = "R"
@@ -82,23 +82,23 @@ Public Class frmNom_ConsultarConSat
         If txtNombre.Text <> "" Then
             strFiltro = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         End If
-        davGpo.RowFilter = strFiltro
+        davSat.RowFilter = strFiltro
         modStrFiltro = strFiltro
-        grdGpo.DataSource = davGpo
+        grdGpo.DataSource = davSat
         ' Se revisa la vista: con Mono, CurrentRowIndex puede quedar en 0 aunque el filtro no deje renglones.
-        If davGpo.Count > 0 Then
+        If davSat.Count > 0 Then
             grdGpo.CurrentRowIndex = 0
             grdGpo.Select(0)
         End If
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davSat.Count.ToString
     End Sub
 
     Private Function Hay_Renglon() As Boolean
-        Return grdGpo.CurrentRowIndex >= 0 And grdGpo.CurrentRowIndex < davGpo.Count
+        Return grdGpo.CurrentRowIndex >= 0 And grdGpo.CurrentRowIndex < davSat.Count
     End Function
 
     Private Sub Asigna_campos()
-        mCveSat = davGpo(grdGpo.CurrentRowIndex)("aCve").ToString.Trim
+        mCveSat = davSat(grdGpo.CurrentRowIndex)("aCve").ToString.Trim
     End Sub
 
     Private Sub Exhibe_grid()
@@ -106,27 +106,27 @@ Public Class frmNom_ConsultarConSat
             cnnBD.ConnectionString = modstrcnnBDNom
             cnnBD.Open()
             If mTipRep = 3 Then
-                strGpo = "SELECT * FROM vwNomSatDed ORDER BY aCve"
+                strSat = "SELECT * FROM vwNomSatDed ORDER BY aCve"
             Else
-                strGpo = "SELECT * FROM vwNomSatPer ORDER BY aCve"
+                strSat = "SELECT * FROM vwNomSatPer ORDER BY aCve"
             End If
-            dapGpo.SelectCommand = New SqlCommand(strGpo, cnnBD)
-            dasGpo = New DataSet()
+            dapSat.SelectCommand = New SqlCommand(strSat, cnnBD)
+            dasSat = New DataSet()
             ' El nombre de la tabla debe ser el MappingName de DataGridTableStyle1.
-            dapGpo.Fill(dasGpo, "grdGpo")
-            davGpo = dasGpo.Tables("grdGpo").DefaultView
-            grdGpo.DataSource = davGpo
-            If davGpo.Count > 0 Then
+            dapSat.Fill(dasSat, "grdGpo")
+            davSat = dasSat.Tables("grdGpo").DefaultView
+            grdGpo.DataSource = davSat
+            If davSat.Count > 0 Then
                 grdGpo.CurrentRowIndex = 0
                 grdGpo.Select(0)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            dapGpo.Dispose()
+            dapSat.Dispose()
             cnnBD.Close()
         End Try
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davSat.Count.ToString
     End Sub
 
     Private Function PreparaStr(ByVal strValor As String) As String
