@@ -18,12 +18,12 @@ Public Class frmNom_ConsultarFolios
     Dim cnnBDNom As New SqlConnection
     Dim cnnBDNomEmp As New SqlConnection
     Dim cnnBDNomCdx As New SqlConnection
-    Dim dapGpo As New SqlDataAdapter
-    Dim dasGpo As New DataSet
-    Dim cmdGpo As New SqlCommand
-    Dim strGpo As String
-    Dim davGpo As New DataView
-    Dim datGpo As New DataTable
+    Dim dapPrc As New SqlDataAdapter
+    Dim dasPrc As New DataSet
+    Dim cmdPrc As New SqlCommand
+    Dim strPrc As String
+    Dim davPrc As New DataView
+    Dim datPrc As New DataTable
 
     Dim dapCdx As New SqlDataAdapter
     Dim dasCdx As New DataSet
@@ -120,7 +120,7 @@ Public Class frmNom_ConsultarFolios
                         modRep = 29
                     Else
                         modRep = 23
-                        modDataView = davGpo
+                        modDataView = davPrc
                     End If
 
                     frmImp.ShowDialog()
@@ -149,7 +149,7 @@ Public Class frmNom_ConsultarFolios
                         modRep = 29
                     Else
                         modRep = 23
-                        modDataView = davGpo
+                        modDataView = davPrc
                     End If
 
                     frmImp.ShowDialog()
@@ -217,15 +217,15 @@ Public Class frmNom_ConsultarFolios
 
         ' Rows are read from the table by the view's index. This relies on the view still being
         ' unfiltered and unsorted, which is why Load calls this right after Exhibe_grid.
-        If davGpo.Count > 0 Then
+        If davPrc.Count > 0 Then
 
             cnnBDNom.ConnectionString = modstrcnnBDNom
             cnnBDNom.Open()
 
-            For intI = 0 To davGpo.Count - 1
+            For intI = 0 To davPrc.Count - 1
                 Try
 
-                    dr1 = dasGpo.Tables("grdGpo").Rows(intI)
+                    dr1 = dasPrc.Tables("grdGpo").Rows(intI)
 
                     Try
                         ' Codes 0 to 4 fill aNtab with the period text. Any other code leaves
@@ -269,7 +269,7 @@ Public Class frmNom_ConsultarFolios
 
         Ejecuta_Proceso()
 
-        grdGpo.DataSource = davGpo
+        grdGpo.DataSource = davPrc
 
         ' After refiltering, selection moves back to the first row only if the grid still has a
         ' current row.
@@ -278,7 +278,7 @@ Public Class frmNom_ConsultarFolios
             grdGpo.Select(0)
         End If
 
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davPrc.Count.ToString
 
     End Sub
 
@@ -295,7 +295,7 @@ Public Class frmNom_ConsultarFolios
             strFiltro = strFilNombre
         End If
 
-        davGpo.RowFilter = strFiltro
+        davPrc.RowFilter = strFiltro
         modStrFiltro = strFiltro
 
     End Sub
@@ -310,12 +310,12 @@ Public Class frmNom_ConsultarFolios
         Try
             ' CurrentRowIndex indexes the view, not the table, so the key follows the current
             ' filter and column sort. An index out of range leaves empty strings.
-            modClavePro = davGpo.Item(grdGpo.CurrentRowIndex).Item("aCve").ToString.Trim()
+            modClavePro = davPrc.Item(grdGpo.CurrentRowIndex).Item("aCve").ToString.Trim()
         Catch ex As Exception
             modClavePro = ""
         End Try
         Try
-            modDescPro = davGpo.Item(grdGpo.CurrentRowIndex).Item("aDes").ToString.Trim()
+            modDescPro = davPrc.Item(grdGpo.CurrentRowIndex).Item("aDes").ToString.Trim()
         Catch ex As Exception
             modDescPro = ""
         End Try
@@ -332,18 +332,18 @@ Public Class frmNom_ConsultarFolios
             cnnBDNom.ConnectionString = modstrcnnBDNom
             cnnBDNom.Open()
 
-            strGpo = "SELECT * FROM vwPrc "
-            dapGpo.SelectCommand = New SqlClient.SqlCommand(strGpo, cnnBDNom)
-            dasGpo = New DataSet
-            dapGpo.Fill(dasGpo, "grdGpo")
-            datGpo = dasGpo.Tables("grdGpo")
+            strPrc = "SELECT * FROM vwPrc "
+            dapPrc.SelectCommand = New SqlClient.SqlCommand(strPrc, cnnBDNom)
+            dasPrc = New DataSet
+            dapPrc.Fill(dasPrc, "grdGpo")
+            datPrc = dasPrc.Tables("grdGpo")
 
-            If Not dasGpo Is Nothing Then
-                davGpo = New DataView
+            If Not dasPrc Is Nothing Then
+                davPrc = New DataView
                 ' The grid binds the table's DefaultView, so aNtab values written later by
                 ' carga_Vista appear without rebinding.
-                davGpo = dasGpo.Tables("grdGpo").DefaultView
-                Me.grdGpo.DataSource = davGpo
+                davPrc = dasPrc.Tables("grdGpo").DefaultView
+                Me.grdGpo.DataSource = davPrc
                 If grdGpo.CurrentRowIndex <> -1 Then
                     grdGpo.CurrentRowIndex = 0
                     grdGpo.Select(0)
@@ -353,8 +353,8 @@ Public Class frmNom_ConsultarFolios
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            dapGpo.Dispose()
-            dasGpo.Dispose()
+            dapPrc.Dispose()
+            dasPrc.Dispose()
             Me.cnnBDNom.Close()
             Me.cnnBDNom.Dispose()
         End Try
@@ -362,7 +362,7 @@ Public Class frmNom_ConsultarFolios
         ' After loading, the first row's key and description are taken without a click. With no
         ' rows they stay "".
         Asigna_campos()
-        lblReg.Text = davGpo.Count.ToString
+        lblReg.Text = davPrc.Count.ToString
 
     End Sub
 
