@@ -411,7 +411,7 @@ Partial Public Class frmNom_ConsultarPtu
         ' below.
         strMsg = ""
         modFiltros = ""
-        strFilFecha = "(aFec >= " & PreparaStr(CStr(dtpFechaIni.Value.ToShortDateString)) & " AND aFec <= " & PreparaStr(CStr(dtpFechaFin.Value.ToShortDateString)) & ")"
+        strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & " AND aFec <= " & PreparaStr(dtpFechaFin.Value.ToShortDateString) & ")"
         modFiltros = "PTU"
         If txtCla.Text <> "" Then
             modFiltros = modFiltros & ",  CLA " & txtCla.Text
