@@ -1811,9 +1811,9 @@ Sig:        ' Continua
                 fs = New System.IO.FileStream("C:\SybeDex\Imag\gartemex.png", IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
             End If
             br = New System.IO.BinaryReader(fs)
-            Dim picLogotipo(fs.Length) As Byte
-            picLogotipo = br.ReadBytes(fs.Length)
-            dr1("aJpg") = picLogotipo
+            Dim arrImgEmp(fs.Length) As Byte
+            arrImgEmp = br.ReadBytes(fs.Length)
+            dr1("aJpg") = arrImgEmp
 
         Catch ex As Exception
             Exit Sub
