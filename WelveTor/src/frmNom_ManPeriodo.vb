@@ -44,10 +44,8 @@ Partial Public Class frmNom_ManPeriodo
     End Sub
 
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
-        Dim iIndex As Integer
-        iIndex = tbaPrincipal.Buttons.IndexOf(e.Button)
 
-        Select Case iIndex
+        Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
             ' Index 2 is the third button, Grabar, since the first two are separators. Saving runs
             ' first because it sets modMesOpe, which the name, last day and log all read. Errors
             ' are caught silently, so the form stays open.
