@@ -1,4 +1,0 @@
-Partial Public Class frmNom_AltaNomProt2
-    Inherits System.Windows.Forms.Form
-
-End Class
