@@ -40,7 +40,7 @@ Partial Public Class frmNom_AltaEmpleados
 
         Catch Err As Exception
 
-            MessageBox.Show(Err.Message.ToString)
+            MessageBox.Show(Err.Message)
 
         Finally
 
@@ -78,7 +78,7 @@ Partial Public Class frmNom_AltaEmpleados
 
         Catch Err As Exception
 
-            MessageBox.Show(Err.Message.ToString)
+            MessageBox.Show(Err.Message)
 
         Finally
 
@@ -256,7 +256,7 @@ Partial Public Class frmNom_AltaEmpleados
 
         Catch err As Exception
 
-            MessageBox.Show(err.Message.ToString)
+            MessageBox.Show(err.Message)
 
         End Try
 
@@ -301,7 +301,7 @@ Partial Public Class frmNom_AltaEmpleados
 
         Catch Err As Exception
 
-            MessageBox.Show(Err.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Err.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
 
@@ -367,7 +367,7 @@ Partial Public Class frmNom_AltaEmpleados
 
         Catch Err As Exception
 
-            MessageBox.Show(Err.Message.ToString)
+            MessageBox.Show(Err.Message)
 
         Finally
 
@@ -415,7 +415,7 @@ Partial Public Class frmNom_AltaEmpleados
 
         Catch Err As Exception
 
-            MessageBox.Show(Err.Message.ToString)
+            MessageBox.Show(Err.Message)
 
         Finally
 
@@ -463,7 +463,7 @@ Partial Public Class frmNom_AltaEmpleados
 
         Catch Err As Exception
 
-            MessageBox.Show(Err.Message.ToString)
+            MessageBox.Show(Err.Message)
 
         Finally
 

@@ -91,7 +91,7 @@ Partial Public Class frmNom_AltaEmpleados
                     strEmpImg = strEmpImgAnt
                     cmbEmpImg.SelectedItem = strEmpImg
                 Catch excepcion As Exception
-                    MessageBox.Show(excepcion.Message.ToString & Chr(13) & "Aplicación no instalada ", "Status", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show(excepcion.Message & Chr(13) & "Aplicación no instalada ", "Status", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End Try
 
             Case 4 ' Borrar imagen

@@ -103,7 +103,7 @@ Partial Public Class frmNom_AltaEmpleados
             Registra_seguridad()
             Beep()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Proceso_cancelar()
     End Sub
@@ -152,7 +152,7 @@ Partial Public Class frmNom_AltaEmpleados
                 Registra_seguridad()
                 Beep()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
@@ -179,7 +179,7 @@ Partial Public Class frmNom_AltaEmpleados
             cmdNom.Parameters.AddWithValue("@Emp", txtEmp.Text.Trim)
             objFec = cmdNom.ExecuteScalar
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             If cmdNom IsNot Nothing Then cmdNom.Dispose()
             cnnBDNomFec.Close()
@@ -244,7 +244,7 @@ Partial Public Class frmNom_AltaEmpleados
             FilePut(1, RegCarpeta, 1)
             FileClose(1)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -352,7 +352,7 @@ Partial Public Class frmNom_AltaEmpleados
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             bolError = True
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()

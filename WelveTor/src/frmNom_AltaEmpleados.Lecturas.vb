@@ -49,7 +49,7 @@ Partial Public Class frmNom_AltaEmpleados
             End If
 
         Catch Excep As Exception
-            MessageBox.Show(Excep.Message.ToString)
+            MessageBox.Show(Excep.Message)
         Finally
 
             cmdDep.Dispose()
@@ -321,7 +321,7 @@ Partial Public Class frmNom_AltaEmpleados
                 End If
             End If
         Catch Excep As Exception
-            MessageBox.Show(Excep.Message.ToString)
+            MessageBox.Show(Excep.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -383,7 +383,7 @@ Partial Public Class frmNom_AltaEmpleados
                 End If
             End If
         Catch Excep As Exception
-            MessageBox.Show(Excep.Message.ToString)
+            MessageBox.Show(Excep.Message)
         Finally
 
             cmdPue.Dispose()
@@ -422,7 +422,7 @@ Partial Public Class frmNom_AltaEmpleados
                 End If
             End If
         Catch Excep As Exception
-            MessageBox.Show(Excep.Message.ToString)
+            MessageBox.Show(Excep.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -467,7 +467,7 @@ Partial Public Class frmNom_AltaEmpleados
                 End If
             End If
         Catch Excep As Exception
-            MessageBox.Show(Excep.Message.ToString)
+            MessageBox.Show(Excep.Message)
         Finally
             If cmdCiu IsNot Nothing Then cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -506,7 +506,7 @@ Partial Public Class frmNom_AltaEmpleados
                 End If
             End If
         Catch Excep As Exception
-            MessageBox.Show(Excep.Message.ToString)
+            MessageBox.Show(Excep.Message)
         Finally
             cmdClaCon.Dispose()
             dapClaCon.Dispose()

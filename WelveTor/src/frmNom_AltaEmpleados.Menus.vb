@@ -109,7 +109,7 @@ Partial Public Class frmNom_AltaEmpleados
                 bolExisteEmp = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -134,7 +134,7 @@ Partial Public Class frmNom_AltaEmpleados
                 bolExisteEmp = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()

@@ -42,7 +42,7 @@ Public Class frmNom_AltaGrupos
                     Proceso_borrar()
             End Select
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -122,7 +122,7 @@ Public Class frmNom_AltaGrupos
             End If
             darDatos.Close()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -179,7 +179,7 @@ Public Class frmNom_AltaGrupos
             cmdDatos.Parameters.AddWithValue("@Cve", txtCve.Text.Trim)
             Existe_Uso = CInt(cmdDatos.ExecuteScalar()) > 0
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -197,7 +197,7 @@ Public Class frmNom_AltaGrupos
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             bolError = True
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()

@@ -197,7 +197,7 @@ Public Class frmNom_AltaHistorial
                     Asigna_campos()
                     Me.Close()
                 Catch excepcion As Exception
-                    MessageBox.Show(excepcion.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(excepcion.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6
                 ' Exhibir documento de empleados desde Word
@@ -614,7 +614,7 @@ Public Class frmNom_AltaHistorial
             dRengR("aNomDep2") = strNomDep2
             dRengR.EndEdit()
         Catch excepcion As Exception
-            MessageBox.Show(excepcion.Message.ToString)
+            MessageBox.Show(excepcion.Message)
         End Try
     End Sub
 
@@ -750,7 +750,7 @@ Public Class frmNom_AltaHistorial
                 End If
             End If
         Catch Exc As Exception
-            MessageBox.Show(Exc.Message.ToString)
+            MessageBox.Show(Exc.Message)
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
@@ -779,7 +779,7 @@ Public Class frmNom_AltaHistorial
                 End If
             End If
         Catch Exc As Exception
-            MessageBox.Show(Exc.Message.ToString)
+            MessageBox.Show(Exc.Message)
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
@@ -877,7 +877,7 @@ Public Class frmNom_AltaHistorial
                 End If
             End If
         Catch Exc As Exception
-            MessageBox.Show(Exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Disposing the DataSet does not remove its tables, so davGpo keeps its rows after
             ' this.
@@ -906,7 +906,7 @@ Public Class frmNom_AltaHistorial
                 grdCdx.DataSource = davCdx
             End If
         Catch Exc As Exception
-            MessageBox.Show(Exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -971,7 +971,7 @@ Public Class frmNom_AltaHistorial
                 Catch excepcion As Exception
                 End Try
             Catch Exc As Exception
-                MessageBox.Show(Exc.Message.ToString)
+                MessageBox.Show(Exc.Message)
             End Try
         Next intI
         cnnBDNomEmp.Close() 
@@ -1045,7 +1045,7 @@ Public Class frmNom_AltaHistorial
                 end if
             end if
         Catch Exc As Exception
-            MessageBox.Show(Exc.Message.ToString)
+            MessageBox.Show(Exc.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -1255,7 +1255,7 @@ Public Class frmNom_AltaHistorial
                 davTabVac = dasTabVac.Tables("TabVac").DefaultView
             End If
         Catch Exc As Exception
-            MessageBox.Show(Exc.Message.ToString)
+            MessageBox.Show(Exc.Message)
         Finally
             dapTabVac.Dispose()
             dasTabVac.Dispose()

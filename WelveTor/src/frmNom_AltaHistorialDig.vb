@@ -173,7 +173,7 @@ Public Class frmNom_AltaHistorialDig
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6
                 Try
@@ -263,7 +263,7 @@ Public Class frmNom_AltaHistorialDig
                             ' viewer keeps running.
                             proProc.Close()
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     Case Else
                         opfExplorador.Reset()
@@ -287,7 +287,7 @@ Public Class frmNom_AltaHistorialDig
                                     proProc.Start()
                                     proProc.Close()
                                 Catch ex As Exception
-                                    MessageBox.Show(ex.Message.ToString)
+                                    MessageBox.Show(ex.Message)
                                 End Try
                             End If
                         End If
@@ -319,7 +319,7 @@ Public Class frmNom_AltaHistorialDig
             drvLoc("aNomDep2") = strNomDep2
             drvLoc.EndEdit()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -389,7 +389,7 @@ Public Class frmNom_AltaHistorialDig
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
@@ -476,7 +476,7 @@ Public Class frmNom_AltaHistorialDig
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapGpo.Dispose()
             dasGpo.Dispose()
@@ -504,7 +504,7 @@ Public Class frmNom_AltaHistorialDig
                 grdCdx.DataSource = davCdx                   'Llama a la consulta del “grid” 
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -570,7 +570,7 @@ Public Class frmNom_AltaHistorialDig
                     Catch ex As Exception
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             cnnBDNomEmp.Close()
@@ -642,7 +642,7 @@ Public Class frmNom_AltaHistorialDig
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -764,7 +764,7 @@ Public Class frmNom_AltaHistorialDig
                 davTabVac = dasTabVac.Tables("TabVac").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapTabVac.Dispose()
             dasTabVac.Dispose()

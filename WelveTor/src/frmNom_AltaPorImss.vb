@@ -577,7 +577,7 @@ Public Class frmNom_AltaPorImss
         Catch ex As Exception
             ' Any failure to connect or query ends up here. Fields filled before the failure keep
             ' their new values.
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             ' The reader is closed before the connection is closed. darIms may still be Nothing if
             ' Open or ExecuteReader failed.
@@ -649,7 +649,7 @@ Public Class frmNom_AltaPorImss
                 Beep()
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Finally
             dapIms.Dispose()
@@ -673,7 +673,7 @@ Public Class frmNom_AltaPorImss
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()

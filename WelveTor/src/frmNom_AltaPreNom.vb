@@ -268,7 +268,7 @@ Public Class frmNom_AltaPreNom
                         Beep()
 
                     Catch exc As Exception
-                        MessageBox.Show(exc.Message.ToString)
+                        MessageBox.Show(exc.Message)
                     Finally
                         dapCdx.Dispose()
                     End Try
@@ -342,7 +342,7 @@ Public Class frmNom_AltaPreNom
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
@@ -723,7 +723,7 @@ Public Class frmNom_AltaPreNom
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
@@ -789,7 +789,7 @@ Public Class frmNom_AltaPreNom
                                txtDes.Text.Trim
                 Registra_seguridad()
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString, "Error", _
+                MessageBox.Show(exc.Message, "Error", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 dapCdx.Dispose()
@@ -837,7 +837,7 @@ Public Class frmNom_AltaPreNom
             cmdDatos = New SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Throw
         Finally
             cmdDatos.Dispose()
@@ -855,7 +855,7 @@ Public Class frmNom_AltaPreNom
             cmdFolio = New SqlCommand(strIncFolio, cnnBDNomFolio)
             intFolio = cmdFolio.ExecuteScalar
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
             Throw
         Finally
             cmdFolio.Dispose()
@@ -889,7 +889,7 @@ Public Class frmNom_AltaPreNom
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -1036,7 +1036,7 @@ Public Class frmNom_AltaPreNom
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()

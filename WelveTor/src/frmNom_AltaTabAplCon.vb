@@ -544,7 +544,7 @@ Public Class frmNom_AltaTabAplCon
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         Cursor.Current = Cursors.Default
     End Sub
@@ -668,7 +668,7 @@ Public Class frmNom_AltaTabAplCon
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -696,7 +696,7 @@ Public Class frmNom_AltaTabAplCon
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -731,7 +731,7 @@ Public Class frmNom_AltaTabAplCon
 
         Catch ex As Exception
             '** Inicializamos 18 de Abril de 2002
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Try
             '%%% Finalizamos
         Finally
@@ -931,7 +931,7 @@ Public Class frmNom_AltaTabAplCon
                 drwCdx("aDcnt") = lblDesCnt.Text.Trim
                 drwCdx.EndEdit()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Else
             Try
@@ -946,7 +946,7 @@ Public Class frmNom_AltaTabAplCon
                 davCdx(grdCdx.CurrentRowIndex).Item("aCnt") = strCtaContab
                 davCdx(grdCdx.CurrentRowIndex).Item("aDcnt") = lblDesCnt.Text.Trim
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
         lblReg.Text = davCdx.Count.ToString
@@ -997,7 +997,7 @@ Public Class frmNom_AltaTabAplCon
             dapCdx.Update(dasCdx, "tblCdx")
             Beep() '** Elemento nuevos: 11 de Noviembre del 2004
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
@@ -1032,7 +1032,7 @@ Public Class frmNom_AltaTabAplCon
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -1058,7 +1058,7 @@ Public Class frmNom_AltaTabAplCon
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
@@ -1094,7 +1094,7 @@ Public Class frmNom_AltaTabAplCon
             davCdx = dasCdx.Tables("tblCdx").DefaultView
             grdCdx.DataSource = davCdx
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
@@ -1563,7 +1563,7 @@ Public Class frmNom_AltaTabAplCon
             strCtaM123 = cmdNomCta.ExecuteScalar()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdNomCta.Dispose()
             If Not bLoad Then
@@ -1591,7 +1591,7 @@ Public Class frmNom_AltaTabAplCon
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
@@ -1708,7 +1708,7 @@ Public Class frmNom_AltaTabAplCon
                 bolExisteNivInf = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
@@ -1829,12 +1829,12 @@ Public Class frmNom_AltaTabAplCon
                         modVecAud = darCnt.GetString(2)
                         bolExisteRegistro = True
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()

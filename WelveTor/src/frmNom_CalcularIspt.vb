@@ -297,7 +297,7 @@ Partial Public Class frmNom_CalcularIspt
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()   'libera espacio de memoria del Dataadapter
             dasEmp.Dispose()   'libera espacio de memoria del DataSet
@@ -454,10 +454,10 @@ Partial Public Class frmNom_CalcularIspt
                     Catch exc As Exception
                         dr1.RejectChanges()
                         intErrIspt += 1
-                        MessageBox.Show(strClave & ": " & exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show(strClave & ": " & exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 Catch exc As Exception
-                    MessageBox.Show(exc.Message.ToString)
+                    MessageBox.Show(exc.Message)
                 End Try
             Next
             cnnBDNom.Close()
@@ -511,7 +511,7 @@ Partial Public Class frmNom_CalcularIspt
                 End If
             End If
         Catch exc As Exception              'Atrapa la excepción
-            MessageBox.Show(exc.Message.ToString) 'Exhibe el mensaje de error
+            MessageBox.Show(exc.Message) 'Exhibe el mensaje de error
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -540,7 +540,7 @@ Partial Public Class frmNom_CalcularIspt
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapConIng.Dispose()   'libera espacio de memoria del Dataadapter
             dasConIng.Dispose()   'libera espacio de memoria del DataSet
@@ -565,7 +565,7 @@ Partial Public Class frmNom_CalcularIspt
                 davTab = dasTab.Tables.Item("tblTab").DefaultView
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapTab.Dispose()  'libera espacio de memoria del Dataadapter
             dasTab.Dispose()  'libera espacio de memoria del DataSet
@@ -640,7 +640,7 @@ Partial Public Class frmNom_CalcularIspt
                     Catch exc As Exception
                     End Try
                 Catch exc As Exception
-                    MessageBox.Show(exc.Message.ToString)
+                    MessageBox.Show(exc.Message)
                 End Try
             Next
             cnnBDNomEmp.Close()
@@ -700,7 +700,7 @@ Partial Public Class frmNom_CalcularIspt
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdEmp.Dispose()    'Libera la memoria del objeto Command
             dapEmp.Dispose()    'libera espacio de memoria del Dataadapter
@@ -724,7 +724,7 @@ Partial Public Class frmNom_CalcularIspt
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()   'Ejecuta la consulta sql
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose() 'Libera los recursos
             cnnBDNom.Close() 'Cierra la conexión para sqlClient
@@ -742,7 +742,7 @@ Partial Public Class frmNom_CalcularIspt
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDNom)
             cmdDatos.ExecuteNonQuery()   'Ejecuta la consulta sql
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose() 'Libera los recursos
         End Try

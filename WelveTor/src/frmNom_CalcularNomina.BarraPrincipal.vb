@@ -246,7 +246,7 @@ Partial Public Class frmNom_CalcularNomina
                                 .EndEdit()
                             End With
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
 
                     Next

@@ -109,7 +109,7 @@ Partial Public Class frmNom_CalcularNomina
             If davPre IsNot Nothing AndAlso davPre.Table IsNot Nothing Then
                 davPre.Table.Clear()
             End If
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapPre.Dispose()
             dasPre.Dispose()
@@ -141,7 +141,7 @@ Partial Public Class frmNom_CalcularNomina
             If davAho IsNot Nothing AndAlso davAho.Table IsNot Nothing Then
                 davAho.Table.Clear()
             End If
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapAho.Dispose()
             dasAho.Dispose()
@@ -188,7 +188,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch EX As Exception
-            MessageBox.Show(EX.Message.ToString)
+            MessageBox.Show(EX.Message)
         Finally
             cmdCxc.Dispose()
             dapCxc.Dispose()
@@ -225,7 +225,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch EX As Exception
-            MessageBox.Show(EX.Message.ToString)
+            MessageBox.Show(EX.Message)
         Finally
             cmdCxp.Dispose()
             dapCxp.Dispose()
@@ -517,7 +517,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch EX As Exception
-            MessageBox.Show(EX.Message.ToString, "Status", _
+            MessageBox.Show(EX.Message, "Status", _
                 MessageBoxButtons.OK, _
                 MessageBoxIcon.Error)
         Finally

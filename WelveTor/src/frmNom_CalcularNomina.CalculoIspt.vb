@@ -198,7 +198,7 @@ Partial Public Class frmNom_CalcularNomina
                     Catch exc As Exception
                     End Try
                 Catch exc As Exception
-                    MessageBox.Show(exc.Message.ToString)
+                    MessageBox.Show(exc.Message)
                 End Try
             Next
 
@@ -297,7 +297,7 @@ Partial Public Class frmNom_CalcularNomina
                 davEmp.Item(grdEmp.CurrentRowIndex)("aPtuIspt") = decPtuIsptEmp
                 davEmp.Item(grdEmp.CurrentRowIndex)("aPtuTot") = decPtuNeto
             Catch exc As Exception
-                MessageBox.Show(exc.Message.ToString)
+                MessageBox.Show(exc.Message)
             End Try
             grdEmp.UnSelect(grdEmp.CurrentRowIndex)
             grdEmp.CurrentRowIndex = intEmp + 1
@@ -596,7 +596,7 @@ Partial Public Class frmNom_CalcularNomina
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapTab.Dispose()
             dasTab.Dispose()
@@ -686,7 +686,7 @@ Partial Public Class frmNom_CalcularNomina
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapTabVac.Dispose()
             dasTabVac.Dispose()

@@ -75,7 +75,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch Exc As Exception
-            MessageBox.Show(Exc.Message.ToString)
+            MessageBox.Show(Exc.Message)
         Finally
             cmdCon3.Dispose()
             dapCon3.Dispose()
@@ -127,7 +127,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch Exc As Exception
-            MessageBox.Show(Exc.Message.ToString)
+            MessageBox.Show(Exc.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -168,7 +168,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch Exc As Exception      'Si hay error...
-            MessageBox.Show(Exc.Message.ToString)
+            MessageBox.Show(Exc.Message)
         Finally
             cmdCxc.Dispose()
             dapCxc.Dispose()
@@ -203,7 +203,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch Exc As Exception      'Si hay error...
-            MessageBox.Show(Exc.Message.ToString)
+            MessageBox.Show(Exc.Message)
         Finally
             cmdCxp.Dispose()
             dapCxp.Dispose()
@@ -242,7 +242,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch Exc As Exception      'Si hay error...
-            MessageBox.Show(Exc.Message.ToString)
+            MessageBox.Show(Exc.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -321,7 +321,7 @@ Partial Public Class frmNom_CalcularNomina
                     drwNomPro("aDesTab") = cmbTab.SelectedItem.ToString  'Descripcion del tabulador
                     drwNomPro.EndEdit()                      'Indico a la tabla que ya concluí de definir el registro, salvalo
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
             intLinea += 1                               'Paso a la siguiente línea
@@ -431,7 +431,7 @@ Partial Public Class frmNom_CalcularNomina
             grdNomPro.DataSource = davNomPro                                            'Hago que el DataGrid se alimente del DataView
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapNomPro.Dispose()
             cnnBDNomPro.Close()
@@ -452,7 +452,7 @@ Partial Public Class frmNom_CalcularNomina
             davNomPro2 = dasNomPro2.Tables("tblNomPro2").DefaultView                       'Apunto DataGrid al DataView
             grdNomPro2.DataSource = davNomPro2                                            'Hago que el DataGrid se alimente del DataView
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapNomPro2.Dispose()
             cnnBDNomPro2.Close()
@@ -517,7 +517,7 @@ Partial Public Class frmNom_CalcularNomina
             davCdx = dasCdx.Tables("tblCdx").DefaultView      'Apunto DataGrid al DataView
             grdCdx.DataSource = davCdx                              'Hago que el DataGrid se alimente del DataView
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             If bolMul = False Then  'Si NO es multicompañía
@@ -562,7 +562,7 @@ Partial Public Class frmNom_CalcularNomina
             ' Exit Sub inside Try still runs Finally, so the connection is closed.
             Exit Sub
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapSueNet.Dispose()
             cnnBDNomSueNet.Close()

@@ -45,7 +45,7 @@ Partial Public Class frmNom_CalcularNomina
             End If
         Catch ex As Exception
             ' Errors are only shown, and the caller carries on with whatever values are set.
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEsp.Dispose()
             dapEsp.Dispose()
@@ -80,7 +80,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -117,7 +117,7 @@ Partial Public Class frmNom_CalcularNomina
                 davNomNom = dasNomNom.Tables("tblNomNom").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapNomNom.Dispose()
             dasNomNom.Dispose()
@@ -482,7 +482,7 @@ Partial Public Class frmNom_CalcularNomina
                         If decExt > 0 Then Iniciar_Registrar()
                     Catch ex As Exception
                         ' A failing row is reported, and the loop goes on with the next one.
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                 Next
                 If Not bolMul Then
@@ -532,7 +532,7 @@ Partial Public Class frmNom_CalcularNomina
                         strConcepto = strCveAho
                         If decExt > 0 Then Iniciar_Registrar()
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                 Next
                 If Not bolMul Then

@@ -224,7 +224,7 @@ Partial Public Class frmNom_CalcularNomina
             ' Beeps after the save unless staPre is 1.
             If staPre <> 1 Then Beep()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             Exit Sub
         Finally
             dapCdx.Dispose()
@@ -264,7 +264,7 @@ Partial Public Class frmNom_CalcularNomina
                 davTab = dasTab.Tables("tblTab").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             dapTab.Dispose()
             dasTab.Dispose()
@@ -293,7 +293,7 @@ Partial Public Class frmNom_CalcularNomina
                 davSub = dasSub.Tables("tblSub").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             dapSub.Dispose()
             dasSub.Dispose()
@@ -368,7 +368,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdPag.Dispose()
             dapPag.Dispose()

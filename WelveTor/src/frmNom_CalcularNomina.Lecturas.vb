@@ -200,7 +200,7 @@ Partial Public Class frmNom_CalcularNomina
         Catch ex As Exception
             ' Errors are only shown, not rethrown. Callers must check bolExisteEmp to tell a
             ' failed read from a found one.
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -291,7 +291,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -344,7 +344,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -371,7 +371,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -398,7 +398,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -498,7 +498,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -537,7 +537,7 @@ Partial Public Class frmNom_CalcularNomina
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()

@@ -259,7 +259,7 @@ Partial Public Class frmNom_CalcularNomina
             ' disposes the commands.
             Exit Sub
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
             Exit Sub
         Finally
             cmdPtu.Dispose()
@@ -294,7 +294,7 @@ Partial Public Class frmNom_CalcularNomina
             End If
             Exit Sub
         Catch err As Exception
-            MessageBox.Show(err.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(err.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         Finally
             dapEmp.Dispose()
@@ -323,7 +323,7 @@ Partial Public Class frmNom_CalcularNomina
             End If
             Exit Sub
         Catch err As Exception
-            MessageBox.Show(err.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(err.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         Finally
             dapConIng.Dispose()
@@ -469,7 +469,7 @@ Partial Public Class frmNom_CalcularNomina
                 Exit Sub
             End Try
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
             Exit Sub
         Finally
             cmdNom.Dispose()
@@ -606,7 +606,7 @@ Partial Public Class frmNom_CalcularNomina
             End If
             Exit Sub
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
             Exit Sub
         Finally
             cmdFol.Dispose()

@@ -527,7 +527,7 @@ Partial Public Class frmNom_CalcularNomina
                 '* 07-Oct-2017
 
             Catch ex As Exception 'datarowview
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
 
@@ -590,7 +590,7 @@ Partial Public Class frmNom_CalcularNomina
             drwCdx.EndEdit()
 
         Catch ex As Exception 'datarowview
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         '* 22-Jun-2017
 

@@ -187,12 +187,12 @@ Partial Public Class frmNom_CalcularNomina
         Try
             strLinea2 = strMsg
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         Try
             Print(3, strLinea2)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         ' Print leaves the line open; PrintLine ends it so each message takes one line.
         PrintLine(3)
@@ -363,7 +363,7 @@ Partial Public Class frmNom_CalcularNomina
                 bolExisteCon = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()

@@ -808,7 +808,7 @@ Public Class frmNom_ConsultarAhorros
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -855,7 +855,7 @@ Public Class frmNom_ConsultarAhorros
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -884,7 +884,7 @@ Public Class frmNom_ConsultarAhorros
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -913,7 +913,7 @@ Public Class frmNom_ConsultarAhorros
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -942,7 +942,7 @@ Public Class frmNom_ConsultarAhorros
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -972,7 +972,7 @@ Public Class frmNom_ConsultarAhorros
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -1095,7 +1095,7 @@ Public Class frmNom_ConsultarAhorros
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFol.Dispose()
             dapFol.Dispose()
@@ -1112,7 +1112,7 @@ Public Class frmNom_ConsultarAhorros
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDNom.Close()
@@ -1127,7 +1127,7 @@ Public Class frmNom_ConsultarAhorros
             intFolio = cmdFolio.ExecuteScalar
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdFolio.Dispose()
             cnnBDCntfolio.Close()
@@ -1157,7 +1157,7 @@ Public Class frmNom_ConsultarAhorros
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -1184,7 +1184,7 @@ Public Class frmNom_ConsultarAhorros
                 davCdx2 = dasCdx2.Tables("tblCdx2").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx2.Dispose()
             dasCdx2.Dispose()

@@ -199,7 +199,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
         Finally
             ' ++++++++++++++++++++++++ Cierra las colecciones, objetos y lectores de datos ++++++++++++++++++++++++++++++++++++++++++++++++++++
             cmdCon.Dispose()
@@ -233,7 +233,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' +++++++++++++++++++++++++++++++++ Cierra las colecciones y el objeto de conexión
             dapConIng.Dispose()
@@ -332,7 +332,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
         Finally
             ' ++++++++++++++++++++++++++ Cierra las colecciones y el objeto de conexión
             dapTab.Dispose()
@@ -364,7 +364,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
         Finally
             ' ++++++++++++++++++++++++++ Cierra las colecciones y el objeto de conexión
             dapSub.Dispose()
@@ -592,7 +592,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()

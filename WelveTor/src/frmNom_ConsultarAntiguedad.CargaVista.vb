@@ -219,7 +219,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
 
                 Catch ex As Exception
                     ' Reports the error and carries on with the next employee.
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
 
             Next intI
@@ -252,7 +252,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
                 davTabVac = dasTabVac.Tables("TabVac").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapTabVac.Dispose()
             dasTabVac.Dispose()
@@ -314,7 +314,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
                 bolExisteCiu = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -344,7 +344,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
                 bolExisteDep = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -371,7 +371,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
                 bolExisteCla = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -403,7 +403,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
                 bolExistePue = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -431,7 +431,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
                 bolExisteGpo = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()

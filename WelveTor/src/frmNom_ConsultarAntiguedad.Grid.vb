@@ -303,7 +303,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
             End If
 
         Catch ex2 As Exception
-            MessageBox.Show(ex2.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex2.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             dapEmp.Dispose()

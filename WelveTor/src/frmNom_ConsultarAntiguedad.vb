@@ -722,7 +722,7 @@ Partial Public Class frmNom_ConsultarAntiguedad
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             If cmdIms IsNot Nothing Then cmdIms.Dispose()
             Me.dapIms.Dispose()

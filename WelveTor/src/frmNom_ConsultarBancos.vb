@@ -61,7 +61,7 @@ Public Class frmNom_ConsultarBancos
                     Asigna_campos()
                     Me.Close()
                 Catch exc As Exception
-                    MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 'Imprimir
             Case 6

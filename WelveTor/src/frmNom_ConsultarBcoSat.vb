@@ -40,7 +40,7 @@ Public Class frmNom_ConsultarBcoSat
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6 'Imprimir
                 Cursor.Current = Cursors.WaitCursor
@@ -116,7 +116,7 @@ Public Class frmNom_ConsultarBcoSat
                 grdGpo.Select(0)
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapGpo.Dispose()
             cnnBD.Close()

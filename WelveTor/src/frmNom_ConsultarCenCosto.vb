@@ -44,7 +44,7 @@ Public Class frmNom_ConsultarCenCosto
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6 'Imprimir
                 Cursor.Current = Cursors.WaitCursor
@@ -118,7 +118,7 @@ Public Class frmNom_ConsultarCenCosto
                 grdGpo.Select(0)
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCec.Dispose()
             cnnBD.Close()

@@ -632,7 +632,7 @@ Public Class frmNom_ConsultarConceptosDem
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -666,7 +666,7 @@ Public Class frmNom_ConsultarConceptosDem
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
@@ -702,7 +702,7 @@ Public Class frmNom_ConsultarConceptosDem
 
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()

@@ -98,7 +98,7 @@ Partial Public Class frmNom_ConsultarContratos
 					Asigna_campos()
 					Me.Close()
 				Catch excError As Exception
-					MessageBox.Show(excError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+					MessageBox.Show(excError.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 				End Try
 
 			Case 6 'Imprime directamente todos los contratos
@@ -175,7 +175,7 @@ Partial Public Class frmNom_ConsultarContratos
 					strActividad = "Reporte: Contrato " & strRpt & " " & strDesc.Trim
 					Registra_seguridad()
 				Catch excError As Exception
-					MessageBox.Show(excError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+					MessageBox.Show(excError.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 				End Try
 
 				Cursor.Current = Cursors.Default
@@ -249,7 +249,7 @@ Partial Public Class frmNom_ConsultarContratos
 				End If
 			End If
 		Catch excError As Exception
-			MessageBox.Show(excError.Message.ToString)
+			MessageBox.Show(excError.Message)
 		Finally
 			cmdCt2.Dispose()
 			dapCt2.Dispose()
@@ -280,7 +280,7 @@ Partial Public Class frmNom_ConsultarContratos
 				davCt3 = dasCt3.Tables("tabCt3").DefaultView
 			End If
 		Catch excError As Exception
-			MessageBox.Show(excError.Message.ToString)
+			MessageBox.Show(excError.Message)
 		Finally
 			dapCt3.Dispose()
 			dasCt3.Dispose()
@@ -343,7 +343,7 @@ Partial Public Class frmNom_ConsultarContratos
 				End If
 			End If
 		Catch excError As Exception
-			MessageBox.Show(excError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			MessageBox.Show(excError.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		Finally
 			dapGpo.Dispose()
 			dasGpo.Dispose()

@@ -647,7 +647,7 @@ Public Class frmNom_ConsultarEmps
                     Catch ex As Exception
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             cnnBDNom.Close()
@@ -693,7 +693,7 @@ Public Class frmNom_ConsultarEmps
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -742,7 +742,7 @@ Public Class frmNom_ConsultarEmps
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -778,7 +778,7 @@ Public Class frmNom_ConsultarEmps
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -811,7 +811,7 @@ Public Class frmNom_ConsultarEmps
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -851,7 +851,7 @@ Public Class frmNom_ConsultarEmps
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -885,7 +885,7 @@ Public Class frmNom_ConsultarEmps
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -1206,7 +1206,7 @@ Public Class frmNom_ConsultarEmps
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()

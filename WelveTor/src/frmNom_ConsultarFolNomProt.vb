@@ -219,7 +219,7 @@ Public Class frmNom_ConsultarFolNomProt
 
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             cnnBDNom.Close()
@@ -303,7 +303,7 @@ Public Class frmNom_ConsultarFolNomProt
 
             'Muestra mensaje de error y termina ejecución.
         Catch ept As Exception
-            MessageBox.Show(ept.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ept.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             dapGpo.Dispose()
@@ -340,7 +340,7 @@ Public Class frmNom_ConsultarFolNomProt
 
             'Muestra mensaje de error y termina ejecución.
         Catch ept As Exception
-            MessageBox.Show(ept.Message.ToString)
+            MessageBox.Show(ept.Message)
             Throw
 
         Finally
@@ -374,7 +374,7 @@ Public Class frmNom_ConsultarFolNomProt
 
                     End Try
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             cnnBDNom.Close()
@@ -428,7 +428,7 @@ Public Class frmNom_ConsultarFolNomProt
                 End If
 
             Catch ept As Exception
-                MessageBox.Show(ept.Message.ToString)
+                MessageBox.Show(ept.Message)
             End Try ' se cierra el tray
         Finally
             'Vaciando....

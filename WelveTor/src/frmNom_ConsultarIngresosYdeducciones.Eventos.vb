@@ -95,7 +95,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                     Asigna_campos()
                     Me.Close()
                 Catch excepcion As Exception
-                    MessageBox.Show(excepcion.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(excepcion.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6
                 Proceso_Imprimir()

@@ -59,7 +59,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -101,7 +101,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -143,7 +143,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
         Finally
             cmdClaCon.Dispose()
             dapClaCon.Dispose()
@@ -286,7 +286,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -312,7 +312,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 davAcu = dasAcu.Tables("tblAcu").DefaultView
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapAcu.Dispose()
             dasAcu.Dispose()
@@ -513,7 +513,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
             End Try
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
         Finally
             cmdNom.Dispose()
             cnnBDNom.Close()
@@ -543,7 +543,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString())
+            MessageBox.Show(exc.Message)
         Finally
             cmdIms.Dispose()
             dapIms.Dispose()
@@ -623,7 +623,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 davCon2 = dasCon2.Tables("tabCon2").DefaultView
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCon2.Dispose()
             dasCon2.Dispose()

@@ -51,7 +51,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 davIngVar = dasIngVar.Tables("tabIngVar").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapIngVar.Dispose()
             dasIngVar.Dispose()

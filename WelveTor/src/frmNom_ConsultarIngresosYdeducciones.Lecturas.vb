@@ -38,7 +38,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As System.Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
         End Try
@@ -129,7 +129,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapTabVacAgu.Dispose()
             dasTabVacAgu.Dispose()
@@ -235,7 +235,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                     Catch ex As System.Exception
                     End Try
                 Catch ex As System.Exception
-                    MessageBox.Show(ex.Message.ToString())
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
 
@@ -403,7 +403,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 End If
             End If
         Catch ex As System.Exception
-            MessageBox.Show(ex.Message.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             ' The Finally runs on every call, so the reader is closed even when a read fails.
             cmdEmp.Dispose()
@@ -441,7 +441,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -465,10 +465,10 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                     Call Leer_Con()
                     dr1.Item("aDCon") = strDesCon.Trim
                 Catch ex As System.Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Catch ex As System.Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next
     End Sub
@@ -483,10 +483,10 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                     Call Leer_Con()
                     dr1.Item("aDCon") = strDesCon.Trim
                 Catch ex As System.Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Catch ex As System.Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         Next
 
@@ -519,7 +519,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCon.Dispose()
             dapCon.Dispose()
@@ -550,7 +550,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -580,7 +580,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()

@@ -158,7 +158,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                     End If
                 End If
             Catch Ex As Exception
-                MessageBox.Show(Ex.Message.ToString)
+                MessageBox.Show(Ex.Message)
             End Try
             If grdEmp.CurrentRowIndex <> -1 Then
                 grdEmp.UnSelect(grdEmp.CurrentRowIndex)
@@ -340,7 +340,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -377,7 +377,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -448,7 +448,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 davNomNom = dasNomNom.Tables("tabNomNom").DefaultView
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNomNom.Dispose()
             dasNomNom.Dispose()

@@ -206,7 +206,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
                 davEmp(grdEmp.CurrentRowIndex)("aIspt") = decIspt
                 davEmp(grdEmp.CurrentRowIndex)("aImss") = decImss
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             grdEmp.UnSelect(grdEmp.CurrentRowIndex)
             grdEmp.CurrentRowIndex = intI + 1
@@ -246,7 +246,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
 
         Catch ex As Exception
 
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Disposing the DataSet does not clear its tables, so davConIng is still usable after
             ' this method returns.
@@ -281,7 +281,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
 
         Catch ex As Exception
 
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapNom.Dispose()
             dasNom.Dispose()
@@ -311,7 +311,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
 
         Catch ex As Exception
 
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapIngr.Dispose()
             dasIngr.Dispose()
@@ -337,7 +337,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
 
         Catch ex As Exception
 
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEgre.Dispose()
             dasEgre.Dispose()
@@ -356,7 +356,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
             strDatos = strEmp
             Actualiza_datos()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         Finally
             dapEmp.Dispose()
@@ -387,7 +387,7 @@ Partial Public Class frmNom_ConsultarIngresosYdeducciones
 
         Catch ex As Exception
 
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         Finally
             cmdEmp.Dispose()

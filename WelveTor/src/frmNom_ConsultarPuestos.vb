@@ -69,7 +69,7 @@ Public Class frmNom_ConsultarPuestos
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 6 'Botón de impresión de reportes
@@ -87,7 +87,7 @@ Public Class frmNom_ConsultarPuestos
                     ' exception.
                     Registra_seguridad()
                 Catch ex As Exception
-                    System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
+                    System.Windows.Forms.MessageBox.Show(ex.Message, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -172,7 +172,7 @@ Public Class frmNom_ConsultarPuestos
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             'Libera recursos
             cmdPue.Dispose()
@@ -262,7 +262,7 @@ Public Class frmNom_ConsultarPuestos
 
         Catch ex As Exception
             'No se tienen acceso a los datos
-            System.Windows.Forms.MessageBox.Show(ex.Message.ToString, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
         Finally
             'Libera recursos
             dapGpo.Dispose()

@@ -51,14 +51,14 @@ Partial Public Class frmNom_ConsultarSua
                     Try
                         Print(1, strLinea)
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                     ' PrintLine ends the record; it runs even when Print has failed and shown a
                     ' message.
                     PrintLine(1)
 
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Case 1
                 Try
@@ -84,7 +84,7 @@ Partial Public Class frmNom_ConsultarSua
                     Try
                         Print(1, strLinea)
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                     PrintLine(1)
                 Catch ex As Exception
@@ -116,7 +116,7 @@ Partial Public Class frmNom_ConsultarSua
                     Try
                         Print(1, strLinea)
                     Catch ex As Exception
-                        MessageBox.Show(ex.Message.ToString)
+                        MessageBox.Show(ex.Message)
                     End Try
                     PrintLine(1)
 
@@ -146,7 +146,7 @@ Partial Public Class frmNom_ConsultarSua
                         Try
                             Print(1, strLinea)
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                         PrintLine(1)
 
@@ -196,12 +196,12 @@ Partial Public Class frmNom_ConsultarSua
             Try
                 Print(1, strLinea)
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             PrintLine(1)
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub

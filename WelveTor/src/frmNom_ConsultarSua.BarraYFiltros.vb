@@ -95,7 +95,7 @@ Partial Public Class frmNom_ConsultarSua
                     Asigna_campos()
                     Me.Close()
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                 End Try
             Case 6 'Impresión
                 Proceso_Imprimir()
@@ -125,7 +125,7 @@ Partial Public Class frmNom_ConsultarSua
                             proProc.WaitForExit()
                             proProc.Close()
                         Catch ex As Exception
-                            MessageBox.Show(ex.Message.ToString)
+                            MessageBox.Show(ex.Message)
                         End Try
                     End If
                 End If
@@ -509,7 +509,7 @@ Partial Public Class frmNom_ConsultarSua
             cmdDatos = New SqlCommand(strDatos, cnnBDNom2)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         Finally
             ' The command is disposed whether or not the statement succeeded.
             cmdDatos.Dispose()

@@ -164,7 +164,7 @@ Partial Public Class frmNom_ConsultarSua
             End If
 
         Catch Err As Exception
-            MessageBox.Show(Err.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Err.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()

@@ -234,7 +234,7 @@ Partial Public Class frmNom_ConsultarSua
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx2.Dispose()
             dasCdx2.Dispose()
@@ -311,7 +311,7 @@ Partial Public Class frmNom_ConsultarSua
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdAbm.Dispose()
             dapAbm.Dispose()
@@ -338,7 +338,7 @@ Partial Public Class frmNom_ConsultarSua
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdAbm.Dispose()
             dapAbm.Dispose()
@@ -372,7 +372,7 @@ Partial Public Class frmNom_ConsultarSua
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCiu.Dispose()
             dapCiu.Dispose()
@@ -401,7 +401,7 @@ Partial Public Class frmNom_ConsultarSua
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -429,7 +429,7 @@ Partial Public Class frmNom_ConsultarSua
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -463,7 +463,7 @@ Partial Public Class frmNom_ConsultarSua
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -492,7 +492,7 @@ Partial Public Class frmNom_ConsultarSua
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()

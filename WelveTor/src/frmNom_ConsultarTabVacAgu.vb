@@ -351,7 +351,7 @@ Public Class frmNom_ConsultarTabVacAgu
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -386,7 +386,7 @@ Public Class frmNom_ConsultarTabVacAgu
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
@@ -426,7 +426,7 @@ Public Class frmNom_ConsultarTabVacAgu
             davCdx = dasCdx.Tables("tblCdx").DefaultView
             grdCdx.DataSource = davCdx
         Catch Exc As Exception
-            MessageBox.Show(Exc.Message.ToString)
+            MessageBox.Show(Exc.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()

@@ -585,7 +585,7 @@ Public Class frmNom_DefIngSujDed
             davCdx.Item(grdCdx.CurrentRowIndex)("aSta") = strSta
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         End Try
 
         lblReg.Text = davCdx.Count.ToString
@@ -657,7 +657,7 @@ Public Class frmNom_DefIngSujDed
             dapCdx.Update(dasCdx, "tblCdx")
             Beep()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
@@ -705,7 +705,7 @@ Public Class frmNom_DefIngSujDed
 
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString) '
+            MessageBox.Show(exc.Message) '
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -740,7 +740,7 @@ Public Class frmNom_DefIngSujDed
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdTab.Dispose()
             dapTab.Dispose()
@@ -777,7 +777,7 @@ Public Class frmNom_DefIngSujDed
             grdCdx.DataSource = davCdx
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()
@@ -800,7 +800,7 @@ Public Class frmNom_DefIngSujDed
             grdCdx.DataSource = davCdx
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx.Dispose()
             cnnBDNomCdx.Close()

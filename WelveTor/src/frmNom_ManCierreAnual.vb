@@ -790,7 +790,7 @@ Public Class frmNom_ManCierreAnual
                         'nadita, no carga este concepto 
                     End Try
                 Catch exc As Exception
-                    MessageBox.Show(exc.Message.ToString)
+                    MessageBox.Show(exc.Message)
                 End Try
             Next intI
             cnnBDNom.Close() : cnnBDNom.Dispose()
@@ -881,7 +881,7 @@ Public Class frmNom_ManCierreAnual
                 davTab = dasTab.Tables("tblTab").DefaultView
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapTab.Dispose() : dasTab.Dispose() : cnnBDNomTab.Close() : cnnBDNomTab.Dispose()
         End Try
@@ -904,7 +904,7 @@ Public Class frmNom_ManCierreAnual
                 davConIng = dasConIng.Tables("tabConIng").DefaultView
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapConIng.Dispose() : dasConIng.Dispose() : cnnBDConIng.Close() : cnnBDConIng.Dispose()
         End Try
@@ -937,7 +937,7 @@ Public Class frmNom_ManCierreAnual
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCon.Dispose() : dapCon.Dispose() : darCon.Close()
             cnnBDNomCon.Close() : cnnBDNomCon.Dispose()
@@ -989,7 +989,7 @@ Public Class frmNom_ManCierreAnual
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdEmp.Dispose() : dapEmp.Dispose() : darEmp.Close()
         End Try
@@ -1028,7 +1028,7 @@ Public Class frmNom_ManCierreAnual
                 davEmp = dasEmp.Tables("tabEmp").DefaultView
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             dasEmp.Dispose()
@@ -1059,7 +1059,7 @@ Public Class frmNom_ManCierreAnual
                         'nada
                     End Try
                 Catch exc As Exception
-                    MessageBox.Show(exc.Message.ToString)
+                    MessageBox.Show(exc.Message)
                 End Try
             Next intI
             cnnBDNomEmp.Close() : cnnBDNomEmp.Dispose()

@@ -74,7 +74,7 @@ Partial Public Class frmNom_ManEmail
             If txtSvr.Text = "" Then txtSvr.Text = "smtp.live.com"
             If txtPto.Text = "" Then txtPto.Text = "587"
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         Finally
             If Not darNom Is Nothing Then darNom.Close()
             cmdNom.Dispose()

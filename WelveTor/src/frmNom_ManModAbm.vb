@@ -441,7 +441,7 @@ Public Class frmNom_ManModAbm
                 If grdEmp.CurrentRowIndex <> -1 Then grdEmp.Select(0)
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapEmp.Dispose()
             ' Grabar_Tabla and carga_Vista keep using the rows of dasEmp after this point.
@@ -522,7 +522,7 @@ Public Class frmNom_ManModAbm
                     End Try
 
                 Catch ex As Exception
-                    MessageBox.Show(ex.Message.ToString)
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
             cnnBDNom.Close()
@@ -642,7 +642,7 @@ Public Class frmNom_ManModAbm
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
@@ -672,7 +672,7 @@ Public Class frmNom_ManModAbm
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
@@ -702,7 +702,7 @@ Public Class frmNom_ManModAbm
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
@@ -739,7 +739,7 @@ Public Class frmNom_ManModAbm
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
@@ -769,7 +769,7 @@ Public Class frmNom_ManModAbm
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -799,7 +799,7 @@ Public Class frmNom_ManModAbm
             End If
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdClaCon.Dispose()
             dapClaCon.Dispose()
@@ -816,7 +816,7 @@ Public Class frmNom_ManModAbm
             davEmp(grdEmp.CurrentRowIndex).Item("aSueDia") = decSueDia
             davEmp(grdEmp.CurrentRowIndex).Item("aSueInt") = decSueInt
         Catch Ex As Exception
-            MessageBox.Show(Ex.Message.ToString)
+            MessageBox.Show(Ex.Message)
         End Try
         lblReg.Text = davEmp.Count.ToString
         bolNuevoCdx = True
@@ -871,7 +871,7 @@ Public Class frmNom_ManModAbm
             dapEmp.Update(dasEmp, "tabEmp")
             Beep() 'Indica que concluyó el proceso
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             dapEmp.Dispose()
             cnnBDNomEmp.Close()     'Close
