@@ -66,10 +66,8 @@ Imports Microsoft.VisualBasic
             End Function
 
             Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-                Dim key As String
                 ' The request is never read, so this returns Nothing for every request.
-                key = Nothing
-                Return key
+                Return Nothing
             End Function
 
         End Class

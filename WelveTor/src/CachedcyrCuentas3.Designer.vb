@@ -41,10 +41,9 @@ Public Class CachedcyrCuentas3
     End Function
 
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
 
 
-        Return key
+        Return Nothing
     End Function
 
 #End Region

@@ -51,10 +51,9 @@ Public Class CachedcyrDeduccionesSat
     ''' Always Nothing, so no custom cache key is supplied.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
 
 
-        Return key
+        Return Nothing
     End Function
 
 #End Region

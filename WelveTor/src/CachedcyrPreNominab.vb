@@ -75,10 +75,8 @@ Public Class CachedcyrPreNominab
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
         'by default, the ReportSource object will compute the cache key
-        Dim key As String
         ' Always Nothing, and request is never read, so the default key is used.
-        key = Nothing
-        Return key
+        Return Nothing
     End Function
 
 End Class

@@ -235,7 +235,6 @@ Public Class CachedTarjetaTiempoD000
     ''' Returning Nothing leaves Crystal Reports to use its default cache key.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
 End Class

@@ -170,10 +170,9 @@ Public Class CachedcyrConceptosDem
     ''' Always Nothing, so no customized cache key is supplied for any request.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
 
 
-        Return key
+        Return Nothing
     End Function
 
 #End Region

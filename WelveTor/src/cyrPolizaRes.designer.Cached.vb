@@ -17,10 +17,9 @@ Public Class CachedcyrPolizaRes
         Return report
     End Function
     Public Overridable Function GetCustomizedCacheKey(ByVal request As Global.CrystalDecisions.Shared.RequestContext) As String Implements Global.CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
 
         ' Always Nothing; the request plays no part in the key.
-        Return key
+        Return Nothing
     End Function
     Public Overridable Property IsCacheable() As Boolean Implements Global.CrystalDecisions.ReportSource.ICachedReport.IsCacheable
         Get

@@ -239,10 +239,8 @@ Public Class CachedcyrPreNomina
         'by default, the ReportSource object will compute the cache key, 
         'but you can customize it by returning the string to use as a 
         'cache key prefix
-        Dim key As String
         ' Always Nothing, and request is unused, so the default cache key applies unchanged.
-        key = Nothing
-        Return key
+        Return Nothing
     End Function
 
 End Class

@@ -220,11 +220,9 @@ Public Class CachedcyrPreNominaRes
         'by default, the ReportSource object will compute the cache key, 
         'but you can customize it by returning the string to use as a 
         'cache key prefix
-        Dim key As String
         ' Always Nothing, and request is unused, so the cache key comes only from the default
         ' computation.
-        key = Nothing
-        Return key
+        Return Nothing
     End Function
 
 End Class
