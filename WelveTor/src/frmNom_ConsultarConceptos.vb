@@ -133,10 +133,9 @@ Public Class frmNom_ConsultarConceptos
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
 
         ' Obtiene el index de boton presionado
-        Dim intResp As Integer = tbaPrincipal.Buttons.IndexOf(e.Button)
 
         ' Buttons 0 and 1 are separators, so index 2 is the Imprimir button.
-        If intResp = 2 Then
+        If tbaPrincipal.Buttons.IndexOf(e.Button) = 2 Then
             Cursor.Current = Cursors.WaitCursor
             modStaRei = ""
             Select Case cmbTab.SelectedIndex.ToString

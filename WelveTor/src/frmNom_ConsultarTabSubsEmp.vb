@@ -148,9 +148,8 @@ Partial Public Class frmNom_ConsultarTabSubsEmp
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
 
         ' Buttons 0 and 1 are separators, so index 2 is Imprimir.
-        Dim ButtonPressed As Integer = tbaPrincipal.Buttons.IndexOf(e.Button)
 
-        If ButtonPressed = 2 Then 'REPORTE
+        If tbaPrincipal.Buttons.IndexOf(e.Button) = 2 Then 'REPORTE
 
             Cursor.Current = Cursors.WaitCursor
             modStaRei = ""

@@ -107,11 +107,10 @@ Public Class frmNom_ConsultarTablasIspt
     End Sub
 
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
-        Dim intControl As Integer = tbaPrincipal.Buttons.IndexOf(e.Button)
         Dim strControl As String
         ' Index 2 is the Imprimir button because two separators come first in
         ' tbaPrincipal.Buttons. Reordering the buttons changes this index.
-        If intControl = 2 Then
+        If tbaPrincipal.Buttons.IndexOf(e.Button) = 2 Then
             Cursor.Current = Cursors.WaitCursor
             modStaRei = ""
             Dim intTab As Integer = cmbTab.SelectedIndex
