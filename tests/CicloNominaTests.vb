@@ -157,32 +157,8 @@ Public Class CicloNominaTests
         Dim m As frmNom_MenuPrincipal = Sesion()
         ' The main window's Load names the concepts the system defines (ordinary salary 01, ISPT 01, IMSS 02); Sesion skips Load.
         EnUi(Sub() GetType(frmNom_MenuPrincipal).GetMethod("ConceptosDefinidos_PorSistema", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, Nothing))
-        If Not bolRepetidos Then EnUi(Sub() Responder_Repetidos())
-        bolRepetidos = True
         Return m
     End Function
-
-    Private Shared bolRepetidos As Boolean
-    Private Shared ReadOnly vistos As New HashSet(Of Form)
-
-    ''' <summary>Entorno answers a message box only when its text object differs from the last one, so a second box with the
-    ''' same exception text (Mono's DataGrid.Select on an empty grid, once per employee) would wait forever: answer those.</summary>
-    Private Shared Sub Responder_Repetidos()
-        Dim tmr As New Timer With {.Interval = 120}
-        AddHandler tmr.Tick, Sub()
-                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If f.GetType().Name <> "MessageBoxForm" OrElse vistos.Contains(f) Then Continue For
-                                     Dim texto As Object = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
-                                     If Mensajes.Count = 0 OrElse Not ReferenceEquals(Mensajes(Mensajes.Count - 1), texto) Then Continue For
-                                     vistos.Add(f)
-                                     If Not f.Visible Then Continue For
-                                     Mensajes.Add(CStr(texto))
-                                     Dim b As Button = f.Controls.OfType(Of Button)().First()
-                                     GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
-                                 Next
-                             End Sub
-        tmr.Start()
-    End Sub
 
     ''' <summary>A NomPno row (Mono's DataGrid.Select fails on an empty grid, so forms listing NomPno need one).</summary>
     Friend Shared Sub FolioPreNomina(fol As String, sta As String, Optional mes As String = "03")

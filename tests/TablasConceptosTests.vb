@@ -90,12 +90,6 @@ Public Class TablasConceptosTests
                  End Sub)
     End Sub
 
-    ''' <summary>A session; a mark in Mensajes so that a message repeated from an earlier test is answered too.</summary>
-    Private Shared Function Inicio() As frmNom_MenuPrincipal
-        Mensajes.Add("-")
-        Return Sesion()
-    End Function
-
     Private Shared Function Carpeta() As String
         Dim d As String = Path.Combine(Trabajo, "tablas") & Path.DirectorySeparatorChar
         Directory.CreateDirectory(d)
@@ -106,7 +100,7 @@ Public Class TablasConceptosTests
     ' --- Tablas de ISPT ---
     <Fact>
     Public Sub TablaIspt_CapturaGrabaExportaImportaEImprime()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Dim d As String = Carpeta()
         Ejecutar(BDNom, "DELETE FROM NomTab WHERE NomTab_Cve LIKE '10%'")
         Dim rpt As ReportDocument = Nothing
@@ -150,7 +144,7 @@ Public Class TablasConceptosTests
 
     <Fact>
     Public Sub TablaIspt_ReporteDelMenu_DaLaTablaElegidaEnOrden()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Ejecutar(BDNom, "DELETE FROM NomTab WHERE NomTab_Cve LIKE '07%'")
         Insertar(BDNom, "NomTab", "NomTab_Cve", "07", "NomTab_Pos", "02", "NomTab_Inf", 200.01D, "NomTab_Sup", 900D)
         Insertar(BDNom, "NomTab", "NomTab_Cve", "07", "NomTab_Pos", "01", "NomTab_Inf", 0.01D, "NomTab_Sup", 200D)
@@ -168,7 +162,7 @@ Public Class TablasConceptosTests
     ' --- Subsidio para el empleo ---
     <Fact>
     Public Sub SubsidioEmpleo_CapturaGrabaEImprimeDesdeElMenu()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Ejecutar(BDNom, "DELETE FROM NomSub WHERE NomSub_Cve LIKE '30%'")
         Ventana(Of frmNom_AltaTablaSubEmp)(Sub() m.mnuAltTabSubEmp.PerformClick(),
             Sub(f)
@@ -199,7 +193,7 @@ Public Class TablasConceptosTests
     ' --- Porcentajes de IMSS ---
     <Fact>
     Public Sub PorcentajesImss_GrabaLaFilaYElReporteLlegaAlVisor()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Ventana(Of frmNom_AltaPorImss)(Sub() m.mnuAltPorImss.PerformClick(),
             Sub(f)
                 f.txtRtPa.Text = "0.54355" : Llamar(f, "txtRtPa_LostFocus", f.txtRtPa, EventArgs.Empty)
@@ -227,7 +221,7 @@ Public Class TablasConceptosTests
 
     <Fact>
     Public Sub PorcentajesImss_GrabarTomaLaCajaQueSeEstaEditando()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         ' The toolbar takes no focus, so the box being edited has not lost it when Grabar is clicked.
         Ventana(Of frmNom_AltaPorImss)(Sub() m.mnuAltPorImss.PerformClick(),
             Sub(f)
@@ -241,7 +235,7 @@ Public Class TablasConceptosTests
     ' --- Vacaciones y aguinaldo ---
     <Fact>
     Public Sub VacacionesAguinaldo_CreaLaTablaSolaGrabaEImprime()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Ejecutar(BDNom, "DELETE FROM NomVac")
         Insertar(BDNom, "NomVac", "NomVac_Cve", "01", "NomVac_Vac", 12D, "NomVac_Agu", 20D, "NomVac_Pri", 25D)
         Respuestas.Enqueue("Yes")
@@ -297,7 +291,7 @@ Public Class TablasConceptosTests
 
     <Fact>
     Public Sub TablaAplicacionContable_NombraLaCuentaDeBDCntGrabaEImprime()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         CatalogosAplCon()
         Ventana(Of frmNom_AltaTabAplCon)(Sub() m.mnuAltTabAplCon.PerformClick(),
             Sub(f)
@@ -332,7 +326,7 @@ Public Class TablasConceptosTests
 
     <Fact>
     Public Sub TablaAplicacionContable_RechazaCuentaConSubcuentasYMayorInexistente()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         CatalogosAplCon()
         Ventana(Of frmNom_AltaTabAplCon)(Sub() m.mnuAltTabAplCon.PerformClick(),
             Sub(f)
@@ -349,7 +343,7 @@ Public Class TablasConceptosTests
 
     <Fact>
     Public Sub Conceptos_AltaConClaveSatDeLaBusquedaGrabaEImprime()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Ejecutar(BDNom, "DELETE FROM NomCon WHERE NomCon_Pos = '85'")
         Ventana(Of frmNom_AltaConceptos)(Sub() m.mnuAltConIngDed.PerformClick(),
             Sub(f)
@@ -384,7 +378,7 @@ Public Class TablasConceptosTests
 
     <Fact>
     Public Sub Conceptos_PrestamoSinTablaDeFolios_NoSeRegistra_YClaveSatInexistenteSeMarca()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Ejecutar(BDNom, "DELETE FROM NomCon WHERE NomCon_Pos = '85'")
         Ventana(Of frmNom_AltaConceptos)(Sub() m.mnuAltConIngDed.PerformClick(),
             Sub(f)
@@ -435,7 +429,7 @@ Public Class TablasConceptosTests
     ' --- Asignar DEM ---
     <Fact>
     Public Sub ConceptoDem_AsignaLaCategoriaAlConceptoYLaImprime()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Concepto("0", "86", "HORAS EXTRA PRUEBA")
         Ventana(Of frmNom_AltaConceptoDem)(Sub() m.mnuAltConDem.PerformClick(),
             Sub(f)
@@ -460,7 +454,7 @@ Public Class TablasConceptosTests
     ' --- Percepciones sujetas a deducción ---
     <Fact>
     Public Sub PercepcionesSujetas_MarcaLaDeduccionEnSuVectorYLaImprime()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         Concepto("0", "86", "HORAS EXTRA PRUEBA")
         Concepto("1", "87", "CUOTA PRUEBA")
         Dim rpt As ReportDocument = Nothing
@@ -498,7 +492,7 @@ Public Class TablasConceptosTests
 
     <Fact>
     Public Sub Prestamo_AltaConFolioDeSuSerieGrabaCxcYCdxYSaleEnElReporte()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         EmpleadoDePrestamos()
         Concepto("1", "88", "PRESTAMO PRUEBA")
         Ejecutar(BDNom, "UPDATE NomCon SET NomCon_Tip = '1', NomCon_Fol = '24' WHERE NomCon_Cve = '1' AND NomCon_Pos = '88'")
@@ -538,7 +532,7 @@ Public Class TablasConceptosTests
 
     <Fact>
     Public Sub Prestamo_RechazaConceptoQueNoEsPrestamoYEmpleadoInexistente()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         EmpleadoDePrestamos()
         Concepto("1", "89", "CUOTA NO PRESTAMO")
         Ventana(Of frmNom_AltaPrestamos)(Sub() m.mnuAltPrestamos.PerformClick(),
@@ -554,7 +548,7 @@ Public Class TablasConceptosTests
 
     <Fact>
     Public Sub Ahorro_AltaConFolioGrabaCxpYCd2ElCambioConservaLaFechaYSaleEnElReporte()
-        Dim m As frmNom_MenuPrincipal = Inicio()
+        Dim m As frmNom_MenuPrincipal = Sesion()
         EmpleadoDePrestamos()
         Concepto("1", "90", "AHORRO PRUEBA")
         Ejecutar(BDNom, "UPDATE NomCon SET NomCon_Tip = '2', NomCon_Fol = '25' WHERE NomCon_Cve = '1' AND NomCon_Pos = '90'")
