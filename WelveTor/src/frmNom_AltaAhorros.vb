@@ -26,7 +26,7 @@ Public Class frmNom_AltaAhorros
     Dim cnnBDNomEmp As New SqlClient.SqlConnection
     Dim cnnBDNomFol As New SqlClient.SqlConnection
     Dim cnnBDNomDep As New SqlClient.SqlConnection
-    Dim cnnBDCntfolio As New SqlClient.SqlConnection
+    Dim cnnBDNomFolio As New SqlClient.SqlConnection
     Dim cnnBDNomCxp As New SqlClient.SqlConnection
     Dim cnnBDNomCon As New SqlClient.SqlConnection
     Dim cnnBDNomPue As New SqlClient.SqlConnection
@@ -780,9 +780,9 @@ Public Class frmNom_AltaAhorros
 
     Private Sub Genera_folio()
         Try
-            cnnBDCntfolio.ConnectionString = modstrcnnBDNom
-            cnnBDCntfolio.Open()
-            cmdFolio = New SqlClient.SqlCommand(strIncFolio, cnnBDCntfolio)
+            cnnBDNomFolio.ConnectionString = modstrcnnBDNom
+            cnnBDNomFolio.Open()
+            cmdFolio = New SqlClient.SqlCommand(strIncFolio, cnnBDNomFolio)
             ' The scalar returned by the procedure becomes the folio number. If the call fails,
             ' intFolio keeps the value left by Leer_Folio.
             intFolio = CInt(cmdFolio.ExecuteScalar())
@@ -790,8 +790,8 @@ Public Class frmNom_AltaAhorros
             MessageBox.Show(ex.Message)
         Finally
             cmdFolio.Dispose()
-            cnnBDCntfolio.Close()
-            cnnBDCntfolio.Dispose()
+            cnnBDNomFolio.Close()
+            cnnBDNomFolio.Dispose()
         End Try
     End Sub
 

@@ -7,7 +7,7 @@ Public Class frmNom_AltaPrestamos
     Dim cnnBDNomEmp As New SqlClient.SqlConnection
     Dim cnnBDNomFol As New SqlClient.SqlConnection
     Dim cnnBDNomDep As New SqlClient.SqlConnection
-    Dim cnnBDCntfolio As New SqlClient.SqlConnection
+    Dim cnnBDNomFolio As New SqlClient.SqlConnection
     Dim cnnBDNomCxc As New SqlClient.SqlConnection
     Dim cnnBDNomCon As New SqlClient.SqlConnection
     Dim cnnBDNomPue As New SqlClient.SqlConnection
@@ -718,16 +718,16 @@ Public Class frmNom_AltaPrestamos
     ''' </summary>
     Private Sub Genera_folio()
         Try
-            cnnBDCntfolio.ConnectionString = modstrcnnBDNom
-            cnnBDCntfolio.Open()
-            cmdFolio = New SqlClient.SqlCommand(strIncFolio, cnnBDCntfolio)
+            cnnBDNomFolio.ConnectionString = modstrcnnBDNom
+            cnnBDNomFolio.Open()
+            cmdFolio = New SqlClient.SqlCommand(strIncFolio, cnnBDNomFolio)
             intFolio = cmdFolio.ExecuteScalar
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
             cmdFolio.Dispose()
-            cnnBDCntfolio.Close()
-            cnnBDCntfolio.Dispose()
+            cnnBDNomFolio.Close()
+            cnnBDNomFolio.Dispose()
         End Try
     End Sub
     Private Sub Proceso_cancelar()

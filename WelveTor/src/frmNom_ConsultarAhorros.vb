@@ -31,7 +31,7 @@ Public Class frmNom_ConsultarAhorros
     Private cnnBDNomCon As New SqlClient.SqlConnection
     Private cnnBDNomEmp As New SqlClient.SqlConnection
     Private cnnBDNomGpo As New SqlClient.SqlConnection
-    Private cnnBDCntfolio As New SqlClient.SqlConnection
+    Private cnnBDNomFolio As New SqlClient.SqlConnection
 #Region "Folios"
     Private dapFol As New SqlClient.SqlDataAdapter
     Private cmdFol As New SqlClient.SqlCommand
@@ -1121,17 +1121,17 @@ Public Class frmNom_ConsultarAhorros
     End Sub
     Private Sub Genera_folio()
         Try
-            cnnBDCntfolio.ConnectionString = modstrcnnBDNom
-            cnnBDCntfolio.Open()
-            cmdFolio = New SqlClient.SqlCommand(strIncFolio, cnnBDCntfolio)
+            cnnBDNomFolio.ConnectionString = modstrcnnBDNom
+            cnnBDNomFolio.Open()
+            cmdFolio = New SqlClient.SqlCommand(strIncFolio, cnnBDNomFolio)
             intFolio = cmdFolio.ExecuteScalar
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
             cmdFolio.Dispose()
-            cnnBDCntfolio.Close()
-            cnnBDCntfolio.Dispose()
+            cnnBDNomFolio.Close()
+            cnnBDNomFolio.Dispose()
         End Try
     End Sub
     Private Sub Exhibe_Ahorros()

@@ -7,7 +7,7 @@ Public Class frmNom_ConsultarNominas
     Dim cnnBDCnt As New SqlConnection
     Dim cnnBDNom2 As New SqlConnection
     Dim cnnBDNomFol As New SqlConnection
-    Dim cnnBDCntfolio As New SqlConnection
+    Dim cnnBDNomFolio As New SqlConnection
     Dim cnnBDTim As New SqlConnection
 
     Dim dapFol As New SqlDataAdapter
@@ -661,16 +661,16 @@ Public Class frmNom_ConsultarNominas
     End Sub
     Private Sub Genera_folio()
         Try
-            cnnBDCntfolio.ConnectionString = modstrcnnBDNom
-            cnnBDCntfolio.Open()
-            cmdFolio = New SqlCommand(strIncFolio, cnnBDCntfolio)
+            cnnBDNomFolio.ConnectionString = modstrcnnBDNom
+            cnnBDNomFolio.Open()
+            cmdFolio = New SqlCommand(strIncFolio, cnnBDNomFolio)
             intFolio = cmdFolio.ExecuteScalar()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
             cmdFolio.Dispose()
-            cnnBDCntfolio.Close()
-            cnnBDCntfolio.Dispose()
+            cnnBDNomFolio.Close()
+            cnnBDNomFolio.Dispose()
         End Try
     End Sub
 

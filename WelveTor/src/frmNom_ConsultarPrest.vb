@@ -18,7 +18,7 @@ Public Class frmNom_ConsultarPrest
     Dim cnnBDNomCon As New SqlConnection
     Dim cnnBDNomEmp As New SqlConnection
     Dim cnnBDNomGpo As New SqlConnection
-    Dim cnnBDCntfolio As New SqlConnection
+    Dim cnnBDNomFolio As New SqlConnection
     Dim dapFol As New SqlDataAdapter
     Dim cmdFol As New SqlCommand
     Dim darFol As SqlDataReader
@@ -1248,10 +1248,10 @@ Public Class frmNom_ConsultarPrest
 
     Private Sub Genera_folio()
         Try
-            cnnBDCntfolio.ConnectionString = modstrcnnBDNom
-            cnnBDCntfolio.Open()
+            cnnBDNomFolio.ConnectionString = modstrcnnBDNom
+            cnnBDNomFolio.Open()
 
-            cmdFolio = New System.Data.SqlClient.SqlCommand(strIncFolio, cnnBDCntfolio)
+            cmdFolio = New System.Data.SqlClient.SqlCommand(strIncFolio, cnnBDNomFolio)
 
             ' The procedure's scalar result is converted implicitly to Integer.
             intFolio = cmdFolio.ExecuteScalar()
@@ -1260,8 +1260,8 @@ Public Class frmNom_ConsultarPrest
             MessageBox.Show(Ex.Message)
         Finally
             cmdFolio.Dispose()
-            cnnBDCntfolio.Close()
-            cnnBDCntfolio.Dispose()
+            cnnBDNomFolio.Close()
+            cnnBDNomFolio.Dispose()
         End Try
     End Sub
 

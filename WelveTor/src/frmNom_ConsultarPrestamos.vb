@@ -31,7 +31,7 @@ Public Class frmNom_ConsultarPrestamos
     Dim cnnBDNomCon As New SqlConnection
     Dim cnnBDNomEmp As New SqlConnection
     Dim cnnBDNomGpo As New SqlConnection
-    Dim cnnBDCntfolio As New SqlConnection
+    Dim cnnBDNomFolio As New SqlConnection
 
     'Para el catálogo de folios
     Dim dapFol As New SqlDataAdapter
@@ -1225,16 +1225,16 @@ Public Class frmNom_ConsultarPrestamos
     ''' </summary>
     Private Sub Genera_folio()
         Try
-            cnnBDCntfolio.ConnectionString = modstrcnnBDNom
-            cnnBDCntfolio.Open()
-            cmdFolio = New SqlCommand(strIncFolio, cnnBDCntfolio)
+            cnnBDNomFolio.ConnectionString = modstrcnnBDNom
+            cnnBDNomFolio.Open()
+            cmdFolio = New SqlCommand(strIncFolio, cnnBDNomFolio)
             intFolio = cmdFolio.ExecuteScalar
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
             cmdFolio.Dispose()
-            cnnBDCntfolio.Close()
-            cnnBDCntfolio.Dispose()
+            cnnBDNomFolio.Close()
+            cnnBDNomFolio.Dispose()
         End Try
     End Sub
 
