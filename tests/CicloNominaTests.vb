@@ -55,6 +55,26 @@ Public Class CicloNominaTests
     End Sub
 
     <Fact>
+    Public Sub CalcularNomina_ConceptoYaGrabado_NoSeCapturaDeNuevo()
+        Dim m As frmNom_MenuPrincipal = Inicio()
+        PreNominaCalculada("13000009")
+        If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomCec WHERE NomCec_Clave = '131'")) = 0 Then Insertar(BDNom, "NomCec", "NomCec_Clave", "131", "NomCec_Nombre", "CENTRO CICLO")
+        Dim cec As Object = Escalar(BDNom, "SELECT NomDep_Cec FROM NomDep WHERE NomDep_Cve = '131'")
+        Ejecutar(BDNom, "UPDATE NomDep SET NomDep_Cec = '131' WHERE NomDep_Cve = '131'") ' vwNom joins the department's cost centre
+        Try
+            AbrirCargada(Of frmNom_CalcularNomina)(Sub() m.mnuAltCalcNomina.PerformClick(),
+                                                   Sub(f)
+                                                       f.txtCve.Text = "13000009"
+                                                       f.txtEmp.Text = "13001"
+                                                       f.txtCon.Text = "01" ' 13001's salary is already in the folio
+                                                       Assert.Equal("Ya existe este registro de nomina", f.ErrorProv.GetError(f.txtCon))
+                                                   End Sub)
+        Finally
+            Ejecutar(BDNom, "UPDATE NomDep SET NomDep_Cec = @p0 WHERE NomDep_Cve = '131'", cec)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub GenerarNomina_Genera_NominaYArchivoDelBanco()
         Dim m As frmNom_MenuPrincipal = Inicio()
         PreNominaCalculada("13000003")

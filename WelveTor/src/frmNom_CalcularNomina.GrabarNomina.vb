@@ -389,7 +389,7 @@ Partial Public Class frmNom_CalcularNomina
             .AddWithValue("@aDep", txtDep.Text)
             .AddWithValue("@aPue", txtPue.Text)
             .AddWithValue("@aTip", If(strCmbTip, ""))
-            .AddWithValue("@aPos", If(strCmbTip, ""))
+            .AddWithValue("@aPos", txtCon.Text)
             .AddWithValue("@aFolNom", txtCve.Text)
         End With
     End Sub
