@@ -528,6 +528,23 @@ Public Class TablasConceptosTests
         Dim p As DataRow = rpt.DataSourceTable.Select("aCve = '" & strCve & "'").Single()
         Assert.Equal({1200D, 0D}, {CDec(p("aDeb")), CDec(p("aHab"))})
         Assert.True(rpt.DataSourceTable.Rows.Cast(Of DataRow).All(Function(x) CStr(x("aEmp")) = "90012"))
+        ' The detailed report of the folio lookup lists the employee's loans only.
+        ImssAnualesTests.Empleado("90013")
+        Insertar(BDNom, "NomCxc", "NomCxc_Cve", "2499999999", "NomCxc_Emp", "90013")
+        Insertar(BDNom, "NomCdx", "NomCdx_Cve", "2499999999", "NomCdx_Emp", "90013")
+        Ventana(Of frmNom_AltaPrestamos)(Sub() m.mnuAltPrestamos.PerformClick(),
+            Sub(f)
+                f.txtEmp.Text = "90012"
+                Mientras(Sub() f.mnuConFol.PerformClick(), Function(x) TypeOf x Is frmNom_ConsultarPrest AndAlso Cargada(x),
+                         Sub(x)
+                             DirectCast(x, frmNom_ConsultarPrest).chkRep.Checked = True
+                             rpt = Reporte(Sub() Pulsar(DirectCast(x, frmNom_ConsultarPrest).tbaPrincipal, 6))
+                             x.Close()
+                         End Sub)
+            End Sub)
+        Assert.Equal("cyrPrestamosDet", rpt.ReportName())
+        Assert.Single(rpt.DataSourceTable.Select("aCve = '" & strCve & "'"))
+        Assert.True(rpt.DataSourceTable.Rows.Cast(Of DataRow).All(Function(x) CStr(x("aEmp")) = "90012"))
     End Sub
 
     <Fact>

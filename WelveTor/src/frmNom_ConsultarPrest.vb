@@ -231,8 +231,10 @@ Public Class frmNom_ConsultarPrest
 
                     Cargar_Vista2()
 
-                    ' Refreshes the on-screen grid, which stays bound to davCdx.
+                    ' Refreshes the on-screen grid, which stays bound to davCdx, and gives the
+                    ' report the grid's filters.
                     Procesa_grid()
+                    davCdx2.RowFilter = strFiltro
 
                     modDataView = davCdx2
 
@@ -1327,10 +1329,11 @@ Public Class frmNom_ConsultarPrest
             cnnBDNom.ConnectionString = modstrcnnBDNom
             cnnBDNom.Open()
 
-            ' No employee condition here, so the detailed report loads every row of vwCdx.
-            strCdx2 = "SELECT * FROM vwCdx "
+            ' The detailed report takes the same employee as the on-screen list.
+            strCdx2 = "SELECT * FROM vwCdx WHERE aEmp = @Emp"
 
             dapCdx2.SelectCommand = New SqlClient.SqlCommand(strCdx2, cnnBDNom)
+            dapCdx2.SelectCommand.Parameters.AddWithValue("@Emp", ValorParam(modClaveEmp))
             dasCdx2 = New DataSet
 
             dapCdx2.Fill(dasCdx2, "tblCdx2")
