@@ -118,6 +118,16 @@ Public Class ImssAnualesTests
     End Sub
 
     <Fact>
+    Public Sub ComunicacionSua_LeeLasIncapacidadesDelEmpleadoSinError()
+        SesionConArranque()
+        Empleado("15014")
+        mStaOpc = 3
+        Dim n As Integer = Mensajes.Count
+        Assert.NotNull(Abrir(Of frmNom_ConsultarSua)(Sub() Call New frmNom_ConsultarSua().Show()))
+        Assert.DoesNotContain(Mensajes.Skip(n), Function(x) x.Contains("NomAbm_FecMov"))
+    End Sub
+
+    <Fact>
     Public Sub Patrones_AltaYReporte()
         Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Ejecutar(BDNom, "DELETE FROM NomPat WHERE NomPat_Cve = '151'")

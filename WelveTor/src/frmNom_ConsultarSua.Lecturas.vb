@@ -323,7 +323,7 @@ Partial Public Class frmNom_ConsultarSua
         decSueInt = 0
         Try
             ' This reuses dapAbm, dasAbm and davAbm, replacing what Leer_Abm left bound to grdAbm.
-            strAbm = "SELECT * FROM NomInc WHERE NomInc_Emp = " & PreparaStr(strCveEmp) & " AND " & strFilFecha & " ORDER BY NomAbm_FecMov DESC"
+            strAbm = "SELECT * FROM NomInc WHERE NomInc_Emp = " & PreparaStr(strCveEmp) & " AND " & Replace(strFilFecha, "NomAbm_FecMov", "NomInc_Fei") & " ORDER BY NomInc_Fei DESC"
             dapAbm.SelectCommand = New SqlClient.SqlCommand(strAbm, cnnBDNomAbm)
             dasAbm = New DataSet
             dapAbm.Fill(dasAbm, "tabAbm")
