@@ -160,8 +160,7 @@ Partial Public Class frmNom_ConsultarSua
                     strLinea += strTip
                     strLinea += strFecMod
                     strLinea += strFol
-                    ' strFol is written twice in a row.
-                    strLinea += strFol
+                    strLinea += strDiaInc
                     strLinea += strSueInt
 
                     ' Unlike the other branches, this Print and PrintLine have no Try, so an error
