@@ -609,6 +609,19 @@ Public Class TablasConceptosTests
             End Sub)
         Assert.Equal("cyrAhorrosRes", rpt.ReportName())
         Assert.Single(rpt.DataSourceTable.Select("aCve = '" & strCve & "'"))
+        ' A folio taken elsewhere between the preview and Grabar: the saving is stored under the folio it is given.
+        intFol = Folio("25") + 2
+        strCve = "25" & intFol.ToString("00000000")
+        Ventana(Of frmNom_AltaAhorros)(Sub() m.mnuAltAhorros.PerformClick(),
+            Sub(f)
+                f.txtEmp.Text = "90012"
+                f.txtCve.Text = "90"
+                Ejecutar(BDNom, "UPDATE NomFol SET NomFol_25 = NomFol_25 + 1 WHERE NomFol_Cve = '0001'")
+                f.txtImp.Text = "300" : Llamar(f, "txtImp_LostFocus", f.txtImp, EventArgs.Empty)
+                Pulsar(f.tbaPrincipal, 2)
+            End Sub)
+        Assert.Equal({intFol.ToString("00000000"), intFol.ToString("00000000")}, {CStr(Escalar(BDNom, "SELECT NomCxp_Num FROM NomCxp WHERE NomCxp_Cve = @p0", strCve)).Trim,
+                                                                              CStr(Escalar(BDNom, "SELECT NomCd2_Num FROM NomCd2 WHERE NomCd2_Cve = @p0", strCve)).Trim})
     End Sub
 
 End Class

@@ -574,12 +574,6 @@ Public Class frmNom_AltaAhorros
         ' row is added to NomCd2.
         If chkPago.Checked = False Then
             If bolExisteAho = False Then
-                ' The key is checked again here because the earlier check ran when the concept was
-                ' entered, not at save time.
-                Leer_Cxp()
-                If bolExisteCxp Then
-                    MessageBox.Show("El documento " + lblFol1.Text.Trim + lblFol2.Text.Trim + " ya existe", "Registro no autorizado...", MessageBoxButtons.OK) : Exit Sub
-                End If
                 Seleccionar_Folio()
                 If bolError Then
                     Beep()
@@ -589,6 +583,13 @@ Public Class frmNom_AltaAhorros
                 Genera_folio()
                 strFolio = StrDup(8 - Len(intFolio.ToString), "0") + intFolio.ToString
                 strCveFol = lblFol1.Text.Trim + strFolio
+                lblFol2.Text = strFolio
+                ' The key is checked again here because the earlier check ran on the previewed
+                ' folio when the concept was entered, not on the folio generated at save time.
+                Leer_Cxp()
+                If bolExisteCxp Then
+                    MessageBox.Show("El documento " + lblFol1.Text.Trim + lblFol2.Text.Trim + " ya existe", "Registro no autorizado...", MessageBoxButtons.OK) : Exit Sub
+                End If
                 If strCveFol = "" Then
                     Beep()
                     ErrorProv.SetError(lblFol1, "No tiene folio asignado")
