@@ -462,6 +462,11 @@ Public Class CatalogosTests
             Sub(f)
                 Dentro(Of frmNom_ConsultarEmps)(Sub() f.mnuConEmp.PerformClick())
                 Assert.Equal("", f.txtEmp.Text)
+                ' Asignar número, Cancelar and Asignar again on the same screen.
+                f.mnuAsigEmp.PerformClick()
+                Pulsar(f.tbaPrincipal, 8)
+                f.mnuAsigEmp.PerformClick()
+                Assert.Equal(5, f.txtEmp.Text.Length)
             End Sub)
     End Sub
 

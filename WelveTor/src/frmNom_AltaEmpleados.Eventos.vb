@@ -727,8 +727,8 @@ Partial Public Class frmNom_AltaEmpleados
 				decCanBasPue = 0
 				Proceso_BaseSueldo()
 				txtRfc.Focus()
-				cnnBDNomEmp.Close()
-				cnnBDNomEmp.Dispose()
+				cnnBDNomEmp2.Close()
+				cnnBDNomEmp2.Dispose()
 				Exit Sub
 			End If
 		Next intI
