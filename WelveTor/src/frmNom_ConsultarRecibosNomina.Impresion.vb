@@ -545,7 +545,7 @@ Partial Public Class frmNom_ConsultarRecibosNomina
                                         Catch ex As Exception
                                             strCveEmp1 = ""
                                         End Try
-                                        If intI <= davEmp.Count - 1 Then
+                                        If intI < davEmp.Count - 1 Then
                                             intI = intI + 1
                                             PBar1.PerformStep()
                                             grdEmp.CurrentRowIndex = intI
