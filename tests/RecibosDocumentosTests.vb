@@ -345,8 +345,10 @@ Public Class RecibosDocumentosTests
         Dim pdf As String = Path.Combine(carpeta, "14002 ACTA.pdf")
         File.WriteAllText(pdf, "#!/bin/sh" & vbLf & "echo ACTA > '" & abierto & "'" & vbLf)
         Process.Start("chmod", "+x """ & pdf & """").WaitForExit()
+        ' With no employee listed the key is 0: the one document of 01401 is not its own.
+        File.WriteAllText(Path.Combine(carpeta, "01401 ACTA.pdf"), "")
         Mensajes.Clear()
-        For Each nombre As String In {"LUIS GIL", "ANA RUIZ"}
+        For Each nombre As String In {"LUIS GIL", "ANA RUIZ", "NADIE"}
             Abrir(Of frmNom_AltaHistorialDig)(Sub() m.mnuRepDocDig.PerformClick(),
                 Sub(f)
                     f.txtNombre.Text = nombre
@@ -360,6 +362,7 @@ Public Class RecibosDocumentosTests
         Loop
         Assert.True(File.Exists(abierto), String.Join(" | ", Mensajes))
         Assert.True(Mostrado("No se localizó ningún documento del 14001"), String.Join(" | ", Mensajes))
+        Assert.True(Mostrado("No se localizó ningún documento del 0"), String.Join(" | ", Mensajes))
     End Sub
 
     ''' <summary>

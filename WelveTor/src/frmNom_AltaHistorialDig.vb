@@ -227,14 +227,14 @@ Public Class frmNom_AltaHistorialDig
                     Case 16
                         strPdf = mPathDocs & "Digitalizado\Rfc"
                 End Select
-                ' Files are matched by name prefix and any extension. With key 12, both 12A.pdf
-                ' and 123.pdf are counted.
+                ' Files are matched by the key, padded to its five characters, as a name prefix with
+                ' any extension. Key 14002 counts 14002A.pdf; key 0 (no row) does not count 01401.pdf.
                 Dim objArchivos As System.Collections.Generic.IEnumerable(Of String) = New String() {}
                 If System.IO.Directory.Exists(strPdf) Then
                     objArchivos = My.Computer.FileSystem.GetFiles _
                             (strPdf, _
                              Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, _
-                             strCveEmp & "*.*")
+                             strCveEmp.PadRight(5) & "*.*")
                 End If
 
                 intK = 0
