@@ -403,8 +403,8 @@ Public Class frmNom_AuditoriaSat
                 ' = 50 and 120 matches: offset 0 gives 50, offset 50 gives 50, offset 100 gives
                 ' 20, and then the loop ends.
                 While cfdisArray.Length > (intLimite - 1)
-                    ' i starts at 1 after the first page and goes up only when a page is
-                    ' processed, so offsets move by whole pages: 50, 100, 150.
+                    ' i starts at 1 after the first page and goes up once for each page read,
+                    ' even one that failed, so offsets move by whole pages: 50, 100, 150.
                     parametros.offset = intLimite * i
                     parametros.offsetSpecified = True
                     response = cliente.buscar(user, pass, parametros)
@@ -453,11 +453,11 @@ Public Class frmNom_AuditoriaSat
                                 End If
                                 j = j + 1
                             Next
-                            i = i + 1
 
                         Catch ex As Exception
 
                         End Try
+                        i = i + 1
                     End If
                 End While
             End If
