@@ -455,7 +455,7 @@ Public Class frmNom_AuditoriaSat
                             Next
 
                         Catch ex As Exception
-
+                            MessageBox.Show(ex.Message)
                         End Try
                         i = i + 1
                     End If
