@@ -479,6 +479,24 @@ Public Class TablasConceptosTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub PercepcionesSujetas_OtroConceptoTrasMarcar_MarcaElNuevo()
+        Dim m As frmNom_MenuPrincipal = Sesion()
+        Concepto("0", "85", "BONO PRUEBA")
+        Concepto("0", "86", "HORAS EXTRA PRUEBA")
+        Concepto("1", "87", "CUOTA PRUEBA")
+        Ventana(Of frmNom_DefIngSujDed)(Sub() m.mnuAltDefIngSujDed.PerformClick(),
+            Sub(f)
+                f.txtRen.Text = "86"
+                ElegirRenglon(f, f.grdCdx, "87")
+                f.txtRen.Text = "85"
+                ElegirRenglon(f, f.grdCdx, "87")
+                TerminarEdicion(f)
+                Pulsar(f.tbaPrincipal, 2)
+            End Sub)
+        Assert.Equal(New String("0"c, 84) & "1" & New String("0"c, 15), CStr(Escalar(BDNom, "SELECT NomCon_Vec FROM NomCon WHERE NomCon_Cve = '1' AND NomCon_Pos = '87'")))
+    End Sub
+
     ' --- Préstamos y ahorros ---
     Private Shared Sub EmpleadoDePrestamos()
         If Escalar(BDNom, "SELECT COUNT(*) FROM NomEmp WHERE NomEmp_Cve = '90012'") = 0 Then

@@ -321,9 +321,9 @@ Public Class frmNom_DefIngSujDed
         ' MaxLength is 2, so this runs only once two digits are present. KeyDown pads a single
         ' digit to two, so Enter also reaches this point.
         If Len(txtRen.Text) = txtRen.MaxLength Then
-            ' When bolNuevoCdx is False the lookup is skipped, and strRen, intRen and strDesc keep
-            ' their previous values.
-            If bolNuevoCdx = True Then
+            ' When bolNuevoCdx is False and the number is the one last looked up, the lookup is
+            ' skipped, and strRen, intRen and strDesc keep their previous values.
+            If bolNuevoCdx = True Or txtRen.Text.Trim <> strRen Then
 
 
                 strRen = txtRen.Text.Trim
@@ -418,7 +418,7 @@ Public Class frmNom_DefIngSujDed
         grdCdx.CurrentRowIndex = intCRI
 
         If davCdx.Count > 0 Then
-            ' With bolNuevoCdx cleared, later changes to txtRen skip the lookup until
+            ' With bolNuevoCdx cleared, entering the same number again skips the lookup until
             ' Inicializar_camposTxt sets it again.
             bolNuevoCdx = False
             ' All fields are copied because Registra_EnGrid writes every one of them back to the
