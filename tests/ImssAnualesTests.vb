@@ -92,6 +92,11 @@ Public Class ImssAnualesTests
         Dim m As frmNom_MenuPrincipal = SesionConArranque()
         Empleado(cve)
         Insertar(BDNom, "NomAbm", "NomAbm_Emp", cve, "NomAbm_Sta", sta.ToString, "NomAbm_Pue", "150", "NomAbm_FecMov", Date.Today, "NomAbm_SueDia", 500D, "NomAbm_SueInt", 522.6D)
+        ' A given name of 30 characters, the column's width, is cut to its 27 columns: the movement keeps its line.
+        Dim largo As String = (CInt(cve) + 5).ToString
+        Empleado(largo)
+        Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_Nom = 'MARIA DE LOS ANGELES GUADALUPE' WHERE NomEmp_Cve = @p0", largo)
+        Insertar(BDNom, "NomAbm", "NomAbm_Emp", largo, "NomAbm_Sta", sta.ToString, "NomAbm_Pue", "150", "NomAbm_FecMov", Date.Today, "NomAbm_SueDia", 500D, "NomAbm_SueInt", 522.6D)
         Dim item As MenuItem = {m.mniImsInscTra, m.mnuImsBaj, m.mnuImsModSal}(sta)
         Dim r As ReportDocument = Imprimir(Of frmNom_ConsultarModSal)(item, 6)
         Assert.Equal(rpt, r.ReportName())
@@ -99,6 +104,7 @@ Public Class ImssAnualesTests
         Assert.True(r.DataSourceTable.Rows.Cast(Of DataRow).All(Function(x) CStr(x("aSta")) = sta.ToString))
         Dim lineas As String() = File.ReadAllLines(mPathImss & archivo)
         Assert.Single(lineas.Where(Function(l) l.Contains("9" & cve & "12345")))
+        Assert.Equal(lineas.Single(Function(l) l.Contains("9" & cve & "12345")).Length, lineas.Single(Function(l) l.Contains("9" & largo & "12345")).Length)
     End Sub
 
     <Fact>

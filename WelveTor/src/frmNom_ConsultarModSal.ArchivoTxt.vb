@@ -325,9 +325,9 @@ Partial Public Class frmNom_ConsultarModSal
                     strLinea = strLinea & strIms & StrDup(11 - Len(strIms), " ")                  'NSS
                     strLinea = strLinea & strPat & StrDup(27 - Len(strPat), " ")
                     strLinea = strLinea & strMat & StrDup(27 - Len(strMat), " ")
-                    ' Each name part has 27 columns. A longer part makes StrDup throw, and the
-                    ' outer Catch then drops this employee's whole line and shows the error.
-                    strLinea = strLinea & strNom & StrDup(27 - Len(strNom), " ")
+                    ' Each name part has 27 columns. A longer given name is cut to 27; the surnames
+                    ' are at most 20 characters.
+                    strLinea = strLinea & LSet(strNom, 27)
                     strLinea = strLinea & strSueInt                                               'SalarioBaseCotizaipon
                     strLinea = strLinea & StrDup(6, " ")
                     strLinea = strLinea & strPla
@@ -370,7 +370,7 @@ Partial Public Class frmNom_ConsultarModSal
                     strLinea = strLinea & strIms & StrDup(11 - Len(strIms), " ")
                     strLinea = strLinea & strPat & StrDup(27 - Len(strPat), " ")
                     strLinea = strLinea & strMat & StrDup(27 - Len(strMat), " ")
-                    strLinea = strLinea & strNom & StrDup(27 - Len(strNom), " ")
+                    strLinea = strLinea & LSet(strNom, 27)
                     ' A termination carries no salary, so this span is filled with zeros.
                     strLinea = strLinea & StrDup(15, "0")
                     strLinea = strLinea & strFecMod                                               'FECHA BAJA
@@ -406,7 +406,7 @@ Partial Public Class frmNom_ConsultarModSal
                     strLinea = strLinea & strIms & StrDup(11 - Len(strIms), " ")          'NSS
                     strLinea = strLinea & strPat & StrDup(27 - Len(strPat), " ")
                     strLinea = strLinea & strMat & StrDup(27 - Len(strMat), " ")
-                    strLinea = strLinea & strNom & StrDup(27 - Len(strNom), " ")
+                    strLinea = strLinea & LSet(strNom, 27)
                     strLinea = strLinea & strSueInt                                             'SalarioBaseCotizaipon
                     strLinea = strLinea & StrDup(6, " ")
                     strLinea = strLinea & strPla
