@@ -323,6 +323,14 @@ Public Class ImssAnualesTests
         Dim linea As String = File.ReadAllLines(strArch.Replace("\", "/")).Single(Function(l) l.Contains("|PUEI800101060|"))
         Assert.Contains("|EMPLEADO 15060|", linea)
         Assert.Contains("|9000|", linea)
+        ' A company without employees makes no file, and a second click finds its connections closed.
+        CrearBase("BDNom_T060", "BDNom.sql")
+        Assert.Equal("False", New dllActualizaBDNom.ClaActBDNom().AutVerNom(Cnn(BDCnt), Cnn("BDNom_T060")))
+        modstrcnnBDNom = Cnn("BDNom_T060")
+        Abrir(Of frmNom_ConsultarDecAnual)(Sub() m.mnuRepDecAnual.PerformClick(), Sub(f)
+                                                                                 Pulsar(f.tbaPrincipal, 2)
+                                                                                 Pulsar(f.tbaPrincipal, 2)
+                                                                             End Sub)
     End Sub
 
     <Fact>

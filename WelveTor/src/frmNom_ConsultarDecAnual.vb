@@ -518,15 +518,15 @@ Public Class frmNom_ConsultarDecAnual
                     MessageBox.Show(ex.Message)
                 End Try
             Next
-            cnnBDNomEmp.Close()
-            cnnBDNomEmp.Dispose()
-            cnnBDNom.Close()
-            cnnBDNom.Dispose()
             FileClose(1)
             PBar1.Visible = False
             MessageBox.Show("Archivo creado en: " + Chr(13) + strArch, "Archivo de transferencia creado...", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
+        cnnBDNomEmp.Close()
+        cnnBDNomEmp.Dispose()
+        cnnBDNom.Close()
+        cnnBDNom.Dispose()
     End Sub
 
     ''' <summary>
