@@ -136,10 +136,12 @@ Partial Public Class frmNom_ConsultarModSal
         bolExisteAbm = False
         decSueInt = 0.0
         Try
-            ' strFilFecha is built by Ejecuta_Proceso, which must run first. The newest movement
-            ' comes first.
-            strAbm = "SELECT * FROM NomInc WHERE NomInc_Emp = " + PreparaStr(strCveEmp) + " AND " + strFilFecha + " ORDER BY NomAbm_FecMov DESC"
+            ' The start date falls within the range picked in dtpFechaIni and dtpFechaFin, both
+            ' ends included. The newest incapacity comes first.
+            strAbm = "SELECT * FROM NomInc WHERE NomInc_Emp = " + PreparaStr(strCveEmp) + " AND (NomInc_Fei >= @FecIni AND NomInc_Fei <= @FecFin) ORDER BY NomInc_Fei DESC"
             dapAbm.SelectCommand = New SqlClient.SqlCommand(strAbm, cnnBDNomAbm)
+            dapAbm.SelectCommand.Parameters.AddWithValue("@FecIni", dtpFechaIni.Value.Date)
+            dapAbm.SelectCommand.Parameters.AddWithValue("@FecFin", dtpFechaFin.Value.Date)
             dasAbm = New DataSet
             dapAbm.Fill(dasAbm, "tabAbm")
             datAbm = dasAbm.Tables("tabAbm")
