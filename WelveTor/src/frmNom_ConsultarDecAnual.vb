@@ -593,7 +593,7 @@ Public Class frmNom_ConsultarDecAnual
                 Catch ex As Exception
                     decIngTem = 0
                 End Try
-                decCon(CInt(strCon)) = decIngTem
+                decCon(CInt(strConK)) = decIngTem
                 If decIngTem > 0 Then
                     If strDemK <> "0" Then
                         decDem(CInt(strDemX)) = decDem(CInt(strDemX)) + decIngTem
