@@ -596,7 +596,7 @@ Public Class frmNom_ConsultarDecAnual
                 decCon(CInt(strConK)) = decIngTem
                 If decIngTem > 0 Then
                     If strDemK <> "0" Then
-                        decDem(CInt(strDemX)) = decDem(CInt(strDemX)) + decIngTem
+                        decDem(CInt(strDemK)) = decDem(CInt(strDemK)) + decIngTem
                     End If
                 End If
             End If
