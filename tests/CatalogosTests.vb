@@ -381,6 +381,9 @@ Public Class CatalogosTests
                 Assert.Equal("500.00", f.txtSuePer.Text)
                 f.cmbBasSue.SelectedIndex = 1
                 f.txtSuePer.Text = "600" : Salir(f.txtSuePer)
+                ' A new daily salary with the integrated salary left as it was is flagged.
+                Salir(f.txtSueInt)
+                Assert.Equal("Si modificó el salario diario, debe modificar el salario integrado", f.ErrorProv.GetError(f.txtSueInt))
                 f.txtSueInt.Text = "630" : Salir(f.txtSueInt)
                 f.dtpFecMod.Value = New Date(2026, 1, 5)
                 Pulsar(f.tbaPrincipal, 10)

@@ -582,9 +582,9 @@ Partial Public Class frmNom_AltaEmpleados
         ErrorProv.SetError(txtSueInt, "")
 
         ' Only checked when the daily wage changed against the value loaded with the employee and
-        ' the integrated wage is zero. The error is set if the integrated wage is also unchanged,
+        ' the integrated wage is below the cap. The error is set if the integrated wage is also unchanged,
         ' or if it does not exceed a daily wage that is below the cap.
-        If decSueDia <> 0 And decSueInt = 0 AndAlso decSueDiaAnt <> decSueDia Then
+        If decSueDia <> 0 And decSueInt < mdecToEm * mdecUma AndAlso decSueDiaAnt <> decSueDia Then
             If decSueIntAnt = decSueInt Then
                 Beep()
                 ErrorProv.SetError(txtSueInt, "Si modificó el salario diario, debe modificar el salario integrado")
