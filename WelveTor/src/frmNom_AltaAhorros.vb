@@ -958,7 +958,7 @@ Public Class frmNom_AltaAhorros
             MessageBox.Show(ex.Message)
         Finally
             cmdEmp.Dispose() :      dapEmp.Dispose()
-            darEmp.Close()
+            If Not darEmp Is Nothing Then darEmp.Close()
             cnnBDNomEmp.Close() :     cnnBDNomEmp.Dispose()
         End Try
     End Sub
