@@ -89,6 +89,8 @@ Public Class AuditoriaSatTests
         Dim filas As DataTable = Nothing, rep As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
         Dim strFolios As String = "", bolCanc As Boolean
         Auditoria(Sub(a)
+                      ' Leer (a hidden button) first lists the same receipts that the audit then reads again.
+                      TablasConceptosTests.Llamar(a.btnLeer, "OnClick", EventArgs.Empty)
                       Respuestas.Enqueue("Yes")
                       a.btnAudit.PerformClick()
                       strFolios = a.lblFolios.Text

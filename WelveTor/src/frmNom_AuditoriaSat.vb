@@ -737,6 +737,7 @@ Public Class frmNom_AuditoriaSat
         Cursor.Current = Cursors.WaitCursor
         If Not lblRfcEmisor.Text = String.Empty Then
             dgvList.DataSource = Nothing
+            Leer_Grid()
             ' Bounds are widened to whole days so receipts stamped late on the final day are
             ' included.
             dtpInicial.Value = New Date(dtpInicial.Value.Year, dtpInicial.Value.Month, dtpInicial.Value.Day, 0, 0, 0)
