@@ -171,8 +171,12 @@ Public Class AuditoriaSatTests
             Insertar(BDNom, "NomNom", "NomNom_FolNom", "AUD16003", "NomNom_Emp", strEmp, "NomNom_Tip", "1", "NomNom_Sta", "1", "NomNom_Ext", 2300D)
         Next
         Insertar(BDNom, "NomTim", "NomTim_Fol", "AUD16003", "NomTim_Emp", "16031", "NomTim_FeUuid", Guid.NewGuid().ToString(), "NomTim_FeSta", "0")
+        Limpiar_Timbrados()
+        Dim strSat As String = Timbrar("16033AUD16003", 700D)
         Dim filas As DataTable = Nothing, rep As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing, bolCanc As Boolean = True
         Auditoria(Sub(a)
+                      ' Leer (a hidden button) first lists a SAT receipt missing from the books.
+                      TablasConceptosTests.Llamar(a.btnLeer, "OnClick", EventArgs.Empty)
                       Respuestas.Enqueue("Yes")
                       Pulsar(a.tbaPrincipal, 6)
                       filas = Campo(Of DataView)(a, "davCdx").ToTable()
@@ -185,6 +189,7 @@ Public Class AuditoriaSatTests
         Assert.Equal("RFC16032", CStr(mias(0)("aRfcRec")))
         Assert.Equal("NOMBRE PATERNO M16032", CStr(mias(0)("aNomRec")))
         Assert.False(bolCanc)
+        Assert.DoesNotContain(strSat, filas.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("aUuid"))))
         Assert.Equal(filas.Rows.Count, rep.DataSourceTable.Rows.Count)
         Assert.Equal("RECIBOS GENERADOS EN CONTABILIDAD QUE NO ESTAN TIMBRADOS EN EL SAT", CStr(rep.DataDefinition.ParameterFields("Msg").CurrentValue))
     End Sub

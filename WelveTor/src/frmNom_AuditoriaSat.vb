@@ -1073,6 +1073,7 @@ Public Class frmNom_AuditoriaSat
 
     End Function
     Private Sub Auditar_RecibosGenerados()
+        Leer_Grid()
         Leer_RecibosGenerados()
         ' Progress advances one step per books row.
         intMax = davCdx2.Count
