@@ -402,7 +402,7 @@ Public Class frmNom_AuditoriaSat
                 ' Keeps asking for the next page while the last one came back full. With intLimite
                 ' = 50 and 120 matches: offset 0 gives 50, offset 50 gives 50, offset 100 gives
                 ' 20, and then the loop ends.
-                While cfdisArray.Length > (intLimite - 1)
+                While Not IsNothing(cfdisArray) AndAlso cfdisArray.Length > (intLimite - 1)
                     ' i starts at 1 after the first page and goes up once for each page read,
                     ' even one that failed, so offsets move by whole pages: 50, 100, 150.
                     parametros.offset = intLimite * i
@@ -463,10 +463,10 @@ Public Class frmNom_AuditoriaSat
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
-        ' Returns whatever was collected. After a failure the caller gets a partial table and
-        ' partial totals with no error raised.
+        ' Returns whatever was collected. After a failure, whose error is shown, the caller gets a
+        ' partial table and partial totals.
         Return (dtFolios)
 
     End Function
