@@ -237,9 +237,9 @@ Partial Public Class frmNom_ManParametros
         If mDecSueIni = 0 Then
             mDecSueIni = 5000
         End If
-        ' This reads the text box before it is refilled below, so it takes whatever the box holds
-        ' at this moment, converted to Decimal.
-        mDecSueInc = txtSueInc.Text
+        ' The increment is the value Leer_Parametros read from NomPrm, not the box's text, which
+        ' is refilled from it below.
+        mDecSueInc = decSueInc
         If mDecSueInc = 0 Then
             mDecSueInc = 1000
         End If
