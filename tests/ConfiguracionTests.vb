@@ -80,11 +80,11 @@ Public Class ConfiguracionTests
         Dim m As frmNom_MenuPrincipal = Sesion()
         Dim ant As DataRow = Consulta(BDNom, "SELECT * FROM NomPrm WHERE NomPrm_Cve = '0001'").Rows(0)
         Try
-            Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_SueInc = 2500 WHERE NomPrm_Cve = '0001'")
-            Dim strInc As String = Nothing
+            Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_SueInc = 2500, NomPrm_SueFac = 1.1 WHERE NomPrm_Cve = '0001'")
+            Dim strInc As String = Nothing, strFac As String = Nothing
             AbrirYLiberar(Of frmNom_ManParametros)(Sub() m.mnuManPar.PerformClick(),
                                            Sub(f)
-                                               strInc = f.txtSueInc.Text
+                                               strInc = f.txtSueInc.Text : strFac = f.txtSueFac.Text
                                                f.txtCntAgu.Text = "20"
                                                f.txtPri.Text = "30"
                                                f.chkNomEmp.Checked = True
@@ -94,8 +94,9 @@ Public Class ConfiguracionTests
             Assert.Equal(20D, CDec(t(0)))
             Assert.Equal(30D, CDec(t(1)))
             Assert.Equal("1", CStr(t(2)).Substring(0, 1))
-            ' The stored salary-table increment is shown and saved back unchanged.
-            Assert.Equal("2,500.00", strInc)
+            ' The stored salary-table increment and factor are shown and saved back unchanged.
+            Assert.Equal({"2,500.00", "1.1000"}, {strInc, strFac})
+            Assert.Equal(1.1D, CDec(Escalar(BDNom, "SELECT NomPrm_SueFac FROM NomPrm WHERE NomPrm_Cve = '0001'")))
             Assert.Equal(2500D, CDec(Escalar(BDNom, "SELECT NomPrm_SueInc FROM NomPrm WHERE NomPrm_Cve = '0001'")))
             mdecAgu = 0 : mdecPri = 0 : modVecNom = ""
             Sesion()

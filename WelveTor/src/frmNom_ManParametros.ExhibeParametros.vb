@@ -237,13 +237,13 @@ Partial Public Class frmNom_ManParametros
         If mDecSueIni = 0 Then
             mDecSueIni = 5000
         End If
-        ' The increment is the value Leer_Parametros read from NomPrm, not the box's text, which
-        ' is refilled from it below.
+        ' The increment and the factor are the values Leer_Parametros read from NomPrm, not the
+        ' boxes' text, which is refilled from them below.
         mDecSueInc = decSueInc
         If mDecSueInc = 0 Then
             mDecSueInc = 1000
         End If
-        mdecSueFac = txtSueFac.Text
+        mdecSueFac = decSueFac
         If mdecSueFac = 0 Then
             ' The factor keeps four decimals when shown, so 1.0452 is shown unchanged.
             mdecSueFac = 1.0452D

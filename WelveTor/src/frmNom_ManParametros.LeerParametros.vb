@@ -252,6 +252,7 @@ Partial Public Class frmNom_ManParametros
                     Catch ex As Exception
                         mdecSueFac = 0
                     End Try
+                    decSueFac = mdecSueFac
                     Try
                         mDecModSal = darNom.GetDecimal(73)
                     Catch ex As Exception

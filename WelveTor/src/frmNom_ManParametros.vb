@@ -185,6 +185,7 @@ Partial Public Class frmNom_ManParametros
     Private decSalMinDFAnt As Decimal
     Private decSueIni As Decimal
     Private decSueInc As Decimal
+    Private decSueFac As Decimal
     Private decModSalAnt As Decimal
     Private decPtuImpAnt As Decimal
     Private decPorcDiaAnt As Decimal
