@@ -394,8 +394,16 @@ Public Class ConfiguracionTests
         If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomCiu WHERE NomCiu_Cve = '910'")) = 0 Then Insertar(BDNom, "NomCiu", "NomCiu_Cve", "910", "NomCiu_Ciu", "MONTERREY", "NomCiu_Edo", "NUEVO LEON")
         Try
             Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_Ciu = '910', NomPrm_ExpEn = '910' WHERE NomPrm_Cve = '0001'")
+            ' A file that is not a certificate, or a path over 100 characters, is refused and the file let go.
+            Dim largo As String = Path.Combine(dir, New String("l"c, 100)), malo As String = Path.Combine(dir, "malo.cer")
+            Directory.CreateDirectory(largo) : File.Copy(cer, Path.Combine(largo, "csd.cer"), True) : File.Copy(key, Path.Combine(largo, "csd.key"), True)
+            File.WriteAllText(malo, "no es un certificado")
             AbrirDatGrl(Sub() m.mnuManDatGrl.PerformClick(),
                                         Sub(f)
+                                            For Each par As Object() In {({f.btnCer, malo}), ({f.btnCer, Path.Combine(largo, "csd.cer")}), ({f.btnSel, Path.Combine(largo, "csd.key")})}
+                                                TablasConceptosTests.ElegirArchivo(DirectCast(TablasConceptosTests.Campo(f, "opfExplorador"), FileDialog), CStr(par(1)), Sub() DirectCast(par(0), Button).PerformClick())
+                                                Assert.False(DirectCast(TablasConceptosTests.Campo(f, "stmRuta"), Stream).CanRead)
+                                            Next
                                             f.lblCer.Text = cer
                                             Assert.Equal("30001000000500000010", f.txtNumCer.Text)
                                             Assert.Equal(x509.NotAfter.ToString("yyyy-MM-dd"), f.lblCad.Text)

@@ -175,6 +175,7 @@ Partial Public Class frmNom_ManDatGrl2
                 lblSel.Text = opfExplorador.FileName.Trim
                 ' Paths longer than 100 characters are rejected and the label is cleared.
                 If Len(lblSel.Text.Trim) > 100 Then
+                    stmRuta.Close()
                     Beep()
                     MessageBox.Show("La longitud es mayor de 100 caracteres.", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     lblSel.Text = ""
@@ -248,9 +249,18 @@ Partial Public Class frmNom_ManDatGrl2
             If stmRuta IsNot Nothing Then
 
                 ' Setting this text fires lblCer_TextChanged, so the certificate is read before
-                ' the length check below.
-                lblCer.Text = opfExplorador.FileName.Trim
+                ' the length check below. A file that is not a certificate is refused.
+                Try
+                    lblCer.Text = opfExplorador.FileName.Trim
+                Catch ex As Exception
+                    stmRuta.Close()
+                    Beep()
+                    MessageBox.Show(ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    lblCer.Text = ""
+                    Exit Sub
+                End Try
                 If Len(lblCer.Text.Trim) > 100 Then
+                    stmRuta.Close()
                     Beep()
                     MessageBox.Show("La longitud es mayor de 100 caracteres.", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     lblCer.Text = ""
