@@ -412,7 +412,7 @@ Partial Public Class frmNom_MenuPrincipal
             dapParametros.UpdateCommand.Parameters.AddWithValue("@Usuario", modSa)
             cmdParametros.ExecuteNonQuery()
         Catch ex As Exception
-            'Nada por hacer
+            MessageBox.Show(ex.Message, "Error...", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapParametros.Dispose()
             cmdParametros.Dispose()
