@@ -25,6 +25,7 @@ Public Class BancosTests
     <InlineData("50", "00", "0", True, True, "1000000004444", "21001", "30001000000000000651898030000000000123456789013001", "4001000001")>
     <InlineData("51", "06", "0", True, True, """H""|""00001""", """D"",""1"",""0870"",""000123456789"",""6518.98"",""001234567890"",""13001""")>
     <InlineData("52", "04", "0", False, True, "100001E", "20000213001  CICLO", "300003000010000000000944349")>
+    <InlineData("53", "02", "0", True, True, "HNE54321|02000001000000000651898", "D|0000013001|000000000651898002010000000012345678900 00000000")>
     Public Sub ArchivoDelBanco_DePagosMasivosYDeGenerarNomina(num As String, ban As String, forma As String, masivos As Boolean, sinCuenta As Boolean, ParamArray lineas() As String)
         Dim m As frmNom_MenuPrincipal = CicloNominaTests.Inicio()
         If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomBan WHERE NomBan_Num = @p0", num)) = 0 Then

@@ -27,7 +27,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             End Try
             ' The name is cut to 40 before padding, so this field is always 40 characters wide.
             strEmp = strEmp.Trim & StrDup((40 - Len(strEmp.Trim)), " ")
-            intTotEmp = davEmp.Count
+            intTotEmp = ContarRegConCta()
             ' The count is zero-filled to 6 digits. StrDup rejects a negative count, so more than
             ' 999999 employees raises an error.
             strTotEmp = StrDup((6 - Len(intTotEmp.ToString.Trim)), "0") & intTotEmp.ToString.Trim
@@ -104,9 +104,10 @@ Partial Public Class frmNom_ManCrearArchTransf
             Catch ex As InvalidCastException
                 decSub = 0
             End Try
-            ' The amount to transfer is debits plus subsidies minus credits, e.g. 10000.00 +
-            ' 200.00 - 1500.00 = 8700.00.
-            decTot = decDeb + decSub - decHab
+            ' The amount to transfer is debits plus subsidies minus credits, less the pay of the
+            ' employees skipped below for lacking an account, e.g. 10000.00 + 200.00 - 1500.00 =
+            ' 8700.00.
+            decTot = decDeb + decSub - decHab - ImporteSinCta()
             decTotCar = decTot
             cnnBDNom.Close()
             cnnBDNom.Dispose()
@@ -173,7 +174,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                     End Try
                     bolGrabar = True
                     ' When position 17 of modVecNom is 1, employees without an account are
-                    ' skipped. The header count and total are not reduced for skipped employees.
+                    ' skipped. The header count and total leave them out.
                     If Len(strCtaBan) = 0 AndAlso Mid(modVecNom, 17, 1) = "1" Then
                         bolGrabar = False
                     End If
@@ -411,6 +412,16 @@ Partial Public Class frmNom_ManCrearArchTransf
             End If
         Next
         Return intN
+    End Function
+
+    Private Function ImporteSinCta() As Decimal
+        ' The pay of the rows that ContarRegConCta leaves out.
+        For intX As Integer = 0 To (davPag.Count - 1)
+            Dim objCta As Object = dasPag.Tables("tabPag").Rows(intX)("aCta")
+            If Mid(modVecNom, 17, 1) = "1" AndAlso Convert.ToString(objCta).Trim.Length = 0 Then
+                ImporteSinCta += CDec(dasPag.Tables("tabPag").Rows(intX)("aImp"))
+            End If
+        Next
     End Function
 
 End Class
