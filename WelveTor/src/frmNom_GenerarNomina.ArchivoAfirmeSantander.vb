@@ -304,8 +304,8 @@ Partial Public Class frmNom_GenerarNomina
                 ' The employee number is left-aligned in 7 characters.
                 strNum = intNum.ToString & StrDup(7 - Len(intNum.ToString), " ")
                 Call Calcular_DecImp()
-                ' The amount is added before the skip check below, so the trailer total includes
-                ' rows left out for having no account.
+                ' The amount is added before the skip check below, which takes it out again for a
+                ' row left out for having no account.
                 decTot += decImp
 
                 strImp = Math.Round(decImp, 2).ToString.Trim
@@ -370,6 +370,7 @@ Partial Public Class frmNom_GenerarNomina
                 ' "1"; otherwise it is written with a blank account.
                 If Len(strCtaBan.Trim) = 0 AndAlso Mid(modVecNom, 17, 1) = "1" Then
                     bolGrabar = False
+                    decTot -= decImp
                 End If
                 If bolGrabar Then
                     Try

@@ -150,9 +150,11 @@ Partial Public Class frmNom_GenerarNomina
             End Try
 
             ' The charge total is the sum of aTot for aTip "0" plus the sum of aSub for aTip "1",
-            ' minus the sum of aTot for aTip "1". For example, 1000 + 200 - 50 = 1150. The same
-            ' total is used in the charge record and twice in the trailer.
+            ' minus the sum of aTot for aTip "1". For example, 1000 + 200 - 50 = 1150, less the pay
+            ' of the employees skipped below for lacking an account. The same total is used in the
+            ' charge record and twice in the trailer.
             decTot = decDeb + decSub - decHab ''Total del Archivo
+            If Mid(modVecNom, 17, 1) = "1" Then Call Recalcular_strTotEmp_StrTot()
 
             decTotCar = decTot
 

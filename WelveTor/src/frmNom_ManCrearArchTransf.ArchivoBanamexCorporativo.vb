@@ -117,9 +117,10 @@ Partial Public Class frmNom_ManCrearArchTransf
             Catch ex7 When TypeOf ex7 Is InvalidCastException
                 decSub = 0
             End Try
-            ' Example: 1000 + 200 - 150 gives 1050. The charge line and the trailer both use this
-            ' value, not the sum of the detail amounts.
-            decTot = decDeb + decSub - decHab
+            ' Example: 1000 + 200 - 150 gives 1050, less the pay of the employees skipped below for
+            ' lacking an account. The charge line and the trailer both use this value, not the sum
+            ' of the detail amounts.
+            decTot = decDeb + decSub - decHab - ImporteSinCta()
             decTotCar = decTot
             cnnBDNom.Close()
             cnnBDNom.Dispose()
