@@ -22,11 +22,11 @@ Public Class BancosTests
     <InlineData("49", "08", "0", False, False, "0100000000000123456789EMPRESA DE PRUEBA|EPR010101AAA      0000002000000000000944349PAGO DE NOMINA",
                 "020000002600620000000006518980100000000001234567890ANA CICLO UNO|CIUA800101AB1|000000000651898", "020000003600620000000002924510100000000002234567890",
                 "0900000040000002000000000000944349")>
-    <InlineData("50", "00", "0", True, True, "1000000004444", "21001000000000000651898", "30001000000000000651898030000000000123456789013001",
-                "4001000001000000000000651898000001000000000000651898")>
-    <InlineData("51", "06", "0", True, True, """H""|""00001""", """D"",""1"",""0870"",""000123456789"",""6518.98"",""001234567890"",""13001""")>
-    <InlineData("52", "04", "0", False, True, "100001E", "20000213001  CICLO", "300003000010000000000651898")>
-    <InlineData("53", "02", "0", True, True, "HNE54321|02000001000000000651898", "D|0000013001|000000000651898002010000000012345678900 00000000")>
+    <InlineData("50", "00", "0", True, True, "1000000004444", "21001000000000000656898", "30001000000000000656898030000000000123456789013001",
+                "4001000001000000000000656898000001000000000000656898")>
+    <InlineData("51", "06", "0", True, True, """H""|""00001"",""6568.98""", """D"",""1"",""0870"",""000123456789"",""6568.98"",""001234567890"",""13001""")>
+    <InlineData("52", "04", "0", False, True, "100001E", "20000213001  CICLO", "300003000010000000000656898")>
+    <InlineData("53", "02", "0", True, True, "HNE54321|02000001000000000656898", "D|0000013001|000000000656898002010000000012345678900 00000000")>
     Public Sub ArchivoDelBanco_DePagosMasivosYDeGenerarNomina(num As String, ban As String, forma As String, masivos As Boolean, sinCuenta As Boolean, ParamArray lineas() As String)
         Dim m As frmNom_MenuPrincipal = CicloNominaTests.Inicio()
         If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomBan WHERE NomBan_Num = @p0", num)) = 0 Then
@@ -37,13 +37,17 @@ Public Class BancosTests
         modCveBan = num : modCveBanSat = "002" ' as the parameters leave them once the company's bank is chosen
         modPathBan = Mid(CurDir(), 1, 2) & "\TrfBan\NominaTef\" ' as the main window's Load leaves it (Sesion skips Load)
         Dim ext As String = If(ban = "02", ".pag", ".txt"), arch As String = "", vec As String = modVecNom
-        If sinCuenta Then ' "No grabar en archivo TEF empleados sin cta bancaria" on: 13002 (no account) gets no line and the count leaves it out
+        Dim sub50 As String = "UPDATE NomNom SET NomNom_Sub = 50 WHERE NomNom_FolNom = @p0 AND NomNom_Emp = '13001' AND NomNom_Ncon = 'ISPT'" ' with sinCuenta: paid with 13001's net
+        If sinCuenta Then ' "No grabar en archivo TEF empleados sin cta bancaria" on: 13002 (no account) gets no line and the totals leave it out
             Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_CtaBan = NULL WHERE NomEmp_Cve = '13002'")
             Mid(modVecNom, 12, 1) = "1" : Mid(modVecNom, 17, 1) = "1"
+            If CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomCec WHERE NomCec_Clave = '131'")) = 0 Then Insertar(BDNom, "NomCec", "NomCec_Clave", "131", "NomCec_Nombre", "CENTRO CICLO")
+            Ejecutar(BDNom, "UPDATE NomDep SET NomDep_Cec = '131' WHERE NomDep_Cve = '131'") ' vwNom, whose sums hold the subsidy, joins the department's cost centre
         End If
         Try
             If masivos Then ' Pagos masivos first: Generar nómina moves the bank's consecutive on, which names layout 02's file
                 CicloNominaTests.PreNominaCalculada("000441" & num)
+                If sinCuenta Then Ejecutar(BDNom, sub50, "000441" & num)
                 Ejecutar(BDNom, "UPDATE NomPno SET NomPno_Sta = '1' WHERE NomPno_Fol = @p0", "000441" & num)
                 Ejecutar(BDNom, "UPDATE NomNom SET NomNom_Sta = '1' WHERE NomNom_FolNom = @p0", "000441" & num)
                 CicloNominaTests.AbrirCargada(Of frmNom_ManCrearArchTransf)(Sub() m.mnuManCreArchTrf.PerformClick(),
@@ -55,6 +59,7 @@ Public Class BancosTests
                 Comparar(modPathBan & arch & ext, lineas)
             End If
             CicloNominaTests.PreNominaCalculada("000440" & num)
+            If sinCuenta Then Ejecutar(BDNom, sub50, "000440" & num)
             CicloNominaTests.AbrirCargada(Of frmNom_GenerarNomina)(Sub() m.mnuGenNom.PerformClick(),
                                                                    Sub(f)
                                                                        f.txtCve.Text = "000440" & num
@@ -65,6 +70,7 @@ Public Class BancosTests
             Comparar(modPathBan & arch & ext, lineas)
         Finally
             modVecNom = vec
+            Ejecutar(BDNom, "UPDATE NomDep SET NomDep_Cec = NULL WHERE NomDep_Cve = '131'")
             Ejecutar(BDNom, "UPDATE NomEmp SET NomEmp_CtaBan = '2234567890' WHERE NomEmp_Cve = '13002'")
             Ejecutar(BDNom, "UPDATE NomPrm SET NomPrm_Ban = '13' WHERE NomPrm_Cve = '0001'")
         End Try

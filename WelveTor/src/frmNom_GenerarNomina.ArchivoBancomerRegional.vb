@@ -421,6 +421,8 @@ Partial Public Class frmNom_GenerarNomina
             End Try
 
             Me.decTot = Me.decDeb + Me.decSub - Me.decHab
+            ' As in the fixed-width file, the pay of the employees skipped below is left out.
+            If Mid(modVecNom, 17, 1) = "1" Then Call Recalcular_strTotEmp_StrTot()
             Me.decTotCar = Me.decTot
             cnnBDNom.Close()
             cnnBDNom.Dispose()
@@ -472,9 +474,9 @@ Partial Public Class frmNom_GenerarNomina
 
                     '************* Calcular el importe *************
                     Try
-                        ' This file uses the amount without the subsidy, unlike the fixed-width
-                        ' file, which goes through Calcular_DecImp.
-                        Me.decImp = dr1.Item("aImp")
+                        ' As in the fixed-width file, the amount includes the subsidy, which the
+                        ' header total holds too.
+                        Call Calcular_DecImp()
                     Catch excImp As Exception
                         Me.decImp = 0
                     End Try

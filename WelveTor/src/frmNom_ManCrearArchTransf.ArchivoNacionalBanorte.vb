@@ -295,7 +295,7 @@ Partial Public Class frmNom_ManCrearArchTransf
             End Try
 
 
-            decTot = decDeb + decSub - decHab
+            decTot = decDeb + decSub - decHab - ImporteSinCta()
             decTotCar = decTot
             cnnBDNom.Close()
             cnnBDNom.Dispose()
