@@ -47,7 +47,7 @@ Partial Public Class frmNom_GenerarNomina
         ' falls back to 0.
         Try
             decDeb = cmdSum.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decDeb = 0
         End Try
         strSum = "SELECT SUM(aTot) FROM vwImpTot WHERE aFolNom = @FolNom AND aTip = @Tip"
@@ -56,7 +56,7 @@ Partial Public Class frmNom_GenerarNomina
         cmdSum.Parameters.AddWithValue("@Tip", "1")
         Try
             decHab = cmdSum.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decHab = 0
         End Try
         strSum = "SELECT SUM(aSub) FROM vwNom WHERE aFolNom = @FolNom AND aTip = @Tip"
@@ -65,7 +65,7 @@ Partial Public Class frmNom_GenerarNomina
         cmdSum.Parameters.AddWithValue("@Tip", "1")
         Try
             decSub = cmdSum.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSub = 0
         End Try
         cnnBDNom.Close()
@@ -253,6 +253,7 @@ Partial Public Class frmNom_GenerarNomina
 
         Finally
             FileClose(1)
+            cnnBDNom.Close()
         End Try
         PBar1.Visible = False
     End Sub

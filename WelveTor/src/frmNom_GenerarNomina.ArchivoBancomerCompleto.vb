@@ -24,6 +24,7 @@ Partial Public Class frmNom_GenerarNomina
             End Try
             FileOpen(1, strArch, OpenMode.Output)
             Try
+            Try
                 If Len(strNumCli.Trim) > 12 Then strNumCli = Mid(strNumCli, 1, 12)
             Catch ex As Exception
             End Try
@@ -87,7 +88,7 @@ Partial Public Class frmNom_GenerarNomina
                 ' SUM over no matching rows returns DBNull, which CDec rejects; the catch turns
                 ' that case into 0.
                 decDeb = CDec(cmdSum.ExecuteScalar)
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decDeb = 0
             End Try
 
@@ -97,7 +98,7 @@ Partial Public Class frmNom_GenerarNomina
             cmdSum.Parameters.AddWithValue("@Tip", "1")
             Try
                 decHab = CDec(cmdSum.ExecuteScalar)
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decHab = 0
             End Try
 
@@ -107,7 +108,7 @@ Partial Public Class frmNom_GenerarNomina
             cmdSum.Parameters.AddWithValue("@Tip", "1")
             Try
                 decSub = CDec(cmdSum.ExecuteScalar)
-            Catch ex As Exception
+            Catch ex As InvalidCastException
                 decSub = 0
             End Try
 
@@ -317,7 +318,10 @@ Partial Public Class frmNom_GenerarNomina
             End Try
             PrintLine(1)
 
-            FileClose(1)
+            Finally
+                FileClose(1)
+                cnnBDNom.Close()
+            End Try
 
             PBar1.Visible = False
         End If

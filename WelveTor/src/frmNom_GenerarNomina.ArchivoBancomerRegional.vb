@@ -19,10 +19,10 @@ Partial Public Class frmNom_GenerarNomina
                 Kill(strArch)
             Catch exc As Exception
             End Try
-            ' Both file routines use file number 1. A failed connection open closes it before
-            ' raising; another exception outside the per-row handlers leaves it open, and the next
-            ' FileOpen on number 1 then fails.
+            ' Both file routines use file number 1, closed in the Finally at the end even when an
+            ' exception outside the per-row handlers is raised.
             FileOpen(1, strArch, OpenMode.Output)
+            Try
             'Formatear el nombre de la empresa
             strEmp = modNombreEmpresa.Trim
             strEmp = Replace(strEmp, ".", " ")
@@ -69,7 +69,7 @@ Partial Public Class frmNom_GenerarNomina
                 ' If no rows match, SUM returns DBNull. The conversion to Decimal then throws, so
                 ' an empty folio gives 0.
                 Me.decDeb = Me.cmdSum.ExecuteScalar
-            Catch excS1 As Exception
+            Catch excS1 As InvalidCastException
                 Me.decDeb = 0
             End Try
             'SI EL PARÁMETRO DE DESCUENTOS ST = 1
@@ -95,7 +95,7 @@ Partial Public Class frmNom_GenerarNomina
                 '// de la primera fila de los datos de la consulta
                 Try
                     Me.decDebX = Me.cmdSum.ExecuteScalar
-                Catch excSX As Exception
+                Catch excSX As InvalidCastException
                     Me.decDebX = 0
                 End Try
                 'Descontar a la deducción los descuentos ST
@@ -113,7 +113,7 @@ Partial Public Class frmNom_GenerarNomina
             '// de la primera fila de los datos de la consulta
             Try
                 Me.decHab = Me.cmdSum.ExecuteScalar
-            Catch excS2 As Exception
+            Catch excS2 As InvalidCastException
                 Me.decHab = 0
             End Try
 
@@ -128,7 +128,7 @@ Partial Public Class frmNom_GenerarNomina
             '// de la primera fila de los datos de la consulta
             Try
                 Me.decSub = Me.cmdSum.ExecuteScalar
-            Catch excS3 As Exception
+            Catch excS3 As InvalidCastException
                 Me.decSub = 0
             End Try
 
@@ -304,7 +304,10 @@ Partial Public Class frmNom_GenerarNomina
             Next intI
 
             'SALVAR EL ARCHIVO DE BANCO
-            FileClose(1)
+            Finally
+                FileClose(1)
+                cnnBDNom.Close()
+            End Try
             ' The progress bar is hidden only when the loop finishes; an earlier throw leaves it
             ' visible.
             PBar1.Visible = False
@@ -350,6 +353,7 @@ Partial Public Class frmNom_GenerarNomina
             Catch exc As Exception
             End Try
             FileOpen(1, strArch, OpenMode.Output)
+            Try
             'CREAR EL ARCHIVO REGIOMONTANO
             'NUMERO DE CLIENTE; 02 "CCCCCCCC"
             Me.strNumCli = StrDup(8 - Len(Me.strNumCli.Trim), "0") & Me.strNumCli.Trim
@@ -386,7 +390,7 @@ Partial Public Class frmNom_GenerarNomina
             '// de la primera fila de los datos de la consulta
             Try
                 Me.decDeb = Me.cmdSum.ExecuteScalar
-            Catch excS1 As Exception
+            Catch excS1 As InvalidCastException
                 Me.decDeb = 0
             End Try
 
@@ -401,7 +405,7 @@ Partial Public Class frmNom_GenerarNomina
             '// de la primera fila de los datos de la consulta
             Try
                 Me.decHab = Me.cmdSum.ExecuteScalar
-            Catch excS2 As Exception
+            Catch excS2 As InvalidCastException
                 Me.decHab = 0
             End Try
 
@@ -416,7 +420,7 @@ Partial Public Class frmNom_GenerarNomina
             '// de la primera fila de los datos de la consulta
             Try
                 Me.decSub = Me.cmdSum.ExecuteScalar
-            Catch excS3 As Exception
+            Catch excS3 As InvalidCastException
                 Me.decSub = 0
             End Try
 
@@ -551,7 +555,10 @@ Partial Public Class frmNom_GenerarNomina
             Next intI
 
             'SALVAR EL ARCHIVO REGIOMONTANO
-            FileClose(1)
+            Finally
+                FileClose(1)
+                cnnBDNom.Close()
+            End Try
             PBar1.Visible = False
         End If
     End Sub

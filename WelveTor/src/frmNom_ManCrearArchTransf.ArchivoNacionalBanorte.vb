@@ -73,7 +73,7 @@ Partial Public Class frmNom_ManCrearArchTransf
                 cmdSum.Parameters.AddWithValue("@aFolNom", txtCve.Text.Trim)
                 Try
                     decDebX = cmdSum.ExecuteScalar
-                Catch ex As Exception
+                Catch ex As InvalidCastException
                     decDebX = 0
                 End Try
 
