@@ -155,7 +155,10 @@ Public Class ConfiguracionTests
         For Each tabla As String In {"NomSatPer", "NomSatDed", "NomSatBan"}
             copias(tabla) = Consulta(BDNom, "SELECT * FROM " & tabla)
         Next
+        Dim instalado As String = Path.Combine(Trabajo, "pf", modPathDirSie.TrimStart("\"c), "Nomina", "CatSat", "c_TipoPercepcion.csv")
         Try
+            ' A key with surrounding spaces is read trimmed, and a blank one is skipped.
+            File.WriteAllText(instalado, File.ReadAllText(Path.Combine(dir, "c_TipoPercepcion.csv")).Replace(vbLf & "001,", vbLf & " 001 ,") & "   ,Sin clave" & vbLf)
             Ejecutar(BDNom, "UPDATE NomSatPer SET NomSatPer_Nom = 'X' WHERE NomSatPer_Cve = '001'")
             Ejecutar(BDNom, "DELETE FROM NomSatBan")
             Respuestas.Enqueue("Yes") : Respuestas.Enqueue("Yes") : Respuestas.Enqueue("OK")
@@ -172,6 +175,7 @@ Public Class ConfiguracionTests
             Assert.Equal(copias("NomSatBan").Rows.Count, CInt(Escalar(BDNom, "SELECT COUNT(*) FROM NomSatBan")))
             Assert.True(Mostrado("Tabla Bancos actualizada."))
         Finally
+            File.Copy(Path.Combine(dir, "c_TipoPercepcion.csv"), instalado, True)
             For Each par In copias
                 Ejecutar(BDNom, "DELETE FROM " & par.Key)
                 For Each r As DataRow In par.Value.Rows

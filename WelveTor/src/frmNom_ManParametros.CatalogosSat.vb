@@ -400,7 +400,7 @@ Partial Public Class frmNom_ManParametros
                 Dim strC() As String
                 strC = Strings.Split(strLinea, ",")
                 Try
-                    strCve = strC(0)
+                    strCve = strC(0).Trim
                 Catch ex As Exception
                     strCve = "000"
                 End Try
@@ -440,7 +440,7 @@ Partial Public Class frmNom_ManParametros
                 Dim strC() As String
                 strC = Strings.Split(strLinea, ",")
                 Try
-                    strCve = strC(0)
+                    strCve = strC(0).Trim
                 Catch ex As Exception
                     strCve = "000"
                 End Try
